@@ -1,0 +1,57 @@
+Partial Class YK1I02F
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Text_kaku As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Labe_Memo As System.Windows.Forms.Label
+    Friend WithEvents Text_Mod As System.Windows.Forms.TextBox
+    Friend WithEvents Labe_ModNM As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewEX2 As OrgUCDataGridViewEX.DataGridViewEX
+    Friend WithEvents Labe_KasiKbnNm As System.Windows.Forms.Label
+    Friend WithEvents Text_KashiKbn As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Labe_Goukei As System.Windows.Forms.Label
+    Friend WithEvents Text_FuriTesu As System.Windows.Forms.TextBox
+    Friend WithEvents Text_Nyu_Kin As System.Windows.Forms.TextBox
+    Friend WithEvents Text_KeiYakuShyaNo As System.Windows.Forms.TextBox
+    Friend WithEvents Labe_Name As System.Windows.Forms.Label
+    Friend WithEvents Text_BukenCD As System.Windows.Forms.TextBox
+    Friend WithEvents Labe_BukenNM As System.Windows.Forms.Label
+    Friend WithEvents Labe_NyuRekiNM As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Text_DD As System.Windows.Forms.TextBox
+    Friend WithEvents Text_MM As System.Windows.Forms.TextBox
+    Friend WithEvents Text_YY As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Labe_NyuKouzaNm As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewEXA1 As OrgUCDataGridViewEXA.DataGridViewEXA
+    Friend WithEvents Labe_RekiNM As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Labe_YY_N As System.Windows.Forms.Label
+    Friend WithEvents Labe_MM_N As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label_KouzaNo As System.Windows.Forms.Label
+    Friend WithEvents Text_NyuKouza As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label_MesaiGoukei As System.Windows.Forms.Label
+End Class
