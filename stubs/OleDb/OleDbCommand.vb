@@ -1,0 +1,129 @@
+' Replacement for the Access (Jet) engine: System.Data.OleDb's command, handed on to SQLite (Mono.Data.Sqlite).
+' The given Jet SQL is passed on as it is.
+Imports Mono.Data.Sqlite
+
+Namespace Global.System.Data.OleDb
+
+    Friend Class OleDbCommand
+        Implements IDisposable
+
+        Public Property CommandText As String = ""
+        Public Property Connection As OleDbConnection
+        Public Property Transaction As OleDbTransaction
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal cmdText As String, ByVal conn As OleDbConnection)
+            CommandText = cmdText
+            Connection = conn
+        End Sub
+
+        Friend Function Build() As SqliteCommand
+            Dim Cmd As New SqliteCommand(CommandText, Connection.Inner)
+            If Transaction IsNot Nothing Then Cmd.Transaction = Transaction.Inner
+            Return Cmd
+        End Function
+
+        Public Function ExecuteNonQuery() As Integer
+            Using Cmd As SqliteCommand = Build()
+                Return Cmd.ExecuteNonQuery()
+            End Using
+        End Function
+
+        Public Function ExecuteReader() As OleDbDataReader
+            Return New OleDbDataReader(Build().ExecuteReader())
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
+    End Class
+
+    Friend Class OleDbTransaction
+        Friend Inner As SqliteTransaction
+
+        Friend Sub New(ByVal tran As SqliteTransaction)
+            Inner = tran
+        End Sub
+
+        Public Sub Commit()
+            Inner.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Inner.Rollback()
+        End Sub
+    End Class
+
+    Friend Class OleDbDataAdapter
+        Private Cmd As OleDbCommand
+
+        Public Sub New(ByVal selectCommandText As String, ByVal conn As OleDbConnection)
+            Cmd = New OleDbCommand(selectCommandText, conn)
+        End Sub
+
+        Public Function Fill(ByVal ds As DataSet, ByVal srcTable As String) As Integer
+            Using Adp As New SqliteDataAdapter(Cmd.Build())
+                Return Adp.Fill(ds, srcTable)
+            End Using
+        End Function
+    End Class
+
+    Friend Class OleDbDataReader
+        Implements IDisposable
+
+        Private Inner As SqliteDataReader
+
+        Friend Sub New(ByVal rdr As SqliteDataReader)
+            Inner = rdr
+        End Sub
+
+        Public ReadOnly Property FieldCount As Integer
+            Get
+                Return Inner.FieldCount
+            End Get
+        End Property
+
+        Public Function Read() As Boolean
+            Return Inner.Read()
+        End Function
+
+        Public Function GetInt16(ByVal i As Integer) As Short
+            Return Inner.GetInt16(i)
+        End Function
+
+        Public Function GetInt32(ByVal i As Integer) As Integer
+            Return Inner.GetInt32(i)
+        End Function
+
+        Public Function GetInt64(ByVal i As Integer) As Long
+            Return Inner.GetInt64(i)
+        End Function
+
+        Public Function GetString(ByVal i As Integer) As String
+            Return Inner.GetString(i)
+        End Function
+
+        Public Function GetDecimal(ByVal i As Integer) As Decimal
+            Return Inner.GetDecimal(i)
+        End Function
+
+        Public Function GetDouble(ByVal i As Integer) As Double
+            Return Inner.GetDouble(i)
+        End Function
+
+        Public Function GetDateTime(ByVal i As Integer) As Date
+            Return Inner.GetDateTime(i)
+        End Function
+
+        Public Sub Close()
+            Inner.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Inner.Dispose()
+        End Sub
+    End Class
+
+End Namespace
