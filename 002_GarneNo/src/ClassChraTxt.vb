@@ -12,7 +12,6 @@ Public Class ClassChraTxt
     Private Const WM_KEYUP As Short = &H101S              ' 257
     Private Const VK_TAB As Short = &H9
     '  ############# API定義 ------------------------------------------------------------------
-    Private Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     ' ############# 変数 --------------------------------------------------------------------
     Dim NumHwnd As Integer
     Public UseSetFocus As Boolean

@@ -5,12 +5,6 @@ Imports VB = Microsoft.VisualBasic
 ''' <remarks>テキストボックスを制限する</remarks>
 Public Class ClassNumTxt
 
-    Private Declare Function PostMessage Lib "user32" _
-     Alias "PostMessageA" _
-    (ByVal hwnd As Integer,
-     ByVal wMsg As Integer,
-     ByVal wParam As Integer,
-     ByVal lParam As Integer) As Integer
 
 
     Private Const WM_KEYDOWN As Short = &H100S

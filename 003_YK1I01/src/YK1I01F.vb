@@ -1410,7 +1410,6 @@ Public Class YK1I01F
         Dim WK_KeiyakuCD As Long = 0
         Dim WK_Nyu_Kin As Double
         Dim WK_KanriNM As String = ""
-        Dim WK_YYYYMM As String = ""
         Dim Wrk As String = ""
         Dim WK_YYYYMM_End As String = ""
         Dim Wk_yy_mm As String

@@ -204,7 +204,7 @@ Partial Public Class YK1I05F
 
             '------------------------------------------------------------------------------------------------------------------------------'
             Dgex1_10_SW = ""
-            Call Gaido_Set(DataGridViewEX1, 10)   ' 貸付契約情報 '
+            Call GaidoSet.Gaido_Set(DataGridViewEX1, 10)   ' 貸付契約情報 '
 
             '------------------------------------------------------------------------------------------------------------------------------'
             SOrg_SQLBuff = "SELECT 物件ヘッダー情報.物件名, 賃貸契約ヘッダー情報.貸付区分, 賃貸契約ヘッダー情報.契約№, 契約者情報.氏名, 契約者情報.使用者氏名,"
@@ -232,7 +232,7 @@ Partial Public Class YK1I05F
             SOrg_SQLBuff = SOrg_SQLBuff & " AND 賃貸契約ヘッダー情報.更新日 = '00000000' "
             SOrg_SQLBuff = SOrg_SQLBuff & " ORDER BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約期間TO,賃貸契約ヘッダー情報.契約№"
 
-            If Tbl_Sel_Set_10(DataGridViewEX1, DB_KBN, DB_SET, SOrg_SQLBuff) Then
+            If GaidoSet.Tbl_Sel_Set_10(DataGridViewEX1, DB_KBN, DB_SET, SOrg_SQLBuff) Then
                 If DataGridViewEX1.RowCount = 1 Then
                     ' Cells 2, 6 and 7 follow the column layout that Gaido_Set set up for grid 10.
                     ' A change to the column order there changes what is loaded here.

@@ -288,7 +288,7 @@ Partial Public Class YK1M05F
     End Sub
 
     Private Sub Text_Buken_Nm_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_Buken_Nm.Leave
-        Text_Buken_Nm.Text = StrHanZenFunc(Text_Buken_Nm.Text, 20)
+        Text_Buken_Nm.Text = OrgFormat.StrHanZenFunc(Text_Buken_Nm.Text, 20)
     End Sub
 
     Private Sub Text_Ryakusyou_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_Ryakusyou.Enter
@@ -300,7 +300,7 @@ Partial Public Class YK1M05F
     End Sub
 
     Private Sub Text_Ryakusyou_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_Ryakusyou.Leave
-        Text_Ryakusyou.Text = StrHanZenFunc(Text_Ryakusyou.Text, 10)
+        Text_Ryakusyou.Text = OrgFormat.StrHanZenFunc(Text_Ryakusyou.Text, 10)
     End Sub
 
 End Class

@@ -79,26 +79,26 @@ Partial Public Class YK1M07F
         Me.KeyPreview = True
 
         '初期処理
-        DB_KBN = ComminiRard("DB_CAT")
+        DB_KBN = Iniset.ComminiRard("DB_CAT")
         ' Each setting is required, and the application quits if any is missing. Exit Sub is still
         ' needed because Application.Exit returns and the rest of Load would run.
         If DB_KBN = "" Then
             Application.Exit()
             Exit Sub
         End If
-        DB_SET = ComminiRard("DB_SET")
+        DB_SET = Iniset.ComminiRard("DB_SET")
         If DB_SET = "" Then
             Application.Exit()
             Exit Sub
         End If
 
-        Wareki_NM = ComminiRard("Wareki")
+        Wareki_NM = Iniset.ComminiRard("Wareki")
         If Wareki_NM = "" Then
             Application.Exit()
             Exit Sub
         End If
 
-        Wareki_Sta_yy = ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub
@@ -146,7 +146,7 @@ Partial Public Class YK1M07F
 
         ' The first four characters of DspDateTimeFuc's text are dropped, and the era prefix from
         ' load takes their place.
-        ToolStripStatusLabel1.Text = WK_Dsp_AREA & Mid(DspDateTimeFuc(), 5, 100) & "     "
+        ToolStripStatusLabel1.Text = WK_Dsp_AREA & Mid(DspYMDHMS.DspDateTimeFuc(), 5, 100) & "     "
 
     End Sub
 
@@ -180,7 +180,7 @@ Partial Public Class YK1M07F
         Dim WK_SQL As String = ""
 
         If e.KeyCode = Keys.F9 Then
-            Gaido_Set(DataGridViewEX1, 1)
+            GaidoSet.Gaido_Set(DataGridViewEX1, 1)
 
             WK_SQL = "SELECT 賃貸契約ヘッダー情報.賃貸契約№, 賃貸契約ヘッダー情報.更新回数, 契約者情報.氏名,"
             WK_SQL = WK_SQL & " 物件ヘッダー情報.物件名, 賃貸契約ヘッダー情報.貸付区分, 賃貸契約ヘッダー情報.契約№,"
@@ -193,7 +193,7 @@ Partial Public Class YK1M07F
             WK_SQL = WK_SQL & " WHERE 賃貸契約ヘッダー情報.契約期間TO > '" & Replace(Ohnar_r(11), "'", "''") & "' "
             WK_SQL = WK_SQL & " ORDER BY 賃貸契約№,更新回数"
 
-            If Tbl_Sel_Set_1(DataGridViewEX1, DB_KBN, DB_SET, WK_SQL) Then
+            If GaidoSet.Tbl_Sel_Set_1(DataGridViewEX1, DB_KBN, DB_SET, WK_SQL) Then
                 ' Grd_Dsp_No records which lookup filled the grid: "1" for contracts, "2" for
                 ' contractors. When the grid could not be filled, it is cleared and focus stays on
                 ' the box.
@@ -253,7 +253,7 @@ Partial Public Class YK1M07F
         Dim WK_SQL As String = ""
 
         If e.KeyCode = Keys.F9 Then
-            Gaido_Set(DataGridViewEX1, 1)
+            GaidoSet.Gaido_Set(DataGridViewEX1, 1)
 
             WK_SQL = "SELECT 賃貸契約ヘッダー情報.賃貸契約№, 賃貸契約ヘッダー情報.更新回数, 契約者情報.氏名,"
             WK_SQL = WK_SQL & " 物件ヘッダー情報.物件名, 賃貸契約ヘッダー情報.貸付区分, 賃貸契約ヘッダー情報.契約№,"
@@ -267,7 +267,7 @@ Partial Public Class YK1M07F
             WK_SQL = WK_SQL & " 賃貸契約ヘッダー情報.契約期間TO > '" & Replace(Ohnar_r(11), "'", "''") & "' "
             WK_SQL = WK_SQL & " ORDER BY 賃貸契約№,更新回数"
 
-            If Tbl_Sel_Set_1(DataGridViewEX1, DB_KBN, DB_SET, WK_SQL) Then
+            If GaidoSet.Tbl_Sel_Set_1(DataGridViewEX1, DB_KBN, DB_SET, WK_SQL) Then
                 Grd_Dsp_No = "1"
 
                 DataGridViewEX1.Focus()
@@ -329,12 +329,12 @@ Partial Public Class YK1M07F
         Dim WK_SQL As String = ""
 
         If e.KeyCode = Keys.F9 Then
-            Gaido_Set(DataGridViewEX1, 2)
+            GaidoSet.Gaido_Set(DataGridViewEX1, 2)
 
             ' The contractor lookup lists every contractor, with no period filter.
             WK_SQL = "SELECT * FROM 契約者情報 ORDER BY 契約者№"
 
-            If Tbl_Sel_Set_2(DataGridViewEX1, DB_KBN, DB_SET, WK_SQL) Then
+            If GaidoSet.Tbl_Sel_Set_2(DataGridViewEX1, DB_KBN, DB_SET, WK_SQL) Then
                 Grd_Dsp_No = "2"
 
                 DataGridViewEX1.Focus()

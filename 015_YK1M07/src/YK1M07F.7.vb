@@ -40,7 +40,7 @@ Partial Public Class YK1M07F
         SclCmndLine = SclCmndLine & " 契約者№ = " & SqlNum(Text_KeiYakuShyaNo.Text) & " AND "
         SclCmndLine = SclCmndLine & " 契約期間TO > '" & Ohnar_r(11) & "' "
         SclCmndLine = SclCmndLine & " ORDER BY 契約期間FROM"
-        strread = DbIndxMSTReadFuc(DB_KBN, DB_SET, SclCmndLine, "賃貸契約ヘッダー情報", "")
+        strread = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, SclCmndLine, "賃貸契約ヘッダー情報", "")
 
         T_cnt = strread.Length - 1
         If strread(T_cnt) <> "EOF" And strread(T_cnt) <> "ERR" Then
@@ -220,7 +220,7 @@ Partial Public Class YK1M07F
 
             Text_SiyouKbn.Focus()
             '属性№検索処理
-            Gaido_Set(DataGridViewEX1, 6)
+            GaidoSet.Gaido_Set(DataGridViewEX1, 6)
 
             ' This fills the guide grid with every contract of the same 契約者№, one row per property
             ' code, lending kind and contract number. FIRST is an Access SQL aggregate.
@@ -230,7 +230,7 @@ Partial Public Class YK1M07F
             SclCmndLine = SclCmndLine & " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)"
             SclCmndLine = SclCmndLine & " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNum(Text_KeiYakuShyaNo.Text)
             SclCmndLine = SclCmndLine & " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
-            Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, SclCmndLine)
+            GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, SclCmndLine)
 
         Else
 
@@ -292,7 +292,7 @@ Partial Public Class YK1M07F
         ' The array from the open call is used only for its status and its length. Data rows come
         ' only from DbIndxMltReadFuc. G_cnt is reused for every later row, so each row must have
         ' the same field count for its last element to be the EOF/ERR marker.
-        strread = DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, SclCmndLine, "賃貸契約ディテール情報")
+        strread = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, SclCmndLine, "賃貸契約ディテール情報")
         G_cnt = strread.Length - 1
         '
         Text_Kin01.Enabled = False
@@ -338,7 +338,7 @@ Partial Public Class YK1M07F
             ' The loop reads before it uses a row, so the end marker is tested before any field is
             ' touched.
             Do Until strread(G_cnt) = "EOF" Or strread(G_cnt) = "ERR"
-                strread = DbIndxMltReadFuc(DB_KBN)
+                strread = MltRead.DbIndxMltReadFuc(DB_KBN)
                 If strread(G_cnt) = "EOF" Or strread(G_cnt) = "ERR" Then
                     Exit Do
                 End If
@@ -357,7 +357,7 @@ Partial Public Class YK1M07F
                 '
                 SclCmndLine2 = "SELECT * FROM 管理項目情報 WHERE 管理項目コード = " & SqlNum(strread(2))
                 SclCmndLine2 = SclCmndLine2 & " ORDER BY 管理項目コード"
-                output_T1 = DbIndxMSTReadFuc(DB_KBN, DB_SET, SclCmndLine2, "管理項目情報", "")
+                output_T1 = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, SclCmndLine2, "管理項目情報", "")
 
                 Cnt = output_T1.Length - 1
                 If output_T1(Cnt) <> "EOF" And output_T1(Cnt) <> "ERR" Then
@@ -571,7 +571,7 @@ Partial Public Class YK1M07F
             ' The condition above guarantees 更新回数 > 0, so the previous count is 0 or more.
             SclCmndLine = SclCmndLine & "更新回数 = " & CStr(CInt(Text_KaiSu.Text) - 1)
 
-            strread = DbIndxMSTReadFuc(DB_KBN, DB_SET, SclCmndLine, "賃貸契約ヘッダー情報", "")
+            strread = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, SclCmndLine, "賃貸契約ヘッダー情報", "")
 
             T_cnt = strread.Length - 1
             If strread(T_cnt) <> "EOF" And strread(T_cnt) <> "ERR" Then

@@ -1,0 +1,188 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs a program's own start (its My.MyApplication Main) on one long-lived UI thread, and lets a test
+''' drive it as a user would: keys go to the focused control, message boxes are read and answered.
+''' </summary>
+Public Module Ui
+    Private UiThread As Thread
+    Private Marshal As Control
+    Private ReadOnly Jobs As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private Running As Thread
+    Private RunDone As ManualResetEvent
+
+    Private Sub EnsureThread()
+        If UiThread IsNot Nothing Then Return
+        Dim Ready As New ManualResetEvent(False)
+        UiThread = New Thread(Sub()
+                                  Marshal = New Control()
+                                  Marshal.CreateControl()
+                                  Dim H = Marshal.Handle
+                                  Ready.Set()
+                                  Dim Job As Action = Nothing
+                                  Do
+                                      If Jobs.TryTake(Job, 20) Then Job() Else Application.DoEvents()
+                                  Loop
+                              End Sub)
+        UiThread.SetApartmentState(ApartmentState.STA)
+        UiThread.IsBackground = True
+        UiThread.Start()
+        Ready.WaitOne()
+    End Sub
+
+    ''' <summary>Starts the program of the given assembly (e.g. "YKMN00") as its own start does.</summary>
+    Public Sub Start(ByVal Program As String)
+        EnsureThread()
+        Dim Asm = Assembly.LoadFrom(Path.Combine(Env.BinDir, Program & ".exe"))
+        Dim Main = Asm.GetType(Program & ".My.MyApplication").GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
+        RunDone = New ManualResetEvent(False)
+        Dim Done = RunDone
+        Jobs.Add(Sub()
+                     Try
+                         Main.Invoke(Nothing, New Object() {New String() {}})
+                     Catch ex As Exception
+                         Env.Errors.Add(ex.ToString())
+                     End Try
+                     Done.Set()
+                 End Sub)
+    End Sub
+
+    ''' <summary>Waits until the program has ended.</summary>
+    Public Function Ended(Optional ByVal Seconds As Integer = 20) As Boolean
+        Return RunDone.WaitOne(Seconds * 1000)
+    End Function
+
+    ''' <summary>Runs f on the UI thread and returns its result.</summary>
+    Public Function [Get](Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Marshal.Invoke(f), T)
+    End Function
+
+    Public Sub [Do](ByVal a As Action)
+        Marshal.Invoke(a)
+    End Sub
+
+    ''' <summary>The open form of that name (e.g. "YKMN01F"), Nothing while there is none.</summary>
+    Public Function Form(ByVal Name As String) As Form
+        Return [Get](Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name = Name OrElse f.GetType().Name = Name))
+    End Function
+
+    '''<summary>The open forms with their visibility, and the errors seen: for assertion messages.</summary>
+    Public Function State() As String
+        Return [Get](Function() String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & "/" & f.Visible & "/" & f.ActiveControl?.Name))) & " " & String.Join(vbLf, Env.Errors)
+    End Function
+
+    Public Function WaitFor(ByVal Cond As Func(Of Boolean), Optional ByVal Seconds As Integer = 20) As Boolean
+        Dim Limit = Date.Now.AddSeconds(Seconds)
+        Do
+            If Cond() Then Return True
+            If Date.Now > Limit Then Return False
+            Thread.Sleep(50)
+        Loop
+    End Function
+
+    Public Function WaitForm(ByVal Name As String, Optional ByVal Seconds As Integer = 20) As Form
+        Dim F As Form = Nothing
+        WaitFor(Function()
+                    F = Form(Name)
+                    Return F IsNot Nothing AndAlso [Get](Function() F.Visible)
+                End Function, Seconds)
+        Return F
+    End Function
+
+    ''' <summary>Types keys (SendKeys notation) into the focused control, as a user would.</summary>
+    Public Sub Keys(ByVal Text As String)
+        Marshal.BeginInvoke(New Action(Sub() PostKeys(Text)))
+        Thread.Sleep(300)
+        Idle()
+    End Sub
+
+    ' Keys are posted to the focused control of the topmost form as the key messages a keyboard gives
+    ' (WM_KEYDOWN, WM_KEYUP; the message loop makes WM_CHAR of them). Mono's own SendKeys needs an active
+    ' window, which Xvfb without a window manager never has. Notation: plain characters, {ENTER}, {ESC},
+    ' {TAB}, {UP}, {DOWN}, {LEFT}, {RIGHT}, {BS}, {DEL}, {F1}..{F12}; ^ holds Ctrl, + holds Shift for the next key.
+    Private ReadOnly Named As New Dictionary(Of String, Integer) From {
+        {"ENTER", 13}, {"ESC", 27}, {"TAB", 9}, {"UP", 38}, {"DOWN", 40}, {"LEFT", 37}, {"RIGHT", 39},
+        {"BS", 8}, {"DEL", 46}, {"F1", 112}, {"F2", 113}, {"F3", 114}, {"F4", 115}, {"F5", 116}, {"F6", 117},
+        {"F7", 118}, {"F8", 119}, {"F9", 120}, {"F10", 121}, {"F11", 122}, {"F12", 123}}
+
+    Private Sub PostKeys(ByVal Text As String)
+        Dim Swf = GetType(Control).Assembly
+        Dim Xplat = Swf.GetType("System.Windows.Forms.XplatUI")
+        Dim MsgType = Swf.GetType("System.Windows.Forms.Msg")
+        Dim Post = Xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic, Nothing, {GetType(IntPtr), MsgType, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        Dim Top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible)
+        Dim Target As Control = Top
+        Do While TypeOf Target Is ContainerControl AndAlso CType(Target, ContainerControl).ActiveControl IsNot Nothing
+            Target = CType(Target, ContainerControl).ActiveControl
+        Loop
+        Dim Hwnd = Target.Handle
+        Dim I = 0
+        Dim Held As New List(Of Integer)
+        Do While I < Text.Length
+            Dim C = Text(I)
+            If C = "^"c Then Held.Add(17) : I += 1 : Continue Do
+            If C = "+"c Then Held.Add(16) : I += 1 : Continue Do
+            Dim Vk As Integer
+            Dim Ch As Integer = 0
+            If C = "{"c Then
+                Dim E = Text.IndexOf("}"c, I)
+                Vk = Named(Text.Substring(I + 1, E - I - 1))
+                I = E + 1
+            Else
+                Vk = AscW(Char.ToUpperInvariant(C))
+                Ch = AscW(C)
+                I += 1
+            End If
+            For Each H In Held
+                State(H, True)
+            Next
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
+            If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
+            If Held.Count > 0 Then
+                Dim Release = Held.ToArray()
+                Marshal.BeginInvoke(New Action(Sub()
+                                                   For Each H In Release
+                                                       State(H, False)
+                                                   Next
+                                               End Sub))
+                Held.Clear()
+            End If
+        Loop
+    End Sub
+
+    ' Sets whether a modifier key (16 Shift, 17 Ctrl) is down in Mono's X11 keyboard state, which
+    ' Control.ModifierKeys reads.
+    Private Sub State(ByVal Vk As Integer, ByVal Down As Boolean)
+        Dim Swf = GetType(Control).Assembly
+        Dim Kb = Swf.GetType("System.Windows.Forms.XplatUIX11").GetField("Keyboard", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Dim Table = CType(Kb.GetType().GetField("key_state_table", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Kb), Byte())
+        Table(Vk) = If(Down, CByte(&H80), CByte(0))
+    End Sub
+
+    ''' <summary>Waits until the UI thread has handled what is queued.</summary>
+    Public Sub Idle()
+        Dim Ar = Marshal.BeginInvoke(New Action(Sub()
+                                                End Sub))
+        Ar.AsyncWaitHandle.WaitOne(10000)
+    End Sub
+
+    ''' <summary>Waits for a message box, returns its text and answers it with the given result.</summary>
+    Public Function Answer(Optional ByVal Result As DialogResult = DialogResult.OK, Optional ByVal Seconds As Integer = 20) As String
+        Dim Box As Form = Nothing
+        WaitFor(Function()
+                    Box = Form("MessageBoxForm")
+                    Return Box IsNot Nothing
+                End Function, Seconds)
+        If Box Is Nothing Then Return Nothing
+        Thread.Sleep(200)
+        Return [Get](Function()
+                         Dim Fld = Box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                         Dim Text = CStr(Fld.GetValue(Box))
+                         Box.DialogResult = Result
+                         Return Text
+                     End Function)
+    End Function
+
+End Module
