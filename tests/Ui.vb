@@ -34,6 +34,11 @@ Public Module Ui
     ''' <summary>Starts the program of the given assembly (e.g. "YKMN00") as its own start does.</summary>
     Public Sub Start(ByVal Program As String)
         EnsureThread()
+        ' A program that an earlier failed test left running is ended first.
+        If RunDone IsNot Nothing AndAlso Not RunDone.WaitOne(0) Then
+            [Do](Sub() Application.Exit())
+            RunDone.WaitOne(10000)
+        End If
         Dim Asm = Assembly.LoadFrom(Path.Combine(Env.BinDir, Program & ".exe"))
         Dim Main = Asm.GetType(Program & ".My.MyApplication").GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
         RunDone = New ManualResetEvent(False)
@@ -55,10 +60,12 @@ Public Module Ui
 
     ''' <summary>Runs f on the UI thread and returns its result.</summary>
     Public Function [Get](Of T)(ByVal f As Func(Of T)) As T
+        EnsureThread()
         Return CType(Marshal.Invoke(f), T)
     End Function
 
     Public Sub [Do](ByVal a As Action)
+        EnsureThread()
         Marshal.Invoke(a)
     End Sub
 
@@ -70,6 +77,11 @@ Public Module Ui
     '''<summary>The open forms with their visibility, and the errors seen: for assertion messages.</summary>
     Public Function State() As String
         Return [Get](Function() String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(f) f.Name & "/" & f.Visible & "/" & f.ActiveControl?.Name))) & " " & String.Join(vbLf, Env.Errors)
+    End Function
+
+    ' A control or menu item of a form by its designer name (WithEvents fields stand behind properties).
+    Public Function Item(ByVal F As Form, ByVal Name As String) As Object
+        Return [Get](Function() F.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(F))
     End Function
 
     Public Function WaitFor(ByVal Cond As Func(Of Boolean), Optional ByVal Seconds As Integer = 20) As Boolean
@@ -91,11 +103,29 @@ Public Module Ui
     End Function
 
     ''' <summary>Types keys (SendKeys notation) into the focused control, as a user would.</summary>
-    Public Sub Keys(ByVal Text As String)
+    Public Sub Keys(ByVal Text As String, Optional ByVal Wait As Boolean = True)
         Marshal.BeginInvoke(New Action(Sub() PostKeys(Text)))
         Thread.Sleep(300)
-        Idle()
+        If Wait Then Idle()
     End Sub
+
+    ' Runs a on the UI thread without waiting for it (for what opens a modal window).
+    Public Sub Post(ByVal a As Action)
+        Marshal.BeginInvoke(a)
+        Thread.Sleep(300)
+    End Sub
+
+    ' The id of a visible X window whose title starts with Title (e.g. "YK1M04["), Nothing when none.
+    Public Function XWindow(ByVal Title As String) As String
+        Return XDoTool("search --onlyvisible --name ""^" & Text.RegularExpressions.Regex.Escape(Title) & """").FirstOrDefault()
+    End Function
+
+    Public Function XDoTool(ByVal Args As String) As String()
+        Dim P = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Dim Out = P.StandardOutput.ReadToEnd()
+        P.WaitForExit()
+        Return Out.Split({ChrW(10)}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
 
     ' Keys are posted to the focused control of the topmost form as the key messages a keyboard gives
     ' (WM_KEYDOWN, WM_KEYUP; the message loop makes WM_CHAR of them). Mono's own SendKeys needs an active
@@ -137,7 +167,10 @@ Public Module Ui
             For Each H In Held
                 State(H, True)
             Next
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
+            ' A character posted as WM_CHAR below gets a WM_KEYDOWN whose lParam has bit 31 set: Mono's
+            ' TranslateMessage then makes no second WM_CHAR of it (it would come late, from the key code).
+            Dim KeyDownParam = If(Ch <> 0 AndAlso Held.Count = 0, New IntPtr(&H80000001I), New IntPtr(1))
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), KeyDownParam})
             If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
             If Held.Count > 0 Then
