@@ -65,6 +65,15 @@ Public Class YK1M04F
     Dim KeyUP_SW As String  'キーアップスイッチ
     Dim F9_SW As String     'F9ガイドスイッチ
 
+    ' Mono raises Leave while the box being left still holds the focus, so that box's own Focus()
+    ' there does nothing. A Leave that keeps the focus on its box names it in Keep_Box: the box's
+    ' Validating, raised next, cancels the move, and the Enter raised on it again keeps the Leave's
+    ' memo line.
+    Dim Keep_Box As Control
+    Private Sub Keep_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Text_SYORIKBN.Validating, Text_NYUKINNO.Validating, Text_YOKINKBN.Validating, Text_kaku.Validating
+        e.Cancel = sender Is Keep_Box
+    End Sub
+
     '#######################################
     '年号の制御用
     '#######################################
@@ -215,6 +224,7 @@ Public Class YK1M04F
             .UseSetFocus = True         'フォーカスセット値
             .Mainasu = False            'マイナス入力
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         Labe_Memo.Text = "１：登録　３：変更　９：削除                                               Ｅｓｃ：終了"
     End Sub
     Private Sub Text_SYORIKBN_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_SYORIKBN.Leave
@@ -222,7 +232,7 @@ Public Class YK1M04F
         ' Focus stays here until the box holds 1, 3 or 9. An empty box or any other digit is
         ' refused.
         If Text_SYORIKBN.Text = "" Then
-            Text_SYORIKBN.Focus()
+            Text_SYORIKBN.Focus() : Keep_Box = Text_SYORIKBN
             Exit Sub
         End If
 
@@ -237,7 +247,7 @@ Public Class YK1M04F
 
         Else
             Label_SYORI.Text = ""
-            Text_SYORIKBN.Focus()
+            Text_SYORIKBN.Focus() : Keep_Box = Text_SYORIKBN
             Exit Sub
         End If
 
@@ -258,6 +268,7 @@ Public Class YK1M04F
             .UseSetFocus = True         'フォーカスセット値
             .Mainasu = False            'マイナス入力
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         Labe_Memo.Text = "Ｆ９：入金口座ガイド選択                                                   Ｅｓｃ：終了"
     End Sub
     Private Sub Text_NYUKINNO_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Text_NYUKINNO.KeyDown
@@ -330,14 +341,14 @@ Public Class YK1M04F
         ' show. A change with a record lets focus move on as usual.
         If Text_SYORIKBN.Text = 1 Then
             If Up_Md = 1 Then
-                Text_NYUKINNO.Focus()
+                Text_NYUKINNO.Focus() : Keep_Box = Text_NYUKINNO
                 Exit Sub
             End If
         Else
             If Up_Md = 0 Then
 
                 Labe_Memo.Text = "入金口座情報未登録　　　　Ｆ９：入金口座ガイド選択"
-                Text_NYUKINNO.Focus()
+                Text_NYUKINNO.Focus() : Keep_Box = Text_NYUKINNO
                 Exit Sub
             Else
                 If Text_SYORIKBN.Text = 9 Then  '削除の場合（削除時は全項目表示のまま）
@@ -460,6 +471,7 @@ Public Class YK1M04F
             .UseSetFocus = True         'フォーカスセット値
             .Mainasu = False            'マイナス入力
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         Labe_Memo.Text = "１：普通　２：当座　３：貯蓄　４：その他                                    Ｅｓｃ：終了"
     End Sub
     Private Sub Text_YOKINKBN_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_YOKINKBN.Leave
@@ -487,7 +499,7 @@ Public Class YK1M04F
 
         Else
             Label_YOKIN.Text = ""
-            Text_YOKINKBN.Focus()
+            Text_YOKINKBN.Focus() : Keep_Box = Text_YOKINKBN
             Exit Sub
         End If
 
@@ -625,6 +637,7 @@ Public Class YK1M04F
             .UseSetFocus = True         'フォーカスセット値
             .Mainasu = False            'マイナス入力
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         Labe_Memo.Text = "１＋Ｅｎｔｅｒ：出力                                                       Ｅｓｃ：終了"
         ' The box is emptied on every entry, so a digit typed earlier never confirms the next
         ' update.
@@ -671,7 +684,7 @@ Public Class YK1M04F
         '------------------------------------------------------
 
         If Text_kaku.Text = "" Then
-            Text_kaku.Focus()
+            Text_kaku.Focus() : Keep_Box = Text_kaku
             Exit Sub
         End If
 
@@ -731,7 +744,7 @@ Public Class YK1M04F
         '更新対象がない場合は何もせず入力待機
         '------------------------------------------------------
         If up_mode = 0 Then
-            Text_kaku.Focus()
+            Text_kaku.Focus() : Keep_Box = Text_kaku
             Exit Sub
         End If
 
@@ -951,7 +964,7 @@ Public Class YK1M04F
             WK_SQL_UP = WK_SQL_UP + " 口座番号 = " + KouzaLit + ", "            '口座番号
             WK_SQL_UP = WK_SQL_UP + " 備考 = " + "'" + Replace(Text_BIKOU.Text, "'", "''") + "', "            '備考
             WK_SQL_UP = WK_SQL_UP + " ＵＰＤ日付 = " + NowDate + ", "
-            WK_SQL_UP = WK_SQL_UP + " ＵＰＤ時間 = " + NowTime + " "
+            WK_SQL_UP = WK_SQL_UP + " ＵＰＤ時間 = '" + NowTime + "' "
 
             WK_SQL_UP = WK_SQL_UP + " WHERE "
 
