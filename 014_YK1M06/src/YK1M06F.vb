@@ -35,6 +35,13 @@ Public Class YK1M06F
     Dim Key_UP_SW As String                  'ＵＰキーの操作状態(ＯＮ/ＯＦＦ）
     Dim Key_Dwn_SW As String                 'ＤＯＷＮキーの操作状態(ＯＮ/ＯＦＦ)
     Dim F9_SW As String                      'Ｆ９キーの操作状態(ＯＮ/ＯＦＦ）
+    ' Mono raises Leave while the box being left still holds the focus, so that box's own Focus()
+    ' there does nothing. A Leave that keeps the focus on its box names it in Keep_Box: the box's
+    ' Validating, raised next, cancels the move, and the Enter raised on it again is cut short.
+    Dim Keep_Box As Control
+    Private Sub Keep_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Text_Keiyaku_No.Validating, Text_DelMM.Validating, Text_DelDD.Validating, Text_kaku.Validating
+        e.Cancel = sender Is Keep_Box
+    End Sub
     Dim Wareki_NM As String                  '和暦名称の取得
     Dim Wareki_Sta_yy As Integer             '和暦開始年
     Dim WK_Dsp_AREA As String                '画面上部表示エリア編集
@@ -120,6 +127,7 @@ Public Class YK1M06F
             .UseSetFocus = True '選択機能の利用ON/OFF
             .Mainasu = False    '０データ又はマイナス時処理有り
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         '操作説明表示（ファンクションキー)
         Labe_Memo.Text = "Ｆ９：契約者情報ガイド選択                                                 Ｅｓｃ：終了"
     End Sub
@@ -169,7 +177,7 @@ Public Class YK1M06F
         Else
             ' An empty number keeps the focus in this field, because the number is required before
             ' anything else.
-            Text_Keiyaku_No.Focus()
+            Text_Keiyaku_No.Focus() : Keep_Box = Text_Keiyaku_No
             Exit Sub
         End If
     End Sub
@@ -450,6 +458,7 @@ Public Class YK1M06F
             .UseSetFocus = True     '選択機能の利用ON/OFF
             .Mainasu = False        '０データ又はマイナス時処理有り
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         '操作説明表示（ファンクションキー)
         Labe_Memo.Text = "                                                                          Ｅｓｃ：終了"
     End Sub
@@ -471,7 +480,7 @@ Public Class YK1M06F
             ' "12".
             If Text_DelMM.Text < "01" Or Text_DelMM.Text > "12" Then
                 Text_DelMM.Text = ""
-                Text_DelMM.Focus()
+                Text_DelMM.Focus() : Keep_Box = Text_DelMM
             End If
         End If
     End Sub
@@ -486,6 +495,7 @@ Public Class YK1M06F
             .UseSetFocus = True     '選択機能の利用ON/OFF
             .Mainasu = False        '０データ又はマイナス時処理有り
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         '操作説明表示（ファンクションキー)
         Labe_Memo.Text = "                                                                          Ｅｓｃ：終了"
     End Sub
@@ -511,7 +521,7 @@ Public Class YK1M06F
             '西暦、月日が正常かチェック
             If DspYMDHMS.yymmddChkFuc(WK_YY, Text_DelMM.Text, Text_DelDD.Text, "Y") <> True Then
                 Text_DelDD.Text = ""
-                Text_DelDD.Focus()
+                Text_DelDD.Focus() : Keep_Box = Text_DelDD
             End If
         End If
     End Sub
@@ -594,6 +604,7 @@ Public Class YK1M06F
             .UseSetFocus = True     '選択機能の利用ON/OFF
             .Mainasu = False        '０データ又はマイナス時処理有り
         End With
+        If sender Is Keep_Box Then Keep_Box = Nothing : Exit Sub
         '操作説明表示（ファンクションキー)
         Labe_Memo.Text = "１＋Ｅｎｔｅｒ：出力                                                       Ｅｓｃ：終了"
         ' The confirm field is cleared on every entry, so a "1" left over from before cannot
@@ -653,7 +664,7 @@ Public Class YK1M06F
         End If
         '不明
         If CDbl(up_mode) = 0 Then           'ステータス未確定の場合
-            Text_kaku.Focus()
+            Text_kaku.Focus() : Keep_Box = Text_kaku
             Exit Sub
         End If
         '契約情報ファイルUP処理 エラーの時はFalse
@@ -912,7 +923,7 @@ Public Class YK1M06F
             strSQL += " 保証人備考 = '" & Replace(Text_HosyoninBikou.Text, "'", "''") & "', "
             strSQL += " 削除日 = " & WK_delDD & ", "
             strSQL += " ＵＰＤ日付 = " & WK_Date & ", "
-            strSQL += " ＵＰＤ時間 = " & WK_Time & " "
+            strSQL += " ＵＰＤ時間 = '" & WK_Time & "' "
             strSQL += " WHERE "
             strSQL += " 契約者№ = " & Val(Text_Keiyaku_No.Text)
             If MstIO.DbIndxMSTKouFuc(DB_KBN, DB_SET, strSQL) <> True Then
