@@ -137,7 +137,9 @@ Public Module Ui
             For Each H In Held
                 State(H, True)
             Next
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
+            ' A character key's WM_CHAR is posted here, in order; lParam bit 31 keeps Mono's TranslateMessage
+            ' from posting a second one behind the keys that follow.
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(If(Ch <> 0 AndAlso Held.Count = 0, &H80000001, 1))})
             If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
             If Held.Count > 0 Then
