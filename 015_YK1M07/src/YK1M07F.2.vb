@@ -305,6 +305,8 @@ Partial Public Class YK1M07F
     '---------------------------------------------------------------------------------------
     Private Sub Text_KeiYakuShyaNo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_KeiYakuShyaNo.Enter
 
+        ' Mono still raises this Enter after 更新回数's Leave has loaded a contract and moved focus on.
+        If Me.ActiveControl IsNot Text_KeiYakuShyaNo Then Exit Sub
         With clsNum
             .SetText(Text_KeiYakuShyaNo)
             .Comma = False

@@ -479,8 +479,8 @@ Partial Public Class YK1M07F
                     WK_DateSTr = Format(CInt(WK_STr), "0000") & Format(CInt(Text_MM_f.Text), "00") & Format(CInt(Text_DD_f.Text), "00")
 
                     ' Index 10 is a position in the returned row, so it depends on the column
-                    ' order of 賃貸契約ヘッダー情報. The new start must not be later than that stored date.
-                    If WK_DateSTr > MstRet(10) Then
+                    ' order of 賃貸契約ヘッダー情報. The new start must be later than that stored date.
+                    If WK_DateSTr <= MstRet(10) Then
                         'エラー
                         Call OrgMsgBox.MsgBoxSetFunc("SYS032", "")
                         Text_DD_f.Text = ""

@@ -76,8 +76,8 @@ Partial Public Class YK1M07F
         '-------------------------------------------------------------------------------
         If Not CLng(Text_TinKeiNo.Text) = 0 And Text_KaiSu.Text > 0 Then
             ' Continuity check, only for an existing contract with a nonzero renewal count. It
-            ' reads the header row with renewal count one higher than the one shown. The start
-            ' date must not be earlier than column 9 of that row.
+            ' reads the header row with renewal count one higher than the one shown. The end
+            ' date must be earlier than column 9 of that row.
             Dim im_records2() As String
             Dim sql_wrk As String = ""
             Dim Imax As Integer
@@ -91,7 +91,7 @@ Partial Public Class YK1M07F
             ' on failure. In both cases the continuity check is skipped.
             Imax = im_records2.Length - 1
             If Not im_records2(Imax) = "EOF" And Not im_records2(Imax) = "ERR" Then
-                If F_Ymd < im_records2(9) Then
+                If T_Ymd >= im_records2(9) Then
                     '------------------------------------------------- 期間連続チェックエラー
                     ' 比較する前回期間終了期間が存在し、その連続が正しくない場合エラー
                     OrgMsgBox.MsgBoxSetFunc("SYS032", "") ' 日付エラーメッセージ出力
@@ -317,7 +317,7 @@ Partial Public Class YK1M07F
                 Text_Kin09.Text = CDbl(Text_Kin09.Text)
             End If
         End If
-        If Cont_NM = "Text_Kin10" Then
+        If Cont_NM = "Text_kin10" Then
             If Text_kin10.Text <> "" Then
                 Text_kin10.Text = CDbl(Text_kin10.Text)
             End If
@@ -357,7 +357,7 @@ Partial Public Class YK1M07F
         If Cont_NM = "Text_Kin09" Then
             If Text_Kin09.Text = "" Then Text_Kin09.Text = 0
         End If
-        If Cont_NM = "Text_Kin10" Then
+        If Cont_NM = "Text_kin10" Then
             If Text_kin10.Text = "" Then Text_kin10.Text = 0
         End If
     End Sub

@@ -167,9 +167,9 @@ Partial Public Class YK1M07F
                     Labe_SiyouKbnNm.Text = "店舗・事務所"
                 Case 4
                     Labe_SiyouKbnNm.Text = "その他"
-                Case 3
+                Case 5
                     Labe_SiyouKbnNm.Text = "店舗併用住宅"
-                Case 4
+                Case 6
                     Labe_SiyouKbnNm.Text = "住宅用以外"
             End Select
 
@@ -577,8 +577,8 @@ Partial Public Class YK1M07F
             If strread(T_cnt) <> "EOF" And strread(T_cnt) <> "ERR" Then
 
                 SEARCH_YMD = Format(CInt(ENG_YY), "0000") & Format(CInt(Text_MM_f.Text), "00") & Format(CInt(Text_DD_f.Text), "00")
-                ' A start equal to the previous 契約期間TO passes. Only a later date fails.
-                If SEARCH_YMD > strread(10) Then
+                ' The start must be later than the previous 契約期間TO.
+                If SEARCH_YMD <= strread(10) Then
                     Return False
                 End If
             End If

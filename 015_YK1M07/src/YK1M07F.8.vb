@@ -9,7 +9,7 @@ Partial Public Class YK1M07F
 #Region "入力可能チェック"
     ''' <summary>
     ''' Checks the entered period. It returns False when To is before From, or when a next renewal
-    ''' exists and From is earlier than element 9 of that renewal's row. Equal From and To dates
+    ''' exists and To is not earlier than element 9 of that renewal's row. Equal From and To dates
     ''' pass. It is declared without a return type, so callers get an Object.
     ''' </summary>
     Private Function EntChk_YMD_To()
@@ -53,7 +53,7 @@ Partial Public Class YK1M07F
             ' the check passes.
             If DB_READ(Data_Ret) <> "EOF" And DB_READ(Data_Ret) <> "ERR" Then
                 ' This is a text comparison, so element 9 must also be in yyyyMMdd form.
-                If w_Kaikei_YM_F < DB_READ(9) Then
+                If w_Kaikei_YM_T >= DB_READ(9) Then
                     Return False
                 End If
             End If

@@ -113,11 +113,11 @@ Partial Public Class YK1M07F
 
     ''' <summary>
     ''' In Visual Basic, (9) is the upper bound, so each of these arrays has ten slots, indices 0 to
-    ''' 9. That matches the ten money boxes Text_Kin01 to Text_kin10. All seven arrays share this
-    ''' size, so one index can address the same slot in each.
+    ''' 9. That matches the ten money boxes Text_Kin01 to Text_kin10. KIN_NM has one more slot,
+    ''' always empty, that ends the loops over the names when all ten are in use.
     ''' </summary>
     Private KIN_NM_CD(9) As String       ''//金銭名称マスターキーCD
-    Private KIN_NM(9) As String          ''//金銭名称
+    Private KIN_NM(10) As String         ''//金銭名称
     Private DT2_DSP_ITI(9) As String     ''//表示する位置
     Private DT2_ADD_KBN(9) As String     ''//加算区分
     Private DT2_TUJ_KBN(9) As String     ''//通常区分
