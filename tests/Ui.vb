@@ -198,7 +198,7 @@ Public Module Ui
     Public Sub Idle()
         Dim Ar = Marshal.BeginInvoke(New Action(Sub()
                                                 End Sub))
-        Ar.AsyncWaitHandle.WaitOne(10000)
+        WaitFor(Function() Ar.IsCompleted, 10)
     End Sub
 
     ''' <summary>Waits for a message box, returns its text and answers it with the given result.</summary>
