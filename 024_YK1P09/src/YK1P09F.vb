@@ -230,12 +230,15 @@ Public Class YK1P09F
 
     End Sub
     Private Sub Text_BukencD_T_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BukencD_T.Leave
-        ' When focus left by an arrow key, the range check and the search are skipped, so the user
+        ' When focus left by an arrow key or F9 (to the guide), the range check and the search are skipped, so the user
         ' can move between fields without running the query.
         If Key_Dwn_Sw = "ON" Then
             Exit Sub
         End If
         If Key_Up_Sw = "ON" Then
+            Exit Sub
+        End If
+        If Key_F9_Sw = "ON" Then
             Exit Sub
         End If
 
@@ -306,6 +309,12 @@ Public Class YK1P09F
         If Text_BukencD_F.Text > Text_BukencD_T.Text Then
             Text_BukencD_T.Text = ""
             Text_BukencD_T.Focus()
+            Exit Sub
+        End If
+
+        ' Output needs the register in the grid (99), not the guide or an empty grid.
+        If Grd_Dsp_No <> "99" Then
+            Text_kaku.Focus()
             Exit Sub
         End If
 
@@ -965,7 +974,7 @@ Public Class YK1P09F
             strSQL += "'" & wk_UP_YMD & "')"
 
 
-            If Not MltIO.DbIndxMltKouFuc(DB_KBN, strSQL) Then
+            If MltIO.DbIndxMltKouFuc(DB_KBN, strSQL) = False Then
                 OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(レポート出力)")
                 GoTo File_Rep_UP_Proc_Out
             End If

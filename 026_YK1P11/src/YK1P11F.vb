@@ -715,7 +715,7 @@ Public Class YK1P11F
             If CStr(read_YatNyu(w_BMAXCNT)) = "EOF" Or CStr(read_YatNyu(w_BMAXCNT)) = "ERR" Then
 
                 If File_Rep_sql_Proc() = False Then
-                    GoTo FIL_END_PROC
+                    Return False   ' the failed insert has already rolled back and closed MltIO
                 End If
 
                 Exit While
@@ -762,7 +762,7 @@ Public Class YK1P11F
             Or Sv_TINO <> read_YatNyu(1) Or Sv_KASU <> read_YatNyu(2) Then
 
                 If File_Rep_sql_Proc() = False Then
-                    GoTo FIL_END_PROC
+                    Return False   ' the failed insert has already rolled back and closed MltIO
                 End If
 
                 ' Gyo_Cnt is the row number within the current property for the next group. It

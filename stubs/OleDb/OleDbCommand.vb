@@ -1,5 +1,5 @@
 ' Replacement for the Access (Jet) engine: System.Data.OleDb's command, handed on to SQLite (Mono.Data.Sqlite).
-' The given Jet SQL is passed on as it is.
+' The given Jet SQL is passed on as it is, except that names starting with a digit are quoted.
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -19,8 +19,13 @@ Namespace Global.System.Data.OleDb
             Connection = conn
         End Sub
 
+        ' Jet takes a column name that starts with a digit (1個目) as it is; SQLite wants it quoted.
+        ' Such names (digits, then a non-ASCII letter) are quoted outside the string literals.
+        Private Shared ReadOnly DigitName As New Text.RegularExpressions.Regex("('(?:[^']|'')*')|(?<![\w""\[])(\d+[^\x00-\x7F]\w*)")
+
         Friend Function Build() As SqliteCommand
-            Dim Cmd As New SqliteCommand(CommandText, Connection.Inner)
+            Dim Sql As String = DigitName.Replace(CommandText, Function(m) If(m.Groups(1).Success, m.Value, """" & m.Value & """"))
+            Dim Cmd As New SqliteCommand(Sql, Connection.Inner)
             If Transaction IsNot Nothing Then Cmd.Transaction = Transaction.Inner
             Return Cmd
         End Function
