@@ -230,8 +230,8 @@ Public Class YK1P09F
 
     End Sub
     Private Sub Text_BukencD_T_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BukencD_T.Leave
-        ' When focus left by an arrow key or F9 (to the guide), the range check and the search are skipped, so the user
-        ' can move between fields without running the query.
+        ' When focus left by an arrow key or by F9 to the guide, the range check and the search are
+        ' skipped, so the user can move between fields without running the query.
         If Key_Dwn_Sw = "ON" Then
             Exit Sub
         End If
