@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 Imports System.Threading
 
 ''' <summary>
@@ -92,7 +93,13 @@ Public Module Ui
 
     ''' <summary>Types keys (SendKeys notation) into the focused control, as a user would.</summary>
     Public Sub Keys(ByVal Text As String)
-        Marshal.BeginInvoke(New Action(Sub() PostKeys(Text)))
+        ' One key at a time, each handled with the WM_CHAR the message loop makes of it before the next
+        ' (otherwise the characters arrive after a later Enter has moved the focus).
+        For Each Key As Match In Regex.Matches(Text, "[\^+]*(\{[^}]+\}|.)")
+            Marshal.BeginInvoke(New Action(Sub() PostKeys(Key.Value)))
+            Idle()
+            Idle()
+        Next
         Thread.Sleep(300)
         Idle()
     End Sub
@@ -124,21 +131,18 @@ Public Module Ui
             If C = "^"c Then Held.Add(17) : I += 1 : Continue Do
             If C = "+"c Then Held.Add(16) : I += 1 : Continue Do
             Dim Vk As Integer
-            Dim Ch As Integer = 0
             If C = "{"c Then
                 Dim E = Text.IndexOf("}"c, I)
                 Vk = Named(Text.Substring(I + 1, E - I - 1))
                 I = E + 1
             Else
                 Vk = AscW(Char.ToUpperInvariant(C))
-                Ch = AscW(C)
                 I += 1
             End If
             For Each H In Held
                 State(H, True)
             Next
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
-            If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
             If Held.Count > 0 Then
                 Dim Release = Held.ToArray()
