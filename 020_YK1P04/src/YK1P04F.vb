@@ -430,6 +430,7 @@ Public Class YK1P04F
         End If
         If Up_Md = 0 Then
             Text_BukenCd.Focus()
+            Exit Sub
         End If
         '----   ファイル更新処理   ----
         If File_Rep_UP_Proc() = False Then

@@ -805,7 +805,7 @@ Public Class YK1P05F
                         SqlQuery = SqlQuery + " 契約者№ = " + CStr(CLng(resdr2(2)))
 
                         resdr3 = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, SqlQuery, "契約者情報", "")
-                        i2 = resdr1.Length - 1
+                        i2 = resdr3.Length - 1
                         DataGridViewEX1(14, W_ROW - 1).Value = ""
                         DataGridViewEX1(15, W_ROW - 1).Value = ""
 

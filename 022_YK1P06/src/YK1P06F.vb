@@ -44,7 +44,7 @@ Public Class YK1P06F
     Dim ODBC_NM As String
     Dim INI_FILE As String = "COMMON.INI"
     Dim PG_ID As String = "YK1P06"
-    Dim PG_NAME As String = "物件情報一覧表"
+    Dim PG_NAME As String = "空室状況一覧表"
 
     Dim Up_Md As String
     Dim up_mode As String
@@ -258,6 +258,7 @@ Public Class YK1P06F
 
         If Up_Md = 0 Then
             Text_kaku.Focus()
+            Exit Sub
         End If
 
 
@@ -624,12 +625,12 @@ Public Class YK1P06F
             If arytbl1(5) = "00000000" Then
                 DataGridViewEX1.Item(5, Wk_key_Grd - 1).Value = ""
             Else
-                ' A "yyyyMMdd" vacancy date becomes era text with the fixed prefix "平成 ":
-                ' "20240315" with Wareki_Sta_yy 2000 gives "平成 24年 03月 15日".
+                ' A "yyyyMMdd" vacancy date becomes era text with the era name Wareki_NM:
+                ' "20240315" with Wareki 令和 and Wareki_Sta_yy 2018 gives "令和 06年 03月 15日".
                 Wk_Sysyy = Mid(arytbl1(5), 1, 4)
                 Wk_Sysyy = Wk_Sysyy - Wareki_Sta_yy
 
-                DataGridViewEX1.Item(5, Wk_key_Grd - 1).Value = "平成 " & Format(Wk_Sysyy, "00") & "年 " & Mid(arytbl1(5), 5, 2) & "月 " & Mid(arytbl1(5), 7, 2) & "日"
+                DataGridViewEX1.Item(5, Wk_key_Grd - 1).Value = Wareki_NM & " " & Format(Wk_Sysyy, "00") & "年 " & Mid(arytbl1(5), 5, 2) & "月 " & Mid(arytbl1(5), 7, 2) & "日"
             End If
 
             Syurui_Tbl(Wk_key_Grd - 1) = Wk_Syurui
