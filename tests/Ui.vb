@@ -71,7 +71,8 @@ Public Module Ui
 
     ''' <summary>The open form of that name (e.g. "YKMN01F"), Nothing while there is none.</summary>
     Public Function Form(ByVal Name As String) As Form
-        Return [Get](Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name = Name OrElse f.GetType().Name = Name))
+        ' A visible one first: a form closed while it loaded may stay in the list, hidden.
+        Return [Get](Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Name = Name OrElse f.GetType().Name = Name).OrderBy(Function(f) Not f.Visible).FirstOrDefault())
     End Function
 
     '''<summary>The open forms with their visibility, and the errors seen: for assertion messages.</summary>

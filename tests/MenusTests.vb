@@ -1,0 +1,48 @@
+<Collection("UI")>
+Public Class MenusTests
+
+    ' Each entry of each sub-menu starts its program through Bin_Pass: its window opens with its title while
+    ' the menu is hidden, and Esc in the program brings the menu back.
+    <Fact>
+    Public Sub EveryMenuEntryStartsItsProgramAndEscReturnsToTheMenu()
+        Env.NewDb()
+        Ui.Start("YKMN00")
+        Ui.WaitForm("YKMN00F")
+        For Each Menu In {"1:YKMN01:1 YK1M07,2 YK1M06,3 YK1M05,4 YK1M04,6 YK1M08",
+                          "2:YKMN02:1 YK1I01,2 YK1I02,3 YK1I03,4 YK1I04,5 YK1I05",
+                          "3:YKMN03:01 YK1P01,02 YK1P02,03 YK1P03,04 YK1P04,05 YK1P05,06 YK1P06,08 YK1P08,09 YK1P09,10 YK1P10",
+                          "4:YKMN04:1 YK1P11"}
+            Dim Part = Menu.Split(":"c)
+            Ui.Keys(Part(0) & "{ENTER}")
+            Ui.WaitForm(Part(1) & "F")
+            For Each Entry In Part(2).Split(","c)
+                Dim Program = Entry.Split(" "c)(1)
+                Ui.Keys(Entry.Split(" "c)(0) & "{ENTER}", False)
+                Dim Window As String = Nothing
+                Assert.True(Ui.WaitFor(Function()
+                                           Window = Ui.XWindow(Program & "[")
+                                           Return Window IsNot Nothing
+                                       End Function), Program)
+                Assert.Null(Ui.XWindow(Part(1) & "["))
+                Threading.Thread.Sleep(1000)
+                Ui.XDoTool("key --window " & Window & " Escape")
+                Assert.True(Ui.WaitFor(Function() Ui.XWindow(Part(1) & "[") IsNot Nothing), Program & " " & Ui.State())
+            Next
+            Ui.Keys("{ESC}")
+            Ui.WaitForm("YKMN00F")
+        Next
+        Ui.Keys("{ESC}")
+        Assert.True(Ui.Ended(), Ui.State())
+    End Sub
+
+    <Fact>
+    Public Sub AProgramOpensItsFormAndEndsOnEsc()
+        Env.NewDb()
+        Ui.Start("YK1M04")
+        Dim F = Ui.WaitForm("YK1M04F")
+        Assert.StartsWith("YK1M04[", Ui.Get(Function() F.Text))
+        Ui.Keys("{ESC}")
+        Assert.True(Ui.Ended(), Ui.State())
+    End Sub
+
+End Class
