@@ -80,4 +80,14 @@ Public Module Env
     Public Function Today() As String
         Return Date.Now.ToString("yyyyMMdd")
     End Function
+    ''' <summary>The rows of a query, each joined with "|" (values as CStr gives them).</summary>
+    Public Function Lines(ByVal Sql As String) As List(Of String)
+        Return Rows(Sql).Select(Function(r) String.Join("|", r.Select(Function(v) CStr(v)))).ToList()
+    End Function
+
+    ''' <summary>A report's 作成日: the year counted from 2018 (令和), then month and day.</summary>
+    Public Function Made() As String
+        Return Format(Date.Now.Year - 2018, "00") & Date.Now.ToString("/MM/dd")
+    End Function
+
 End Module

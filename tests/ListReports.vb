@@ -26,15 +26,7 @@ INSERT INTO 賃貸契約ヘッダー情報 VALUES (2,0,43,1,1,1,101,1,1,'2024040
 ")
     End Sub
 
-    ''' <summary>The rows of a query, each joined with "|" (values as CStr gives them).</summary>
-    Public Function Lines(ByVal Sql As String) As List(Of String)
-        Return Env.Rows(Sql).Select(Function(r) String.Join("|", r.Select(Function(v) CStr(v)))).ToList()
-    End Function
 
-    ''' <summary>The lists' 作成日: the year counted from 2018 (令和), then month and day.</summary>
-    Public Function Made() As String
-        Return Format(Date.Now.Year - 2018, "00") & Date.Now.ToString("/MM/dd")
-    End Function
 
     ''' <summary>What the report should be handed: CRYREP + file, RPT_DB and ODBC_NM as log-on, then name=value parameters.</summary>
     Public Function Report(ByVal Rpt As String, ParamArray Params() As String) As String

@@ -38,14 +38,6 @@ INSERT INTO 家賃収入情報 VALUES (8,2,0,202605,'20260512',11,43,2,2,0,1,'�
 ")
     End Sub
 
-    ''' <summary>The rows of a query, each joined with "|" (values as CStr gives them).</summary>
-    Public Function Lines(ByVal Sql As String) As List(Of String)
-        Return Env.Rows(Sql).Select(Function(r) String.Join("|", r.Select(Function(v) CStr(v)))).ToList()
-    End Function
 
-    ''' <summary>The reports' 作成日: the year counted from 2018 (令和), then month and day.</summary>
-    Public Function Made() As String
-        Return Format(Date.Now.Year - 2018, "00") & Date.Now.ToString("/MM/dd")
-    End Function
 
 End Module
