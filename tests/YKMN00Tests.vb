@@ -50,13 +50,18 @@ Public Class YKMN00Tests
     End Sub
 
     <Fact>
-    Public Sub HelpShowsTheVersionAndTheStatusBarTheEraYear()
+    Public Sub HelpShowsTheVersionOnEveryMenuAndTheStatusBarTheEraYear()
         Env.NewDb()
         Ui.Start("YKMN00")
         Dim Main = Ui.WaitForm("YKMN00F")
-        Dim Version = CType(Ui.Item(Main, "バージョン情報ToolStripMenuItem"), ToolStripMenuItem)
-        Ui.Post(Sub() Version.PerformClick())
-        Assert.Equal("Version 1.00", Ui.Answer())
+        For Each Menu In {"", "1", "2", "3", "4", "5"}
+            If Menu <> "" Then Ui.Keys(Menu & "{ENTER}")
+            Dim F = Ui.WaitForm("YKMN0" & If(Menu = "", "0", Menu) & "F")
+            Dim Version = CType(Ui.Item(F, "バージョン情報ToolStripMenuItem"), ToolStripMenuItem)
+            Ui.Post(Sub() Version.PerformClick())
+            Assert.True("Version 1.00" = Ui.Answer(), Menu & " " & Ui.State())
+            If Menu <> "" Then Ui.Keys("{ESC}")
+        Next
         Dim Era = "令和" & Format(Date.Now.Year - 2018, "00") & "年"
         Assert.True(Ui.WaitFor(Function() Ui.Get(Function() CType(Ui.Item(Main, "ToolStripStatusLabel1"), ToolStripItem).Text).StartsWith(Era)), Ui.State())
         Ui.Keys("{ESC}")
