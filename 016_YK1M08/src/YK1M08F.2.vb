@@ -219,6 +219,8 @@ Partial Public Class YK1M08F
     End Sub
 
     Private Sub Text_KeiYakuShyaNo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text_KeiYakuShyaNo.Enter
+        ' Mono still enters this field after the 更新回数 Leave has moved focus on (Windows does not).
+        If Me.ActiveControl IsNot Text_KeiYakuShyaNo Then Exit Sub
         With clsNum
             .SetText(Text_KeiYakuShyaNo)
             .Comma = False

@@ -397,7 +397,7 @@ Partial Public Class YK1M08F
                 Text_Kin09.Text = CDbl(Text_Kin09.Text)
             End If
         End If
-        If Cont_NM = "Text_Kin10" Then
+        If Cont_NM = "Text_kin10" Then
             If Text_kin10.Text <> "" Then
                 Text_kin10.Text = CDbl(Text_kin10.Text)
             End If
@@ -454,7 +454,7 @@ Partial Public Class YK1M08F
                 Text_Kin09.Text = 0
             End If
         End If
-        If Cont_NM = "Text_Kin10" Then
+        If Cont_NM = "Text_kin10" Then
             If Text_kin10.Text = "" Then
                 Text_kin10.Text = 0
             End If
