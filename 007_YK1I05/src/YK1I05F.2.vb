@@ -262,6 +262,8 @@ Partial Public Class YK1I05F
     End Sub
 
     Private Sub Text_BuKenCD_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BuKenCD.Enter
+        ' Mono still enters this field after a Leave above has moved focus on (Windows does not).
+        If Me.ActiveControl IsNot Text_BuKenCD Then Exit Sub
         Call Me.clsNum.SetText(Text_BuKenCD)
         clsNum.Comma = False
         clsNum.MaxLen = 6

@@ -217,6 +217,8 @@ Partial Public Class YK1I05F
     '備考       : 
     '************************************************************************************************
     Private Sub Text_KashiKbn_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_KashiKbn.Enter
+        ' Mono still enters this field after a Leave above has moved focus on (Windows does not).
+        If Me.ActiveControl IsNot Text_KashiKbn Then Exit Sub
         '数字クラス
         With clsNum
             .SetText(Text_KashiKbn)
@@ -425,6 +427,8 @@ Partial Public Class YK1I05F
     '備考       : 
     '************************************************************************************************
     Private Sub Text_KeiYakuNo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_KeiYakuNo.Enter
+        ' Mono still enters this field after a Leave above has moved focus on (Windows does not).
+        If Me.ActiveControl IsNot Text_KeiYakuNo Then Exit Sub
 
         '数字クラス
         With clsNum

@@ -182,7 +182,7 @@ Partial Public Class YK1I05F
             ' The check uses the four-digit year built with Kei_Seiyy. The "Y" flag is passed
             ' through to yymmddChkFuc unchanged.
             Chk_Buf = CInt(Text_YY_f.Text) + Kei_Seiyy
-            If Not (DspYMDHMS.yymmddChkFuc(Chk_Buf, Text_MM_f.Text, Text_DD_f.Text, "Y")) Then
+            If Not CBool(DspYMDHMS.yymmddChkFuc(Chk_Buf, Text_MM_f.Text, Text_DD_f.Text, "Y")) Then
                 Text_DD_f.Text = ""
                 Text_DD_f.Focus()
                 Exit Sub
@@ -304,7 +304,7 @@ Partial Public Class YK1I05F
 
 
             Chk_Buf = CInt(Text_YY_t.Text) + Kei_Seiyy
-            If Not (DspYMDHMS.yymmddChkFuc(Chk_Buf, Text_MM_t.Text, Text_DD_t.Text, "Y")) Then
+            If Not CBool(DspYMDHMS.yymmddChkFuc(Chk_Buf, Text_MM_t.Text, Text_DD_t.Text, "Y")) Then
                 Text_DD_t.Text = ""
                 Text_DD_t.Focus()
                 Exit Sub

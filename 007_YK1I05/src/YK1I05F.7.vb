@@ -272,6 +272,7 @@ Partial Public Class YK1I05F
         KEY_NO = CDbl(SysCon_r(20))
         Do While Nyuryouku_NissuF <= Nyuryouku_NissuT   '期間From、期間Toをループ
             i = 0
+            KouKei_kin = 0
             'ここに来た時にはもう処理月が設定されてる。要注意！！
             strSYORI_TUKI = Mid(Format(Nyuryouku_NissuF, "yyyyMMdd"), 1, 6)
             If CDbl(read_T_Hed(8)) = 1 Then
