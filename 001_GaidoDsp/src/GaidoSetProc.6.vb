@@ -181,7 +181,7 @@ Partial Public Class GaidoSetProc
 
                 strDATE = Mid(VstrGD_r(0), 1, 4)
 
-                strDATE = CStr(CInt(strDATE) - Kei_Seiyy)
+                strDATE = CStr(Val(strDATE) - Kei_Seiyy)
                 strDATE = Format(CInt(strDATE), "00")
                 Month = Mid(VstrGD_r(0), 5, 2)
                 Day = Mid(VstrGD_r(0), 7, 8)
