@@ -98,7 +98,7 @@ Public Module Ui
     End Sub
 
     ' Keys are posted to the focused control of the topmost form as the key messages a keyboard gives
-    ' (WM_KEYDOWN, WM_KEYUP; the message loop makes WM_CHAR of them). Mono's own SendKeys needs an active
+    ' (WM_KEYDOWN, WM_KEYUP; WM_CHAR for a plain character). Mono's own SendKeys needs an active
     ' window, which Xvfb without a window manager never has. Notation: plain characters, {ENTER}, {ESC},
     ' {TAB}, {UP}, {DOWN}, {LEFT}, {RIGHT}, {BS}, {DEL}, {F1}..{F12}; ^ holds Ctrl, + holds Shift for the next key.
     Private ReadOnly Named As New Dictionary(Of String, Integer) From {
@@ -137,9 +137,14 @@ Public Module Ui
             For Each H In Held
                 State(H, True)
             Next
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
-            If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
+            ' A plain character goes as WM_CHAR alone: the message loop makes a WM_CHAR of each WM_KEYDOWN of
+            ' a character key, which doubled every character typed.
+            If Ch <> 0 AndAlso Held.Count = 0 Then
+                Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
+            Else
+                Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
+                Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
+            End If
             If Held.Count > 0 Then
                 Dim Release = Held.ToArray()
                 Marshal.BeginInvoke(New Action(Sub()
