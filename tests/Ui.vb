@@ -105,7 +105,15 @@ Public Module Ui
 
     ''' <summary>Types keys (SendKeys notation) into the focused control, as a user would.</summary>
     Public Sub Keys(ByVal Text As String, Optional ByVal Wait As Boolean = True)
-        Marshal.BeginInvoke(New Action(Sub() PostKeys(Text)))
+        ' One key at a time, each handled before the next goes to the control that then has the focus.
+        Dim Typed = System.Text.RegularExpressions.Regex.Matches(Text, "[\^+]*(\{[^}]+\}|.)").Cast(Of System.Text.RegularExpressions.Match)().ToList()
+        For Each Key In Typed
+            Marshal.BeginInvoke(New Action(Sub() PostKeys(Key.Value)))
+            If Wait OrElse Key IsNot Typed.Last() Then
+                Idle()
+                Idle()
+            End If
+        Next
         Thread.Sleep(300)
         If Wait Then Idle()
     End Sub

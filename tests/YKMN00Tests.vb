@@ -57,9 +57,12 @@ Public Class YKMN00Tests
         For Each Menu In {"", "1", "2", "3", "4", "5"}
             If Menu <> "" Then Ui.Keys(Menu & "{ENTER}")
             Dim F = Ui.WaitForm("YKMN0" & If(Menu = "", "0", Menu) & "F")
+            Assert.True(F IsNot Nothing, Menu & " " & Ui.State())
             Dim Version = CType(Ui.Item(F, "バージョン情報ToolStripMenuItem"), ToolStripMenuItem)
             Ui.Post(Sub() Version.PerformClick())
             Assert.True("Version 1.00" = Ui.Answer(), Menu & " " & Ui.State())
+            ' Without a window manager the focus does not come back after a message box: the user clicks the field.
+            Ui.Do(Sub() F.Controls.Find("Text_kaku", True)(0).Focus())
             If Menu <> "" Then Ui.Keys("{ESC}")
         Next
         Dim Era = "令和" & Format(Date.Now.Year - 2018, "00") & "年"
