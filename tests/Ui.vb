@@ -137,7 +137,10 @@ Public Module Ui
             For Each H In Held
                 State(H, True)
             Next
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
+            ' A character posted as WM_CHAR below gets a WM_KEYDOWN whose lParam has bit 31 set: Mono's
+            ' TranslateMessage then makes no second WM_CHAR of it (it would come late, from the key code).
+            Dim KeyDownParam = If(Ch <> 0 AndAlso Held.Count = 0, New IntPtr(&H80000001I), New IntPtr(1))
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), KeyDownParam})
             If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
             If Held.Count > 0 Then
