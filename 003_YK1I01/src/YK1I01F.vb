@@ -1014,6 +1014,8 @@ Public Class YK1I01F
     End Sub
 
     Private Sub Text_kaku_Leave(sender As Object, e As System.EventArgs) Handles Text_kaku.Leave
+        ' Without a detail grid (何月分 never left downward) there is no cell to move to or save.
+        If DataGridViewEXA1.RowCount = 0 Then Exit Sub
         ' When the user leaves upward, equal totals mean the grid was skipped on the way down, so
         ' focus goes back to the fee field instead.
         If Key_Up_Sw = "ON" Then
@@ -2185,7 +2187,9 @@ Public Class YK1I01F
 
         End If
 
-        ' Reached only when the schedule query returned no rows or an error.
+        ' Reached only when the schedule query returned no rows or an error; the transaction
+        ' opened above is closed so that it does not keep the database locked.
+        Call MltIO.DbIndxMltKouCloseFuc(DB_KBN)
         Return False
 
     End Function
