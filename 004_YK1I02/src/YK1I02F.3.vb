@@ -206,7 +206,9 @@ Partial Public Class YK1I02F
         W_YY = CStr(CInt(Labe_YY_N.Text) + Kei_Seiyy)
         ' The rent month is built the same way, as yyyyMM from the year and month labels.
         TinRyo_YYYYMM = Format(CInt(W_YY), "0000") & Format(CInt(Labe_MM_N.Text), "00")
-        ' Mode "1" registers the payment. Every other mode deletes it.
+        ' Mode "1" registers the payment. Every other mode deletes it. Nyj_No starts empty so the
+        ' first 入金予定№ of this save always opens a new group.
+        Nyj_No = ""
         If Text_Mod.Text = "1" Then
             If File_INS_UP_Proc() = False Then
                 Text_KeiYakuShyaNo.Focus()
@@ -217,7 +219,9 @@ Partial Public Class YK1I02F
             Exit Sub
         End If
         ' Passing 1 keeps mode, date, contract and property. It clears only the amounts and the
-        ' grid, so the next payment can be entered without retyping them.
+        ' grid, so the next payment can be entered without retyping them. SysCon_r is read again
+        ' so that the next change numbers its 家賃収入 rows from the 家賃収入№ just stored.
+        SysCon_tbl_read()
         dsp_init(1)
         Text_KeiYakuShyaNo.Focus()
     End Sub
@@ -270,7 +274,10 @@ Partial Public Class YK1I02F
             dsp_Gaido_yatin()
             NyuKouza_tbl_read()
             ' The month grid is built only when it is empty, so a grid already on screen is kept.
+            ' Its headings are redrawn first, as F9 does, since the last grid removed its unused
+            ' columns.
             If DataGridViewEXA1.RowCount = 0 Then
+                dsp_Grid_medasi()
                 If dsp_Grid() = True Then
                     ' In mode 1 entry goes on to the amount. In other modes there is nothing to
                     ' type, so focus goes straight to confirmation.

@@ -192,12 +192,16 @@ Partial Public Class YK1I02F
 
             DataGridViewEXA1(tmp_Dtl_Cnt, Dsp_Gyou - 1).Value = Format(SugouKin, "#,##0")
 
+            ' One entry per cell: a second 家賃収入 row on the same cell (two payments of the month on
+            ' one day) is already in the cell's sum.
+            If Sv_Ix = 0 OrElse Tmp_Dsp_Ix(Sv_Ix - 1) <> tmp_Dtl_Cnt OrElse Tmp_Grid_Ix(Sv_Ix - 1) <> Dsp_Gyou - 1 Then
             Tmp_Dsp_Ix(Sv_Ix) = tmp_Dtl_Cnt
             Tmp_Grid_Ix(Sv_Ix) = Dsp_Gyou - 1
             Tmp_NyuYo_No(Sv_Ix) = Bruiarry(26)
             Tmp_SyuNyu_No(Sv_Ix) = Bruiarry(0)
             Tmp_SV_Ix = Sv_Ix
             Sv_Ix = Sv_Ix + 1
+            End If
             '
             If GoukeiArry(Kei_Koumk) = "" Then
                 GoukeiArry(Kei_Koumk) = 0
@@ -267,13 +271,14 @@ Partial Public Class YK1I02F
         Next i
 
         '
-        For Sv_Ix = 1 To Tmp_SV_Ix
-            If Tmp_Dsp_Ix(Sv_Ix) > Tmp_Dsp_Ix(Sv_Ix - 1) And _
-               Tmp_Grid_Ix(Sv_Ix) = Tmp_Grid_Ix(Sv_Ix - 1) Then
-                If Tmp_Dsp_Ix(Sv_Ix) <> Tmp_Dsp_Ix(Sv_Ix - 1) + 1 Then
-                    Tmp_Dsp_Ix(Sv_Ix) = Tmp_Dsp_Ix(Sv_Ix - 1) + 1
-                End If
-            End If
+        ' Each entry's column once the empty columns are removed: 3 plus the display orders before
+        ' its own that kept a column.
+        For Sv_Ix = 0 To Tmp_SV_Ix
+            Y = 3
+            For i = 1 To Tmp_Dsp_Ix(Sv_Ix) - 3
+                If GoukeiArry(i) <> "" Then Y = Y + 1
+            Next i
+            Tmp_Dsp_Ix(Sv_Ix) = Y
         Next Sv_Ix
 
         Grid_Goukei = Format(CDbl(GoukeiArry(11)), "##0")
