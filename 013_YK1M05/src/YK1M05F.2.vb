@@ -274,7 +274,7 @@ Partial Public Class YK1M05F
                 Grid_Dtl_Set()
             End If
         Else
-            Text_Kasituke_Kbn.Focus()
+            Leave_Focus(Text_Kasituke_Kbn)
             Exit Sub
         End If
     End Sub

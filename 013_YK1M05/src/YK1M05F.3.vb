@@ -217,12 +217,12 @@ Partial Public Class YK1M05F
             Text_DelDD.Text = "00"
             Text_DelMM.Enabled = False                        'Textboxを使用不能にする
             Text_DelDD.Enabled = False                        'Textboxを使用不能にする
-            Text_KeiyakuNo.Focus()                 '契約Ｎｏにフォーカスを移動
+            Leave_Focus(Text_KeiyakuNo)           '契約Ｎｏにフォーカスを移動
             Exit Sub                               'ここで強制的にsubルーチン終了
         Else
             Text_DelMM.Enabled = True                        'Textboxを使用可能にする
             Text_DelDD.Enabled = True                        'Textboxを使用可能にする
-            Text_DelMM.Focus()                     '月取消に強制フォーカス移動
+            Leave_Focus(Text_DelMM)               '月取消に強制フォーカス移動
         End If
 
     End Sub
@@ -268,7 +268,7 @@ Partial Public Class YK1M05F
             ' This compares strings, so the bounds hold for two-digit values "01" to "12".
             If Text_DelMM.Text < "01" Or Text_DelMM.Text > "12" Then
                 Text_DelMM.Text = ""
-                Text_DelMM.Focus()
+                Leave_Focus(Text_DelMM)
                 Exit Sub
             End If
         End If
@@ -330,13 +330,13 @@ Partial Public Class YK1M05F
             ' reaches Text_kaku with a rejected date.
             If CBool(DspYMDHMS.yymmddChkFuc(parabrk, Text_DelMM.Text, Text_DelDD.Text, "Y")) = False Then
                 Text_DelDD.Text = ""
-                Text_DelDD.Focus()
+                Leave_Focus(Text_DelDD)
                 Exit Sub
             End If
         End If
 
         '項目に移動
-        Text_kaku.Focus()
+        Leave_Focus(Text_kaku)
 
     End Sub
 
@@ -429,7 +429,7 @@ Partial Public Class YK1M05F
         ' An empty contract No., or KeyLOW_SW ON, keeps focus here, so the search never runs on an
         ' empty key.
         If Text_KeiyakuNo.Text = "" Or KeyLOW_SW = "ON" Then
-            Text_KeiyakuNo.Focus()
+            Leave_Focus(Text_KeiyakuNo)
             Exit Sub
         End If
 
@@ -612,7 +612,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(1).Value = Format(CDbl(Text_Kasituke.Text), "#,##0.00")
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(2).Value = Format(CInt(Text_kingaku01.Text), "###,##0") '科目：1-1
                 End If
-                Text_KeiyakuNo.Focus()      '契約Ｎｏにフォーカスを移動
+                Leave_Focus(Text_KeiyakuNo)      '契約Ｎｏにフォーカスを移動
             End If
             Exit Sub
         End If

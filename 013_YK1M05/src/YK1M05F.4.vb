@@ -63,7 +63,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(3).Value = Format(CInt(Text_kingaku02.Text), "###,##0")
                 End If
                 ' Sends the cursor back to the contract number to start the next row.
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub
@@ -125,7 +125,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(3).Value = Format(CInt(Text_kingaku02.Text), "###,##0")
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(4).Value = Format(CInt(Text_kingaku03.Text), "###,##0")
                 End If
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub
@@ -185,7 +185,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(4).Value = Format(CInt(Text_kingaku03.Text), "###,##0")
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(5).Value = Format(CInt(Text_kingaku04.Text), "###,##0")
                 End If
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub
@@ -247,7 +247,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(5).Value = Format(CInt(Text_kingaku04.Text), "###,##0")
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(6).Value = Format(CInt(Text_kingaku05.Text), "###,##0")
                 End If
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub
@@ -311,7 +311,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(6).Value = Format(CInt(Text_kingaku05.Text), "###,##0")
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(7).Value = Format(CInt(Text_kingaku06.Text), "###,##0")
                 End If
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub

@@ -71,7 +71,7 @@ Partial Public Class YK1M05F
                 End If
 
                 ' Returns to the contract number box so the next row can start.
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub
@@ -142,7 +142,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(9).Value = Format(CInt(Text_kingaku08.Text), "###,##0")
                 End If
 
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
 
@@ -216,7 +216,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(10).Value = Format(CInt(Text_kingaku09.Text), "###,##0")
                 End If
 
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub

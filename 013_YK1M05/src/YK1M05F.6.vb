@@ -67,7 +67,7 @@ Partial Public Class YK1M05F
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(10).Value = Format(CInt(Text_kingaku09.Text), "###,##0")
                     DataGridViewEX2.Rows(Sv_Idx - 1).Cells(11).Value = Format(CInt(Text_kingaku10.Text), "###,##0")
                 End If
-                Text_KeiyakuNo.Focus()
+                Leave_Focus(Text_KeiyakuNo)
             End If
         End If
     End Sub

@@ -159,4 +159,20 @@ Partial Public Class YK1M05F
 
 #End Region
 
+    ''' <summary>
+    ''' A focus that a Leave handler asks for. Windows moves focus there at once, and the control the
+    ''' key was moving to is never entered; Mono enters that control after the Leave handlers have
+    ''' run. So the focus is set once that move is over, and what the Leave handlers run by this
+    ''' second move ask for is dropped (on Windows they would not have run).
+    ''' </summary>
+    Private Leave_Focus_Ctl As Control
+    Private Sub Leave_Focus(ByVal Ctl As Control)
+        If Leave_Focus_Ctl Is Nothing Then BeginInvoke(New MethodInvoker(AddressOf Leave_Focus_Set))
+        Leave_Focus_Ctl = Ctl
+    End Sub
+    Private Sub Leave_Focus_Set()
+        Leave_Focus_Ctl.Focus()
+        Leave_Focus_Ctl = Nothing
+    End Sub
+
 End Class
