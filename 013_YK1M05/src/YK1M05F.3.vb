@@ -180,7 +180,7 @@ Partial Public Class YK1M05F
         If KeyUP_SW = "ON" Then Exit Sub
 
         If Text_KeiyakuNensu.Text = "" Then
-            Text_DelYY.Text = "01"
+            Text_KeiyakuNensu.Text = "01"
         End If
 
     End Sub

@@ -349,7 +349,7 @@ Partial Public Class YK1M05F
     Private Sub dsp_init(Optional ByVal ini_Md As Integer = 0)
         ' These are zero-filled defaults; Text_kaku's up-arrow check compares against the "00"
         ' deletion year set here.
-        Text_Buken_Cd.Text = "00000"
+        Text_Buken_Cd.Text = "000000"
         Text_Buken_Kbn.Text = "0"
         Label_Buken.Text = ""
         Text_Kasituke_Kbn.Text = "0"
