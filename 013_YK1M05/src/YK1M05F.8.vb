@@ -130,6 +130,12 @@ Partial Public Class YK1M05F
             Text_Syurui.Focus()
             Exit Function
         End If
+        ' No unit line is refused as F12 refuses it; the averages would divide by 0.
+        If DataGridViewEX2.RowCount = 0 Then
+            Call OrgMsgBox.MsgBoxSetFunc("SYS999", "明細行が存在しません。")
+            Leave_Focus(Text_KeiyakuNo)
+            Exit Function
+        End If
         Entry_Chk_Proc = True
     End Function
     '削除対象チェック処理
