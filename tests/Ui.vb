@@ -98,7 +98,7 @@ Public Module Ui
     End Sub
 
     ' Keys are posted to the focused control of the topmost form as the key messages a keyboard gives
-    ' (WM_KEYDOWN, WM_KEYUP; the message loop makes WM_CHAR of them). Mono's own SendKeys needs an active
+    ' (WM_KEYDOWN, WM_CHAR for a character, WM_KEYUP). Mono's own SendKeys needs an active
     ' window, which Xvfb without a window manager never has. Notation: plain characters, {ENTER}, {ESC},
     ' {TAB}, {UP}, {DOWN}, {LEFT}, {RIGHT}, {BS}, {DEL}, {F1}..{F12}; ^ holds Ctrl, + holds Shift for the next key.
     Private ReadOnly Named As New Dictionary(Of String, Integer) From {
@@ -137,7 +137,9 @@ Public Module Ui
             For Each H In Held
                 State(H, True)
             Next
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
+            ' A character's key down carries the key-up bit, for which the message loop makes no second
+            ' WM_CHAR of it (Mono's X11Keyboard.ToUnicode): the WM_CHAR below types it once.
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(If(Ch <> 0 AndAlso Held.Count = 0, &H80000001, 1))})
             If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
             If Held.Count > 0 Then
