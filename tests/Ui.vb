@@ -98,8 +98,9 @@ Public Module Ui
     End Sub
 
     ' Keys are posted to the focused control of the topmost form as the key messages a keyboard gives
-    ' (WM_KEYDOWN, WM_KEYUP; the message loop makes WM_CHAR of them). Mono's own SendKeys needs an active
-    ' window, which Xvfb without a window manager never has. Notation: plain characters, {ENTER}, {ESC},
+    ' (WM_KEYDOWN, WM_CHAR of a character, WM_KEYUP; the message loop makes WM_CHAR of the other keys).
+    ' Mono's own SendKeys needs an active window, which Xvfb without a window manager never has.
+    ' Notation: plain characters, {ENTER}, {ESC},
     ' {TAB}, {UP}, {DOWN}, {LEFT}, {RIGHT}, {BS}, {DEL}, {F1}..{F12}; ^ holds Ctrl, + holds Shift for the next key.
     Private ReadOnly Named As New Dictionary(Of String, Integer) From {
         {"ENTER", 13}, {"ESC", 27}, {"TAB", 9}, {"UP", 38}, {"DOWN", 40}, {"LEFT", 37}, {"RIGHT", 39},
@@ -137,8 +138,11 @@ Public Module Ui
             For Each H In Held
                 State(H, True)
             Next
-            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(1)})
-            If Ch <> 0 AndAlso Held.Count = 0 Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
+            ' A character gets its own WM_CHAR right after its WM_KEYDOWN; bit 31 of that WM_KEYDOWN keeps the
+            ' message loop from making a second WM_CHAR of it, which it would queue behind the keys that follow.
+            Dim Own = Ch <> 0 AndAlso Held.Count = 0
+            Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H100), New IntPtr(Vk), New IntPtr(If(Own, &H80000001, 1))})
+            If Own Then Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H102), New IntPtr(Ch), New IntPtr(1)})
             Post.Invoke(Nothing, {Hwnd, [Enum].ToObject(MsgType, &H101), New IntPtr(Vk), New IntPtr(1)})
             If Held.Count > 0 Then
                 Dim Release = Held.ToArray()
