@@ -134,6 +134,8 @@ Partial Public Class YK1I03F
     End Sub
 
     Private Sub Text_BukenCD_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BukenCD.Enter
+        ' Mono still raises this Enter after a Leave has moved the focus elsewhere (Windows does not).
+        If Me.ActiveControl IsNot Text_BukenCD Then Exit Sub
         ' clsNum is one shared object, so each box reconfigures it on Enter through SetText; these
         ' settings allow six digits with no comma, decimals or minus sign.
         With clsNum
@@ -219,6 +221,9 @@ Partial Public Class YK1I03F
             Text_KashiKbn.Text = ""
             Labe_KasiKbnNm.Text = ""
             Labe_BukenNM.Text = ""
+            ' Mono still raises the Leave of 貸付区分, where the focus was headed (Windows does not): as after ↓,
+            ' it skips its look-up.
+            Key_Dwn_Sw = "ON"
             Text_KeiYakuNo.Focus()
             Exit Sub
         End If
@@ -268,6 +273,8 @@ Partial Public Class YK1I03F
     '-----------------------------------------
     ' GridViewマスタ用に変更 2020/08/21
     Private Sub Text_KashiKbn_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_KashiKbn.Enter
+        ' Mono still raises this Enter after a Leave has moved the focus elsewhere (Windows does not).
+        If Me.ActiveControl IsNot Text_KashiKbn Then Exit Sub
         With clsNum
             .SetText(Text_KashiKbn)
             .Comma = False
@@ -416,6 +423,8 @@ Partial Public Class YK1I03F
 
     ' GridViewマスタ用に変更 2020/08/21
     Private Sub Text_KeiYakuNo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_KeiYakuNo.Enter
+        ' Mono still raises this Enter after a Leave has moved the focus elsewhere (Windows does not).
+        If Me.ActiveControl IsNot Text_KeiYakuNo Then Exit Sub
         With clsNum
             .SetText(Text_KeiYakuNo)
             .Comma = False

@@ -394,6 +394,9 @@ Partial Public Class YK1I03F
         If Key_Dwn_Sw = "ON" Then
             Exit Sub
         End If
+        ' Mono still raises the Leave of 物件コード, where the focus was headed, when the lines below move it
+        ' elsewhere (Windows does not): as after ↓, it skips its look-up.
+        Key_Dwn_Sw = "ON"
 
         '処理更新日付
         UP_YMD = Format(UP_YMD_TIME.Year, "0000") & Format(UP_YMD_TIME.Month, "00") & Format(UP_YMD_TIME.Day, "00")
