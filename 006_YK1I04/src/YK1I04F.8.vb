@@ -254,7 +254,7 @@ Label00:
             sSQLc &= Nyu_Keikaku_read(3) & ","
 
             sSQLc &= "'" & Sei_YMD & "',"
-            sSQLc &= "11,"
+            sSQLc &= "17,"
             sSQLc &= Nyu_Keikaku_read(5) & ","
             sSQLc &= Nyu_Keikaku_read(6) & ","
             sSQLc &= Nyu_Keikaku_read(7) & ","
@@ -416,7 +416,7 @@ Label00:
         sSQLc &= " ＵＰＤ日付 = '" & UP_YMD & "',"
         sSQLc &= " ＵＰＤ時間 = '" & UP_TIME & "'"
         sSQLc &= " WHERE "
-        sSQLc &= " 賃貸契約№ = " & Nyu_Keikaku_read(1) & "AND "
+        sSQLc &= " 賃貸契約№ = " & Nyu_Keikaku_read(1) & " AND "
         sSQLc &= " 更新回数 = " & Nyu_Keikaku_read(2) & ""
         If MltIO.DbIndxMltKouFuc(DB_KBN, sSQLc) = False Then
             OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(賃貸契約ヘッダー情報)")

@@ -233,7 +233,7 @@ Partial Public Class YK1I04F
                 File_Read = File_Read & READ_NYK(2) & ","								'更新回数
                 File_Read = File_Read & READ_NYK(3) & ","								'処理月
                 File_Read = File_Read & "'" & Sei_YMD & "',"							'入金日
-                File_Read = File_Read & "11" & ","										'管理項目コード
+                File_Read = File_Read & "17" & ","										'管理項目コード
                 File_Read = File_Read & READ_NYK(5) & ","								'入金予定情報 契約者№
                 File_Read = File_Read & READ_NYK(6) & ","								'入金予定情報 物件コード
                 File_Read = File_Read & READ_NYK(7) & ","								'入金予定情報 物件区分
@@ -378,7 +378,7 @@ Partial Public Class YK1I04F
             File_Read = File_Read & " ＵＰＤ時間 = " & "'" & UP_TIME & "'"
 
             File_Read = File_Read & " WHERE "
-            File_Read = File_Read & " 賃貸契約№ = " & READ_NYK(1) & "AND "
+            File_Read = File_Read & " 賃貸契約№ = " & READ_NYK(1) & " AND "
             File_Read = File_Read & " 更新回数 = " & READ_NYK(2)
 
             If MltIO.DbIndxMltKouFuc(DB_KBN, File_Read) = False Then
@@ -536,7 +536,7 @@ Partial Public Class YK1I04F
             File_Read = File_Read & " ＵＰＤ時間 = " & "'" & UP_TIME & "'"
 
             File_Read = File_Read & " WHERE "
-            File_Read = File_Read & " 賃貸契約№ = " & READ_NYK(1) & "AND "
+            File_Read = File_Read & " 賃貸契約№ = " & READ_NYK(1) & " AND "
             File_Read = File_Read & " 更新回数 = " & READ_NYK(2)
 
             If MltIO.DbIndxMltKouFuc(DB_KBN, File_Read) = False Then
@@ -689,7 +689,7 @@ Partial Public Class YK1I04F
             File_Read = File_Read & " ＵＰＤ時間 = " & "'" & UP_TIME & "'"
 
             File_Read = File_Read & " WHERE "
-            File_Read = File_Read & " 賃貸契約№ = " & READ_NYK(1) & "AND "
+            File_Read = File_Read & " 賃貸契約№ = " & READ_NYK(1) & " AND "
             File_Read = File_Read & " 更新回数 = " & READ_NYK(2)
 
             If MltIO.DbIndxMltKouFuc(DB_KBN, File_Read) = False Then
