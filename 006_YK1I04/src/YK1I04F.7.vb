@@ -65,12 +65,12 @@ Partial Public Class YK1I04F
 
         'SELECT 文の編集()
         selSQLcom = "SELECT 管理項目コード , SUM(入金金額) FROM 家賃収入情報 "
-        selSQLcom = selSQLcom & " GROUP(BY) 管理項目コード "
         selSQLcom = selSQLcom & "  WHERE "
         selSQLcom = selSQLcom & " 入金日 >= '" & st_strget_nyu & "' AND "
         selSQLcom = selSQLcom & " 賃貸契約№ = " & read_T_Hed(0) & " AND "
         selSQLcom = selSQLcom & " 更新回数 = " & read_T_Hed(1) & " AND "
         selSQLcom = selSQLcom & " データ区分 = 9"
+        selSQLcom = selSQLcom & " GROUP BY 管理項目コード "
         strget_Max = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, selSQLcom, "家賃収入情報")
         k = strget_Max.Length - 1
 
