@@ -197,6 +197,9 @@ Partial Public Class YK1I04F
     End Sub
 
     Private Sub Text_BukenCD_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BukenCD.Enter
+        ' Mono still raises this Enter after 行№'s Leave has loaded a contract and moved the focus on
+        ' (Windows does not).
+        If Me.ActiveControl IsNot Text_BukenCD Then Exit Sub
         '半角数値のみ、３位数区切りなし、符号なし
 
         'clsNum変数に対応する

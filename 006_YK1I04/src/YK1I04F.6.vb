@@ -417,7 +417,9 @@ Partial Public Class YK1I04F
 
 
             Call DspGridSet.Org_Grd_Mei(DataGridViewEXA1, 0, 0, 1, 25)   ' 変動欄：精算内容
-            Call DspGridSet.Org_Grd_Mei(DataGridViewEXA1, 1, 0, 0, 25)   ' 変動欄：精算金額
+            ' Mono keeps every cell of a read-only column read-only, even the ones set writable when the grid is
+            ' filled (Windows does not): the column stays writable, CellBeginEdit refuses the totals row.
+            Call DspGridSet.Org_Grd_Mei(DataGridViewEXA1, 1, 1, 0, 25)   ' 変動欄：精算金額
 
             '行色
             Me.DataGridViewEXA1.RowsDefaultCellStyle.BackColor = Color.WhiteSmoke
