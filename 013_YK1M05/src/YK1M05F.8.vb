@@ -290,8 +290,8 @@ Partial Public Class YK1M05F
         Sel_Where = Sel_Where & Sql_Num(Text_Buken_Kbn.Text) & ","
         Sel_Where = Sel_Where & Sql_Num(Text_Kasituke_Kbn.Text) & ","
         Sel_Where = Sel_Where & "'" & Sql_Str(Text_Buken_Nm.Text) & "',"
-        ' 物件名ふりなが has no field on the screen, so it is stored empty.
-        Sel_Where = Sel_Where & "'" & "" & "',"
+        ' 物件名ふりなが is filled with a single double-quote character, not taken from any field.
+        Sel_Where = Sel_Where & "'" & """" & "',"
         Sel_Where = Sel_Where & "'" & Sql_Str(Text_Ryakusyou.Text) & "',"
         Sel_Where = Sel_Where & "'" & Sql_Str(Yubin_No) & "',"
         Sel_Where = Sel_Where & "'" & Sql_Str(Text_Jyusyo1.Text) & "',"
