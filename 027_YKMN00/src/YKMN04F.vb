@@ -25,7 +25,7 @@ Public Class YKMN04F
     Dim Version As String                          'Version格納
     '---> 20061023 追加
     Dim INI_FILE As String = "COMMON.INI"          'INI_FILE設定
-    Dim PG_ID As String = "YKMN01"                 'Pgid設定
+    Dim PG_ID As String = "YKMN04"                 'Pgid設定
     Dim PG_NAME As String = "管理情報設定メニュー" 'Pg_name設定
     Dim Up_Md As String                            '更新処理モード(I:新規,U:更新)
     Dim up_mode As String                          'DB更新より戻り値
