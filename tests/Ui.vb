@@ -118,6 +118,28 @@ Public Module Ui
         If Wait Then Idle()
     End Sub
 
+    ' Each value is typed into the focused field and left with Enter, field by field as a user types.
+    Public Sub Type(ParamArray Values() As String)
+        For Each V In Values
+            Keys(V & "{ENTER}")
+        Next
+    End Sub
+
+    ' Esc ends the program, which ends without an error.
+    Public Sub Quit()
+        Keys("{ESC}")
+        Assert.True(Ended(), State())
+        Assert.Empty(Env.Errors)
+    End Sub
+
+    ' A message raised in a Leave handler: answered, and the handler, which goes on then, has finished.
+    Public Function Answered() As String
+        Dim Said = Answer()
+        WaitFor(Function() Form("MessageBoxForm") Is Nothing)
+        Idle()
+        Return Said
+    End Function
+
     ' Runs a on the UI thread without waiting for it (for what opens a modal window).
     Public Sub Post(ByVal a As Action)
         Marshal.BeginInvoke(a)

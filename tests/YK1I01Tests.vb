@@ -61,11 +61,6 @@ Public Class YK1I01Tests
         Ui.Idle()
     End Sub
 
-    Friend Shared Sub Close()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
     Private Shared Function Open() As Form
         Ui.Start("YK1I01")
@@ -90,7 +85,7 @@ Public Class YK1I01Tests
                      Texts("SELECT 家賃収入№, 処理月, 入金日, 管理項目コード, 入金金額, 振込手数料, 入金予定№, 入金口座, データ区分, 勘定科目ｺｰﾄﾞ, 集計区分 FROM 家賃収入情報 ORDER BY 1"))
         Assert.Equal({"104|20261210|90000|9", "105|20261210|5000|9"}, Texts("SELECT 入金予定№, 入金日, 入金金額, 入金完了区分 FROM 入金予定情報 WHERE 入金金額 <> 0 ORDER BY 1"))
         Assert.Equal(502, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -105,7 +100,7 @@ Public Class YK1I01Tests
         Assert.Equal({"500|202701|50000|0|106", "501|202701|0|0|107"}, Texts("SELECT 家賃収入№, 処理月, 入金金額, 振込手数料, 入金予定№ FROM 家賃収入情報 ORDER BY 1"))
         Assert.Equal({"106|20261210|50000|0", "107|20261210|0|0"}, Texts("SELECT 入金予定№, 入金日, 入金金額, 入金完了区分 FROM 入金予定情報 WHERE 入金予定№ IN (106, 107) ORDER BY 1"))
         Assert.Equal(502, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -120,7 +115,7 @@ Public Class YK1I01Tests
         Dim Heads = Ui.Get(Function() String.Join(" ", Guide.Columns.Cast(Of DataGridViewColumn).Skip(2).Select(Function(c) c.HeaderText)))
         Assert.Equal("08/06 08/07 08/08 08/09 08/10 08/11 08/12 09/01 09/02 09/03 09/04 09/05", Heads)
         Assert.Equal({"000001|山田太郎|0|0|0|0|0|0|95,000|50,000|0|0|0|0"}, Shown)
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -133,7 +128,7 @@ Public Class YK1I01Tests
         Said("入金合計と明細合計が違います。")
         Assert.Equal(0L, Value("SELECT COUNT(*) FROM 家賃収入情報"))
         Assert.Equal(0L, Value("SELECT COUNT(*) FROM 入金予定情報 WHERE 入金金額 <> 0"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -154,7 +149,7 @@ Public Class YK1I01Tests
         K("1{ENTER}", "1000{ENTER}", "0{ENTER}", "09{ENTER}", "05{ENTER}")
         Said("該当入金予定データはありません。")
         Assert.True(Ui.WaitFor(Function() Ui.Get(Function() F.Controls.Find("Text_MM_N", True)(0).Text) = ""), Ui.State())
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -175,7 +170,7 @@ Public Class YK1I01Tests
         Ui.Keys("1{ENTER}")
         Assert.Equal(0L, Value("SELECT COUNT(*) FROM 家賃収入情報"))
         Exec("BEGIN IMMEDIATE; UPDATE システムコントロール情報 SET 家賃収入№ = 500; COMMIT;")
-        Close()
+        Ui.Quit()
     End Sub
 
 End Class

@@ -51,7 +51,7 @@ Public Class YK1I02Tests
         Assert.Equal({"104|90000|9", "105|4000|0"}, Plan("104, 105"))
         Assert.Equal(507, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
         Assert.Equal(3L, Value("SELECT COUNT(*) FROM 家賃収入情報 WHERE 家賃収入№ IN (502, 503, 504)"))
-        YK1I01Tests.Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -67,7 +67,7 @@ Public Class YK1I02Tests
         Assert.Equal({"104|0|0", "105|0|0"}, Plan("104, 105"))
         Assert.Equal("00000000", Value("SELECT 入金日 FROM 入金予定情報 WHERE 入金予定№ = 104"))
         Assert.Equal(505, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
-        YK1I01Tests.Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -83,7 +83,7 @@ Public Class YK1I02Tests
         Assert.Equal({"506|202612|20261210|1|8000|0|200"}, Income("契約者№ = 2"))
         Assert.Equal({"200|8000|0"}, Plan("200"))
         Assert.Equal(507, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
-        YK1I01Tests.Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -117,7 +117,7 @@ Public Class YK1I02Tests
                       "512|202703|20261210|1|8000|0|300", "513|202703|20261210|7|20000|0|301"}, Income("1 = 1"))
         Assert.Equal({"108|90000|9", "109|5000|9", "110|90000|9", "111|5000|9", "300|8000|9", "301|20000|9"}, Plan("108, 109, 110, 111, 300, 301"))
         Assert.Equal(514, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
-        YK1I01Tests.Close()
+        Ui.Quit()
     End Sub
 
     ''' <summary>Waits for rows written by a save without asking the UI thread, which a save that never ends would block.</summary>

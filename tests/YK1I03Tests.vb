@@ -47,24 +47,12 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
         Type(Bukken)
     End Sub
 
-    ''' <summary>Types each entry followed by Enter.</summary>
-    Friend Shared Sub Type(ParamArray Entries() As String)
-        For Each Entry In Entries
-            Ui.Keys(Entry & "{ENTER}")
-        Next
-    End Sub
-
     ''' <summary>A contract's schedule from a month on: 処理月 管理項目 入金予定金額 税抜き金額 消費税金額 データ区分, a row a line.</summary>
     Friend Shared Function Schedule(ByVal Contract As Integer, ByVal FromMonth As Integer) As String
         Return String.Join(vbLf, Rows("SELECT 処理月, 管理項目コード, 入金予定金額, 税抜き金額, 消費税金額, データ区分 FROM 入金予定情報 WHERE 賃貸契約№ = " &
             Contract & " AND 処理月 >= " & FromMonth & " ORDER BY 処理月, 入金処理表示順番").Select(Function(r) String.Join(" ", r)))
     End Function
 
-    Private Sub Quit()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
     <Fact>
     Public Sub CancelProratesTheMonthAndDropsTheMonthsAfter()
@@ -72,7 +60,7 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
         Pick("2")
         Type("08", "12", "15", "1")
         Assert.Equal("解約します。" & vbCrLf & "よろしいですか？", Ui.Answer(DialogResult.Yes))
-        Quit()
+        Ui.Quit()
         Assert.Equal("20261215", Value("SELECT 解約日 FROM 賃貸契約ヘッダー情報 WHERE 賃貸契約№ = 2"))
         Assert.Equal("20261215", Value("SELECT 空室年月日 FROM 物件デｨテール１情報 WHERE 契約№ = 102"))
         ' 50,000 / 30 × 15 = 25,000 plus 10 % tax; the 消費税 line takes the month's tax.
@@ -86,7 +74,7 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
         Pick("1")
         Type("08", "12", "20", "1")
         Assert.Equal("解約日を変更します。" & vbCrLf & "よろしいですか？", Ui.Answer(DialogResult.Yes))
-        Quit()
+        Ui.Quit()
         Assert.Equal("20261220", Value("SELECT 解約日 FROM 賃貸契約ヘッダー情報 WHERE 賃貸契約№ = 1"))
         Assert.Equal("20261220", Value("SELECT 空室年月日 FROM 物件デｨテール１情報 WHERE 契約№ = 101"))
         Assert.Equal("202610 1 90000 90000 0 2" & vbLf & "202611 1 90000 90000 0 2" & vbLf & "202612 1 60000 60000 0 9", Schedule(1, 202610))
@@ -100,7 +88,7 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
         Pick("1")
         Type("00", "1")
         Assert.Equal("解約データをキャンセルします。" & vbCrLf & "よろしいですか？", Ui.Answer(DialogResult.Yes))
-        Quit()
+        Ui.Quit()
         Assert.Equal("00000000", Value("SELECT 解約日 FROM 賃貸契約ヘッダー情報 WHERE 賃貸契約№ = 1"))
         Assert.Equal("20270331", Value("SELECT 空室年月日 FROM 物件デｨテール１情報 WHERE 契約№ = 101"))
         Assert.Equal(String.Join(vbLf, {202611, 202612, 202701, 202702, 202703}.Select(Function(m) m & " 1 90000 90000 0 2")), Schedule(1, 202611))
@@ -118,7 +106,7 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
         ' Back on the day with the contract and the date still on screen.
         Assert.Equal("Text_DD 000101 000001 00 00 00", Ui.Get(Function() F.ActiveControl.Name & " " & String.Join(" ",
             {"Text_KeiYakuNo", "Text_KeiYakuShyaNo", "Text_YY", "Text_MM", "Text_DD"}.Select(Function(n) F.Controls.Find(n, True)(0).Text))))
-        Quit()
+        Ui.Quit()
         Assert.Equal("20261110", Value("SELECT 解約日 FROM 賃貸契約ヘッダー情報 WHERE 賃貸契約№ = 1"))
         Assert.Equal("202610 1 90000 90000 0 2" & vbLf & "202611 1 30000 30000 0 9", Schedule(1, 202610))
     End Sub
@@ -134,7 +122,7 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
         Assert.True(Ui.WaitFor(Function() Ui.Get(Function() F.ActiveControl.Name) = "Text_DD"), Ui.State())
         Type("31")
         Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answer())
-        Quit()
+        Ui.Quit()
         Assert.Equal("00000000", Value("SELECT 解約日 FROM 賃貸契約ヘッダー情報 WHERE 賃貸契約№ = 1"))
     End Sub
 

@@ -20,14 +20,9 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 5003;")
     Private Sub Open(ByVal Mm As String, ByVal Dd As String)
         Ui.Start("YK1I04")
         Assert.True(Ui.WaitForm("YK1I04F") IsNot Nothing, Ui.State())
-        YK1I03Tests.Type("1", "08", Mm, Dd)
+        Ui.Type("1", "08", Mm, Dd)
     End Sub
 
-    Private Sub Quit()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
     ''' <summary>A settlement's 家賃収入 rows: 管理項目 名 入金金額 預かり金 精算金 入金予定№, a row a line.</summary>
     Private Function Settlement(ByVal Day As String) As String
@@ -45,8 +40,8 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 5003;")
     Public Sub NewSettlementBooksRepairsDepositAmortisationAndTheLastMonth()
         Env.NewDb() : YK1I03Tests.Contracts() : YK1I03Tests.CancelledA()
         Open("11", "30")
-        YK1I03Tests.Type("10000", "50000", "", "1")
-        Quit()
+        Ui.Type("10000", "50000", "", "1")
+        Ui.Quit()
         Assert.Equal("11 修繕負担 10000 180000 90000 0" & vbLf & "17 敷金償却 50000 180000 90000 0" & vbLf & "1 賃貸料 30000 180000 90000 1038", Settlement("20261130"))
         Assert.Equal("20261130 90000 20261130 30000 9 5003", State())
     End Sub
@@ -55,8 +50,8 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 5003;")
     Public Sub AdditionalSettlementAddsToWhatTheMonthHasHad()
         Env.NewDb() : SettledA()
         Open("12", "10")
-        YK1I03Tests.Type("5000", "", "1000", "1")
-        Quit()
+        Ui.Type("5000", "", "1000", "1")
+        Ui.Quit()
         Assert.Equal("11 修繕負担 5000 90000 84000 0" & vbLf & "17 敷金償却 0 90000 84000 0" & vbLf & "1 賃貸料 1000 90000 84000 1038", Settlement("20261210"))
         Assert.Equal("20261210 84000 20261210 31000 9 5006", State())
     End Sub
@@ -72,8 +67,8 @@ UPDATE 入金予定情報 SET 入金日 = '20261210', 入金金額 = 31000 WHERE
 UPDATE 賃貸契約ヘッダー情報 SET 精算日 = '20261210', 精算金 = 84000 WHERE 賃貸契約№ = 1;
 UPDATE システムコントロール情報 SET 家賃収入№ = 5006;")
         Open("12", "10")
-        YK1I03Tests.Type("8000", "", "", "1")
-        Quit()
+        Ui.Type("8000", "", "", "1")
+        Ui.Quit()
         Assert.Equal("11 修繕負担 8000 90000 81000 0" & vbLf & "17 敷金償却 0 90000 81000 0" & vbLf & "1 賃貸料 1000 90000 81000 1038", Settlement("20261210"))
         ' The 1,000 of the replaced rows is taken off the month's payment before the new 1,000 is added.
         Assert.Equal("20261210 81000 20261210 31000 9 5009", State())
@@ -84,8 +79,8 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 5006;")
     Public Sub ZeroAmountsDeleteTheSettlement()
         Env.NewDb() : SettledA()
         Open("11", "30")
-        YK1I03Tests.Type("0", "0", "0", "1")
-        Quit()
+        Ui.Type("0", "0", "0", "1")
+        Ui.Quit()
         Assert.Equal("", Settlement("20261130"))
         Assert.Equal("00000000 0 00000000 0 0 5003", State())
     End Sub
@@ -97,9 +92,9 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 5006;")
         Assert.Equal("前回精算日より大きい日付のみ入力可能です。", Ui.Answer())
         Dim F = Ui.Form("YK1I04F")
         Assert.True(Ui.WaitFor(Function() Ui.Get(Function() F.ActiveControl.Name) = "Text_DD"), Ui.State())
-        YK1I03Tests.Type("31")
+        Ui.Type("31")
         Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answer())
-        Quit()
+        Ui.Quit()
         Assert.Equal("20261130 90000 20261130 30000 9 5003", State())
     End Sub
 

@@ -5,7 +5,6 @@
 ''' </summary>
 <Collection("UI")>
 Public Class YK1I05Tests
-    Implements IDisposable
 
     Private Sub Contracts()
         Env.NewDb()
@@ -30,12 +29,6 @@ UPDATE システムコントロール情報 SET 入金予定№ = 100;")
         Assert.True(Ui.WaitForm("YK1I05F") IsNot Nothing, Ui.State())
     End Sub
 
-    ' Each field is typed and left with Enter on its own, as the keys go to the focused field.
-    Private Sub Type(ParamArray Fields() As String)
-        For Each F In Fields
-            Ui.Keys(F & "{ENTER}")
-        Next
-    End Sub
 
     Private Function Text(ByVal Name As String) As String
         Return Ui.Get(Function() Ui.Form("YK1I05F").Controls.Find(Name, True)(0).Text)
@@ -49,24 +42,8 @@ UPDATE システムコントロール情報 SET 入金予定№ = 100;")
         Return Env.Rows(Sql).Select(Function(R) String.Join(" ", R)).ToArray()
     End Function
 
-    ' The message comes from a Leave handler, which goes on (clears, moves focus) once it is answered.
-    Private Function Answer() As String
-        Dim Said = Ui.Answer()
-        Ui.WaitFor(Function() Ui.Form("MessageBoxForm") Is Nothing)
-        Ui.Idle()
-        Return Said
-    End Function
 
-    ' A test that fails halfway leaves its program open; it is ended so that the next test starts its own.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Ui.Form("YK1I05F") IsNot Nothing Then Ui.Do(Sub() Application.Exit()) : Ui.Ended()
-    End Sub
 
-    Private Sub Quit()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
     <Fact>
     Public Sub ListsTheContractsEndingTheMonthBeforeTheRenewalMonth()
@@ -75,7 +52,7 @@ UPDATE システムコントロール情報 SET 入金予定№ = 100;")
         Dim Grid = Ui.Get(Function() Ui.Form("YK1I05F").Controls.Find("DataGridViewEX1", True)(0))
         Assert.Equal({"テストハイツ 000102 000002", "2号駐車場 000201 000003"}, Ui.Get(Function() CType(Grid, DataGridView).Rows.Cast(Of DataGridViewRow)().Select(Function(R) R.Cells(0).Value & " " & R.Cells(2).Value & " " & R.Cells(6).Value).ToArray()))
         Assert.Equal("Text_BuKenCD", Focused())
-        Quit()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -96,29 +73,29 @@ UPDATE システムコントロール情報 SET 入金予定№ = 100;")
         Assert.Equal({"25 202703 8500"}, Lines("SELECT COUNT(*), MAX(入金予定年月), MAX(CASE WHEN データ区分 = 2 AND 管理項目コード = 19 THEN 入金予定金額 END) FROM 入金予定情報 WHERE 賃貸契約№ = 2 AND 更新回数 = 1"))
         Assert.Equal("20270331", Env.Value("SELECT 空室年月日 FROM 物件デｨテール１情報 WHERE 契約№ = 102"))
         Assert.Equal(136, CInt(Env.Value("SELECT 入金予定№ FROM システムコントロール情報")))
-        Quit()
+        Ui.Quit()
     End Sub
 
     <Fact>
     Public Sub NoContractEndingTheMonthBeforeShowsSYS034()
         Contracts()
         Type("08", "05")
-        Assert.Equal("該当データが存在しません。(賃貸契約ヘッダー情報)", Answer())
+        Assert.Equal("該当データが存在しません。(賃貸契約ヘッダー情報)", Ui.Answered())
         Assert.Equal("Text_KouMM", Focused())
-        Quit()
+        Ui.Quit()
     End Sub
 
     <Fact>
     Public Sub RefusesARenewalMonthBeforeThePeriodAndAnEndBeforeTheStart()
         Contracts()
         Type("07", "12")
-        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Answer())
+        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answered())
         Assert.Equal({"", "Text_KouMM"}, {Text("Text_KouMM"), Focused()})
         Ui.Keys("{UP}")
         Type("08", "04", "1", "", "", "", "08", "", "")
-        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Answer())
+        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answered())
         Assert.Equal({"08", "03", "", "Text_DD_t"}, {Text("Text_YY_t"), Text("Text_MM_t"), Text("Text_DD_t"), Focused()})
-        Quit()
+        Ui.Quit()
         Assert.Equal(0L, Env.Value("SELECT COUNT(*) FROM 賃貸契約ヘッダー情報 WHERE 更新回数 = 1"))
     End Sub
 

@@ -1,7 +1,6 @@
 ''' <summary>YK1M04 入金口座情報設定: register (1), change (3), delete (9) an account, the F9 guide, the refusals.</summary>
 <Collection("UI")>
 Public Class YK1M04Tests
-    Implements IDisposable
     Private F As Form
 
     ' Fresh database with the given fixture rows, YK1M04 started as the menu starts it.
@@ -15,12 +14,6 @@ Public Class YK1M04Tests
         Assert.True(F IsNot Nothing, Ui.State())
     End Sub
 
-    ' Each value is typed into the focused box and ended with Enter.
-    Private Sub Type(ParamArray Values() As String)
-        For Each V In Values
-            Ui.Keys(V & "{ENTER}")
-        Next
-    End Sub
 
     Private Function Text(ByVal Name As String) As String
         Return Ui.Get(Function() F.Controls.Find(Name, True)(0).Text)
@@ -30,16 +23,7 @@ Public Class YK1M04Tests
         Return Ui.Get(Function() F.ActiveControl.Name)
     End Function
 
-    Private Sub Close()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
-    ' A failed test leaves the program open: end it so that the next test starts alone.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If F IsNot Nothing AndAlso Not Ui.Ended(0) Then Ui.Keys("{ESC}") : Ui.Ended()
-    End Sub
 
     Private Const Acct1 As String = "INSERT INTO 入金口座情報 VALUES (1, 'Ａ口座', 1, 'Ａ銀行', 10, '本店', 1, 1234567, '', '20200101', '000000')"
     Private Const Acct2 As String = "INSERT INTO 入金口座情報 VALUES (2, 'Ｂ口座', 9, 'Ｂ銀行', 20, '駅前', 2, 7654321, '', '20200101', '000000')"
@@ -58,7 +42,7 @@ Public Class YK1M04Tests
         Assert.Equal({"1", "Ｔｅｓｔ　Ｋｏｕｚａ", "1", "Ｍｉｚｕｈｏ", "10", "Ｈｏｎｔｅｎ", "1", "1234567", "ａｂｃ", Today()}, Row.Take(10).ToArray())
         Assert.Matches("^\d{6}$", Row(10))
         Assert.Equal("Text_SYORIKBN", Focused())
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -71,7 +55,7 @@ Public Class YK1M04Tests
         Assert.Equal({"Ａ口座", "Ｓｈｉｂｕｙａ", "ｃｈａｎｇｅｄ", Today()}, {Row(1), Row(5), Row(8), Row(9)})
         ' UPDATE wrote the time unquoted: before 10:00 it lost its leading zero ("90702").
         Assert.Matches("^\d{6}$", Row(10))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -82,7 +66,7 @@ Public Class YK1M04Tests
         Type("1")
         Assert.Null(Account(1))
         Assert.NotNull(Account(2))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -96,7 +80,7 @@ Public Class YK1M04Tests
         Ui.Keys("{F9}")
         Assert.Equal("Text_NYUKINNO", Focused())
         Assert.Equal({"2", "Ｂ口座", "Ｂ銀行", "駅前"}, {Text("Text_NYUKINNO"), Text("Text_NYUKIN"), Text("Text_GINKOUNM"), Text("Text_SITENNM")})
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -107,7 +91,7 @@ Public Class YK1M04Tests
         Type("2", "Second", "", "", "", "", "", "", "", "1")
         Assert.Equal("Ａ口座", Account(1)(1))
         Assert.Equal("Ｓｅｃｏｎｄ", Account(2)(1))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -128,7 +112,7 @@ Public Class YK1M04Tests
         Type("0", "", "", "1")
         Assert.Equal("Text_NYUKIN", Focused())
         Assert.Null(Account(3))
-        Close()
+        Ui.Quit()
     End Sub
 
 End Class

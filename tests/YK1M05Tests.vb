@@ -20,8 +20,6 @@ Public Class YK1M05Tests
     Private Shared F As Form
 
     Private Sub Start(Optional ByVal Fixture As String = "")
-        ' A program left open by a failed test is closed first.
-        If F IsNot Nothing AndAlso Ui.Form("YK1M05F") IsNot Nothing Then Ui.Do(Sub() Application.Exit()) : Ui.Ended()
         Env.NewDb()
         If Fixture <> "" Then Env.Exec(Fixture)
         Ui.Start("YK1M05")
@@ -50,11 +48,6 @@ Public Class YK1M05Tests
         Assert.True(Ui.WaitFor(Function() Focused() = Name, 5), Focused())
     End Sub
 
-    Private Sub Ends()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
     Private Function Header(ByVal Code As Integer) As String
         Return String.Join("|", Rows("SELECT * FROM 物件ヘッダー情報 WHERE 物件コード = " & Code)(0).Take(16))
@@ -88,7 +81,7 @@ Public Class YK1M05Tests
         Assert.Equal("101/1/1/50000/1/1/1 101/2/6/100000/1/0/0 101/3/7/0/1/0/0 101/4/8/50000/1/0/0 101/5/16/0/1/0/0 101/6/9/0/0/0/1 101/10/19/0/1/1/1 " &
                      "102/1/1/60000/1/1/1 102/2/6/120000/1/0/0 102/3/7/0/1/0/0 102/4/8/50000/1/0/0 102/5/16/0/1/0/0 102/6/9/0/0/0/1 102/10/19/0/1/1/1", Items(100))
         Assert.Equal("000000", Text("Text_Buken_Cd"))
-        Ends()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -106,7 +99,7 @@ Public Class YK1M05Tests
         Assert.Equal("200|2|0|Ｓａｋｕｒａ　Ｐａｒｋｉｎｇ|""||0000000|Ｃｈｉｙｏｄａ　２||00000000|3|002|0012.500|000000025.000|00010000|1", Header(200))
         Assert.Equal("1/12.5/00000000 2/12.5/00000000", Units(200))
         Assert.Equal("1/1/1/10000/1/1/1 1/3/7/20000/1/0/0 1/6/9/0/0/0/1 1/10/19/0/1/1/1 2/1/1/10000/1/1/1 2/3/7/20000/1/0/0 2/6/9/0/0/0/1 2/10/19/0/1/1/1", Items(200))
-        Ends()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -127,7 +120,7 @@ Public Class YK1M05Tests
         Assert.Equal("101/1/1/50000/1/1/1 101/2/6/100000/1/0/0 101/3/7/0/1/0/0 101/4/8/0/1/0/0 101/5/16/0/1/0/0 101/6/9/0/0/0/1 101/10/19/0/1/1/1 " &
                      "102/1/1/65000/1/1/1 102/2/6/120000/1/0/0 102/3/7/0/1/0/0 102/4/8/0/1/0/0 102/5/16/0/1/0/0 102/6/9/0/0/0/1 102/10/19/0/1/1/1 " &
                      "103/1/1/70000/1/1/1 103/2/6/120000/1/0/0 103/3/7/0/1/0/0 103/4/8/0/1/0/0 103/5/16/0/1/0/0 103/6/9/0/0/0/1 103/10/19/0/1/1/1", Items(100))
-        Ends()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -139,7 +132,7 @@ Public Class YK1M05Tests
         Env.Exec("DELETE FROM 賃貸契約ヘッダー情報")
         Keys("000100{ENTER}1{ENTER}1{ENTER}{ENTER}{ENTER}{ENTER}{ENTER}{ENTER}{ENTER}{ENTER}{ENTER}{ENTER}{F12}^x")
         Assert.Equal("0 0 0", String.Join(" ", {"物件ヘッダー情報", "物件デｨテール１情報", "物件デｨテール２情報"}.Select(Function(t) Value("SELECT COUNT(*) FROM " & t))))
-        Ends()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -160,7 +153,7 @@ Public Class YK1M05Tests
         Keys("{F12}1{ENTER}")
         Assert.Equal("001", Value("SELECT 区分け数 FROM 物件ヘッダー情報"))
         Assert.Equal("101/30.5/00000000", Units(100))
-        Ends()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -183,7 +176,7 @@ Public Class YK1M05Tests
         Assert.Equal("明細行が存在しません。", Ui.Answer())
         FocusIs("Text_KeiyakuNo")
         Assert.Equal(0L, Value("SELECT COUNT(*) FROM 物件ヘッダー情報"))
-        Ends()
+        Ui.Quit()
     End Sub
 
 End Class

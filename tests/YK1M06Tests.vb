@@ -1,7 +1,6 @@
 ''' <summary>YK1M06 契約者情報設定: register, change (with the tenant's contracts), delete a tenant, the F9 guide, the refusals.</summary>
 <Collection("UI")>
 Public Class YK1M06Tests
-    Implements IDisposable
     Private F As Form
 
     Private Sub Open(ParamArray Fixtures() As String)
@@ -14,11 +13,6 @@ Public Class YK1M06Tests
         Assert.True(F IsNot Nothing, Ui.State())
     End Sub
 
-    Private Sub Type(ParamArray Values() As String)
-        For Each V In Values
-            Ui.Keys(V & "{ENTER}")
-        Next
-    End Sub
 
     ' Enter until the confirm box has the focus.
     Private Sub ToConfirm()
@@ -42,15 +36,7 @@ Public Class YK1M06Tests
             .Select(Function(r) String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))).ToArray())
     End Function
 
-    Private Sub Close()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If F IsNot Nothing AndAlso Not Ui.Ended(0) Then Ui.Keys("{ESC}") : Ui.Ended()
-    End Sub
 
     Private Shared Function Tenant(ByVal No As Integer, ByVal Name As String) As String
         Return "INSERT INTO 契約者情報 VALUES (" & No & ", '" & Name & "', 'ヤマダ', 1, 1, '03-1111-2222', '', '1000001', '東京都', '', '', '', '', '', '', '0000000', '', '', '', '', '', '00000000', '20200101', '000000')"
@@ -78,7 +64,7 @@ Public Class YK1M06Tests
         Assert.Equal(1, Count("削除日 = '00000000'"))
         Assert.Equal(Today(), Row(22))
         Assert.Matches("^\d{6}$", Row(23))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -93,7 +79,7 @@ Public Class YK1M06Tests
         Assert.Equal(1, Count("電話番号 = '03-9999-0000' AND 性別 = 1 AND 削除日 = '00000000' AND ＵＰＤ日付 = '" & Today() & "'"))
         ' UPDATE wrote the time unquoted: before 10:00 it lost its leading zero.
         Assert.Matches("^\d{6}$", CStr(Env.Value("SELECT ＵＰＤ時間 FROM 契約者情報")))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -104,7 +90,7 @@ Public Class YK1M06Tests
         Ui.Keys("^x")
         Assert.Equal(0, Count("契約者№ = 2"))
         Assert.Equal(1, Count("契約者№ = 1"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -115,7 +101,7 @@ Public Class YK1M06Tests
         Ui.Keys("^x")
         Assert.Equal("賃貸契約情報が有り、削除出来ません。", Ui.Answer())
         Assert.Equal(1, Count("契約者№ = 1"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -128,7 +114,7 @@ Public Class YK1M06Tests
         Ui.Keys("{F9}")
         Assert.Equal("Text_Simei", Focused())
         Assert.Equal({"000002", "佐藤商事"}, {Text("Text_Keiyaku_No"), Text("Text_Simei")})
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -145,7 +131,7 @@ Public Class YK1M06Tests
         Ui.Keys("30{ENTER}")
         Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answer())
         Assert.Equal({"Text_DelDD", ""}, {Focused(), Text("Text_DelDD")})
-        Close()
+        Ui.Quit()
     End Sub
 
 End Class

@@ -3,7 +3,6 @@
 ''' </summary>
 <Collection("UI")>
 Public Class YK1M07Tests
-    Implements IDisposable
 
     ' What YK1M06, YK1M05 and YK1M04 would have entered: tenant 1 (with an address) and 2 (without),
     ' account 01, property 100 (建物/部屋, 2 years) with unit 101 (賃貸料, 敷金, 消費税) and 102.
@@ -54,16 +53,7 @@ Public Class YK1M07Tests
         Return Ui.Get(Function() Form.Controls.Find(Name, True)(0).Text)
     End Function
 
-    Private Sub Close()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
-    ' A failed assertion leaves the program open: end it, so that the next test starts its own.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Not Ui.Ended(0) Then Ui.Do(Sub() Application.Exit()) : Ui.Ended()
-    End Sub
 
     Private Function Values(ByVal Sql As String) As String
         Return String.Join("|", Env.Rows(Sql).Select(Function(r) String.Join(",", r.Select(Function(v) Convert.ToString(v)))))
@@ -93,7 +83,7 @@ Public Class YK1M07Tests
         Assert.Equal("1234567,東京都港区2-2,ハイツ", Values("SELECT 郵便番号,住所１,住所２ FROM 契約者情報 WHERE 契約者№ = 2"))
         Assert.Equal("2,73", Values("SELECT 賃貸契約№,入金予定№ FROM システムコントロール情報"))
         Assert.Equal("", Shown("Text_TinKeiNo"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -111,7 +101,7 @@ Public Class YK1M07Tests
         Assert.Equal("202701,202811,46,6,51", Values("SELECT MIN(入金予定年月),MAX(入金予定年月),COUNT(*),MIN(入金予定№),MAX(入金予定№) FROM 入金予定情報 WHERE 入金日 = '00000000'"))
         Assert.Equal("1,57200,52000,5200,2|19,5200,5200,0,2", Values("SELECT 管理項目コード,入金予定金額,税抜き金額,消費税金額,データ区分 FROM 入金予定情報 WHERE 入金予定年月 = 202701"))
         Assert.Equal("2,52", Values("SELECT 賃貸契約№,入金予定№ FROM システムコントロール情報"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -132,7 +122,7 @@ Public Class YK1M07Tests
         Assert.Equal("0,0,0", Values("SELECT (SELECT COUNT(*) FROM 賃貸契約ヘッダー情報),(SELECT COUNT(*) FROM 賃貸契約ディテール情報),(SELECT COUNT(*) FROM 入金予定情報)"))
         Assert.Equal("00000000", Values("SELECT 空室年月日 FROM 物件デｨテール１情報 WHERE 契約№ = 101"))
         Assert.Equal("2,6", Values("SELECT 賃貸契約№,入金予定№ FROM システムコントロール情報"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -148,7 +138,7 @@ Public Class YK1M07Tests
         Type("{UP}", "{UP}", "10{ENTER}", "12{ENTER}", "01{ENTER}", "{ENTER}", "{ENTER}", "{ENTER}", "2{ENTER}", "99{ENTER}")
         Assert.Equal("入金口座情報は存在しません。", Ui.Answer())
         Assert.Equal("1", Values("SELECT COUNT(*) FROM 賃貸契約ヘッダー情報"))
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -177,7 +167,7 @@ Public Class YK1M07Tests
         ' Unit 302 shows its nine items only.
         Type("{UP}", "302{ENTER}")
         Assert.Equal({"消費税", ""}, {Shown("Labe_KinNM09"), Shown("Labe_KinNM10")})
-        Close()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -201,7 +191,7 @@ Public Class YK1M07Tests
         Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answer())
         Type("{UP}", "12{ENTER}", "01{ENTER}", "13{ENTER}", "01{ENTER}", "31{ENTER}")
         Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answer())
-        Close()
+        Ui.Quit()
     End Sub
 
 End Class

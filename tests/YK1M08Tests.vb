@@ -4,7 +4,6 @@
 ''' </summary>
 <Collection("UI")>
 Public Class YK1M08Tests
-    Implements IDisposable
 
     Private Sub Contract(Optional ByVal TenItems As Boolean = False)
         Env.NewDb()
@@ -23,12 +22,6 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 50;")
         Assert.True(Ui.WaitForm("YK1M08F") IsNot Nothing, Ui.State())
     End Sub
 
-    ' Each field is typed and left with Enter on its own, as the keys go to the focused field.
-    Private Sub Type(ParamArray Fields() As String)
-        For Each F In Fields
-            Ui.Keys(F & "{ENTER}")
-        Next
-    End Sub
 
     Private Function Text(ByVal Name As String) As String
         Return Ui.Get(Function() Ui.Form("YK1M08F").Controls.Find(Name, True)(0).Text)
@@ -38,24 +31,8 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 50;")
         Return Env.Rows("SELECT 家賃収入№, 管理項目コード, 入金金額, 入金日, 処理月, 入金予定年月, 入金処理表示順番, 勘定科目ｺｰﾄﾞ, 集計区分 FROM 家賃収入情報 WHERE データ区分 = 8 ORDER BY 家賃収入№").Select(Function(R) String.Join(" ", R)).ToArray()
     End Function
 
-    ' The message comes from a Leave handler, which goes on (clears, moves focus) once it is answered.
-    Private Function Answer() As String
-        Dim Said = Ui.Answer()
-        Ui.WaitFor(Function() Ui.Form("MessageBoxForm") Is Nothing)
-        Ui.Idle()
-        Return Said
-    End Function
 
-    ' A test that fails halfway leaves its program open; it is ended so that the next test starts its own.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If Ui.Form("YK1M08F") IsNot Nothing Then Ui.Do(Sub() Application.Exit()) : Ui.Ended()
-    End Sub
 
-    Private Sub Quit()
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
-    End Sub
 
     <Fact>
     Public Sub EntersTheBalanceAndTheIncomeUpToADate()
@@ -70,7 +47,7 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 50;")
         Assert.Equal({"50 1 450000 20260630 202606 202606 1 4110 1", "51 6 180000 20260630 202606 202606 2 2310 4"}, Income())
         Assert.Equal(1L, Env.Value("SELECT COUNT(*) FROM 家賃収入情報 WHERE 家賃収入№ = 8"))
         Assert.True(CInt(Env.Value("SELECT 家賃収入№ FROM システムコントロール情報")) > 51)
-        Quit()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -83,7 +60,7 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 50;")
         Assert.Empty(Income())
         Assert.Equal(5000D, CDec(Env.Value("SELECT 預り金残高 FROM 賃貸契約ヘッダー情報 WHERE 賃貸契約№ = 1")))
         Assert.Equal(50, CInt(Env.Value("SELECT 家賃収入№ FROM システムコントロール情報")))
-        Quit()
+        Ui.Quit()
     End Sub
 
     <Fact>
@@ -92,19 +69,19 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 50;")
         Type("1", "00", "", "08", "07", "01", "70000", "", "", "", "", "", "", "", "", "", "1")
         Assert.Equal(10, Income().Length)
         Assert.Equal("59 19 0", String.Join(" ", Env.Rows("SELECT 家賃収入№, 管理項目コード, 入金金額 FROM 家賃収入情報 WHERE 管理項目コード = 19")(0)))
-        Quit()
+        Ui.Quit()
     End Sub
 
     <Fact>
     Public Sub RefusesADateOutsideThePeriodOrNotInTheCalendar()
         Contract()
         Type("1", "00", "", "07", "12", "31")
-        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Answer())
+        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answered())
         Assert.Equal({"07", "", "", "Text_MM"}, {Text("Text_YY"), Text("Text_MM"), Text("Text_DD"), Ui.Get(Function() Ui.Form("YK1M08F").ActiveControl.Name)})
         Type("02", "30")
-        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Answer())
+        Assert.Equal("日付の入力に誤りがあります。正しい日付を入力してください。", Ui.Answered())
         Assert.Equal({"02", ""}, {Text("Text_MM"), Text("Text_DD")})
-        Quit()
+        Ui.Quit()
         Assert.Empty(Income())
     End Sub
 
@@ -112,10 +89,10 @@ UPDATE システムコントロール情報 SET 家賃収入№ = 50;")
     Public Sub RefusesAContractNotOnFile()
         Contract()
         Type("9", "00")
-        Assert.Equal("賃貸契約ヘッダー情報は存在しません。", Answer())
+        Assert.Equal("賃貸契約ヘッダー情報は存在しません。", Ui.Answered())
         Assert.Equal("Text_KaiSu", Ui.Get(Function() Ui.Form("YK1M08F").ActiveControl.Name))
         Assert.Equal("", Text("Label_Keiyaku_Kikan"))
-        Quit()
+        Ui.Quit()
     End Sub
 
 End Class
