@@ -32,7 +32,10 @@ Public Class MenusTests
                                        End Function), Program)
                 Threading.Thread.Sleep(1000)
                 Ui.XDoTool("key --window " & Window & " Escape")
-                Assert.True(Ui.WaitFor(Function() Ui.XWindow(Part(1) & "[") IsNot Nothing), Program & " " & Ui.State())
+                Dim Back = Ui.WaitFor(Function() Ui.XWindow(Part(1) & "[") IsNot Nothing)
+                ' A program that does not end is killed, so that no menu is left waiting for it.
+                If Not Back Then Process.Start("pkill", "-f " & Program & ".exe").WaitForExit()
+                Assert.True(Back, Program & " " & Ui.State())
             Next
             Ui.Keys("{ESC}")
             Ui.WaitForm("YKMN00F")
