@@ -18,10 +18,11 @@ Public Class YKMN00Tests
         Assert.Equal({Today(), Date.Now.AddDays(30).ToString("yyyyMMdd")}, Rows("SELECT システム導入日, システム終了日 FROM システム導入マスタ")(0).Select(Function(v) CStr(v)).ToArray())
         Ui.Keys("7{ENTER}")
         Assert.Equal("", Selection(Main))
-        For Each Menu In {"1YKMN01F", "2YKMN02F", "3YKMN03F", "4YKMN04F", "5YKMN05F"}
+        For Each Menu In {"1YKMN01[管理情報設定メニュー]", "2YKMN02[日常業務メニュー]", "3YKMN03[帳票出力メニュー]", "4YKMN04[決算更新メニュー]", "5YKMN05[データ保管･復旧処理]"}
             Ui.Keys(Menu.Substring(0, 1) & "{ENTER}")
-            Dim SubMenu = Ui.WaitForm(Menu.Substring(1))
+            Dim SubMenu = Ui.WaitForm(Menu.Substring(1, 6) & "F")
             Assert.True(SubMenu IsNot Nothing, Menu & " " & Ui.State())
+            Assert.Equal(Menu.Substring(1) & " ", Ui.Get(Function() SubMenu.Text))
             Assert.False(Ui.Get(Function() Main.Visible))
             Ui.Keys("{ESC}")
             Assert.True(Ui.WaitFor(Function() Ui.Get(Function() Main.Visible)), Ui.State())
@@ -63,10 +64,10 @@ Public Class YKMN00Tests
             Assert.True("Version 1.00" = Ui.Answer(), Menu & " " & Ui.State())
             ' Without a window manager the focus does not come back after a message box: the user clicks the field.
             Ui.Do(Sub() F.Controls.Find("Text_kaku", True)(0).Focus())
+            Dim Era = "令和" & Format(Date.Now.Year - 2018, "00") & "年"
+            Assert.True(Ui.WaitFor(Function() Ui.Get(Function() CType(Ui.Item(F, "ToolStripStatusLabel1"), ToolStripItem).Text).StartsWith(Era)), Menu & " " & Ui.State())
             If Menu <> "" Then Ui.Keys("{ESC}")
         Next
-        Dim Era = "令和" & Format(Date.Now.Year - 2018, "00") & "年"
-        Assert.True(Ui.WaitFor(Function() Ui.Get(Function() CType(Ui.Item(Main, "ToolStripStatusLabel1"), ToolStripItem).Text).StartsWith(Era)), Ui.State())
         Ui.Keys("{ESC}")
         Assert.True(Ui.Ended(), Ui.State())
     End Sub

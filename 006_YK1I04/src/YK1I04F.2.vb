@@ -56,4 +56,9 @@ Partial Public Class YK1I04F
         End If
     End Sub
 
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        'ステータスバーを定期的に書き換える
+        ToolStripStatusLabel1.Text = WK_Dsp_AREA & (Mid(DspYMDHMS.DspDateTimeFuc(), 5, 100)) & "     "
+    End Sub
+
 End Class

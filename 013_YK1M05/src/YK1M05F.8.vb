@@ -474,7 +474,7 @@ Partial Public Class YK1M05F
         Sel_Where = Sel_Where & " 平均賃貸料 = " & "'" & Tintairyouc & "', "
         Sel_Where = Sel_Where & " 契約期間 = " & Sql_Num(Text_KeiyakuNensu.Text) & ", "
         Sel_Where = Sel_Where & " ＵＰＤ日付 = " & UP_YMD & ", "
-        Sel_Where = Sel_Where & " ＵＰＤ時間 = " & UP_TIME & " "
+        Sel_Where = Sel_Where & " ＵＰＤ時間 = '" & UP_TIME & "' "
         Sel_Where = Sel_Where & " WHERE "
         Sel_Where = Sel_Where & " 物件コード = " & Sql_Num(Text_Buken_Cd.Text) & " AND "
         Sel_Where = Sel_Where & " 物件区分 = " & Sql_Num(Text_Buken_Kbn.Text) & " AND "

@@ -26,7 +26,7 @@ Public Class YKMN04F
     '---> 20061023 追加
     Dim INI_FILE As String = "COMMON.INI"          'INI_FILE設定
     Dim PG_ID As String = "YKMN04"                 'Pgid設定
-    Dim PG_NAME As String = "管理情報設定メニュー" 'Pg_name設定
+    Dim PG_NAME As String = "決算更新メニュー" 'Pg_name設定
     Dim Up_Md As String                            '更新処理モード(I:新規,U:更新)
     Dim up_mode As String                          'DB更新より戻り値
     Dim Wareki_NM As String                        '元号名称

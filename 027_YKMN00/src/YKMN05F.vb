@@ -119,6 +119,11 @@ Public Class YKMN05F
 
     End Sub
 
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        'ステータスバーを定期的に書き換える
+        ToolStripStatusLabel1.Text = WK_Dsp_AREA & (Mid(DspYMDHMS.DspDateTimeFuc(), 5, 100)) & "     "
+    End Sub
+
     Private Sub Text_kaku_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_kaku.Enter
 
         ' The same settings as on Load are reapplied each time the box gets focus.
