@@ -25,17 +25,22 @@ Public Class MenusTests
                                            Window = Ui.XWindow(Program & "[")
                                            If Window Is Nothing Then
                                                For Each Box In Ui.XDoTool("search --onlyvisible --name .").Except(Before)
-                                                   Ui.XDoTool("key --window " & Box & " Return")
+                                                   Ui.XDoTool("windowfocus --sync " & Box & " key Return")
                                                Next
                                            End If
                                            Return Window IsNot Nothing
                                        End Function), Program)
+                ' The program that the menu (in this process) started ([.] keeps pgrep's own command line out). Esc goes
+                ' to its window, focused, as a user types it, and again while it runs (a key before it has its focus is lost).
+                Dim Running = "/proc/" & Ui.Run("pgrep -n -P " & Process.GetCurrentProcess().Id & " -f " & Program & "[.]exe")(0)
                 Threading.Thread.Sleep(1000)
-                Ui.XDoTool("key --window " & Window & " Escape")
-                Dim Back = Ui.WaitFor(Function() Ui.XWindow(Part(1) & "[") IsNot Nothing)
-                ' A program that does not end is killed, so that no menu is left waiting for it.
-                If Not Back Then Process.Start("pkill", "-f " & Program & ".exe").WaitForExit()
-                Assert.True(Back, Program & " " & Ui.State())
+                Dim Ended = Ui.WaitFor(Function()
+                                           If Directory.Exists(Running) Then Ui.XDoTool("windowfocus --sync " & Window & " key Escape")
+                                           Return Ui.WaitFor(Function() Not Directory.Exists(Running), 3)
+                                       End Function, 30)
+                ' A program that does not end is ended by its id, so that the menu does not wait for it.
+                If Not Ended Then Ui.Run("kill -9 " & Path.GetFileName(Running))
+                Assert.True(Ended, Program & " did not end on Esc")
             Next
             Ui.Keys("{ESC}")
             Ui.WaitForm("YKMN00F")

@@ -60,14 +60,21 @@ Public Module Ui
 
     ''' <summary>Runs f on the UI thread and returns its result.</summary>
     Public Function [Get](Of T)(ByVal f As Func(Of T)) As T
-        EnsureThread()
-        Return CType(Marshal.Invoke(f), T)
+        Return CType(Invoke(f), T)
     End Function
 
     Public Sub [Do](ByVal a As Action)
-        EnsureThread()
-        Marshal.Invoke(a)
+        Invoke(a)
     End Sub
+
+    ' A UI thread that stays busy (a program waiting for another) fails the test instead of holding it.
+    Private Function Invoke(ByVal d As [Delegate]) As Object
+        EnsureThread()
+        If Not Marshal.InvokeRequired Then Return d.DynamicInvoke()
+        Dim Ar = Marshal.BeginInvoke(d)
+        If Not WaitFor(Function() Ar.IsCompleted, 60) Then Throw New TimeoutException("The UI thread is busy")
+        Return Marshal.EndInvoke(Ar)
+    End Function
 
     ''' <summary>The open form of that name (e.g. "YKMN01F"), Nothing while there is none.</summary>
     Public Function Form(ByVal Name As String) As Form
@@ -152,7 +159,12 @@ Public Module Ui
     End Function
 
     Public Function XDoTool(ByVal Args As String) As String()
-        Dim P = Process.Start(New ProcessStartInfo("xdotool", Args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Return Run("xdotool " & Args)
+    End Function
+
+    ' The output lines of a command, which is ended after 20 seconds.
+    Public Function Run(ByVal Command As String) As String()
+        Dim P = Process.Start(New ProcessStartInfo("timeout", "20 " & Command) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         Dim Out = P.StandardOutput.ReadToEnd()
         P.WaitForExit()
         Return Out.Split({ChrW(10)}, StringSplitOptions.RemoveEmptyEntries)
