@@ -27,9 +27,9 @@ Partial Public Class YK1I02F
         Dim Chk_Sw As String = "OK"
         colNo = e.ColumnIndex
         rowNo = e.RowIndex
-        ' With more than two rows, entering the last row skips it and goes straight to the
-        ' confirmation box. With one or two rows the last row is entered like any other.
-        If rowNo > 1 AndAlso rowNo = DataGridViewEXA1.RowCount - 1 Then
+        ' Below the first row, entering the last (totals) row skips it and goes straight to the
+        ' confirmation box.
+        If rowNo > 0 AndAlso rowNo = DataGridViewEXA1.RowCount - 1 Then
             Text_kaku.Focus()
             Exit Sub
         End If
@@ -281,7 +281,7 @@ Partial Public Class YK1I02F
                 If dsp_Grid() = True Then
                     ' In mode 1 entry goes on to the amount. In other modes there is nothing to
                     ' type, so focus goes straight to confirmation.
-                    If CDbl(Text_Mod.Text) = 1 Then
+                    If Text_Mod.Text = "1" Then
                         Text_Nyu_Kin.Focus()
                     Else
                         Text_kaku.Focus()
@@ -289,7 +289,7 @@ Partial Public Class YK1I02F
                 Else
                     Text_YY.Focus()
                 End If
-            ElseIf CDbl(Text_Mod.Text) = 1 Then
+            ElseIf Text_Mod.Text = "1" Then
                 Text_Nyu_Kin.Focus()
             Else
                 Text_DD.Focus()
@@ -342,7 +342,7 @@ Partial Public Class YK1I02F
                 ' Unlike a click, F9 always redraws the headings and rebuilds the grid.
                 dsp_Grid_medasi()
                 If dsp_Grid() = True Then
-                    If CDbl(Text_Mod.Text) = 1 Then
+                    If Text_Mod.Text = "1" Then
                         Text_Nyu_Kin.Focus()
                     Else
                         Text_kaku.Focus()
