@@ -36,19 +36,22 @@ Public Class YK1I02Tests
     End Function
 
     Private Shared Function Plan(Nos As String) As String()
-        Return YK1I01Tests.Texts("SELECT 入金予定№, 入金金額, 入金完了区分 FROM 入金予定情報 WHERE 入金予定№ IN (" & Nos & ") ORDER BY 1")
+        Return YK1I01Tests.Texts("SELECT 入金予定№, 入金日, 入金金額, 入金完了区分 FROM 入金予定情報 WHERE 入金予定№ IN (" & Nos & ") ORDER BY 1")
     End Function
 
     <Fact>
     Public Sub ChangeReplacesThePaymentsRowsAndCorrectsTheSchedule()
         Payments()
+        ' 202612's rent is 内税: 99,000 with tax, 90,000 without (税抜き金額), so it stays paid in full.
+        Exec("UPDATE 入金予定情報 SET 入金予定金額 = 99000, 消費税金額 = 9000, 消費税区分 = 1 WHERE 入金予定№ = 104;")
         Dim F = Open()
         Find("1", "1")
         Assert.Equal("DataGridViewEX2", Ui.Get(Function() F.ActiveControl.Name))
-        ' F9 picks the first line (202612, 95,000); 入金金額 93,560 + 440 and 修繕負担 4,000 in the grid.
-        YK1I01Tests.K("{F9}", "{DEL}{DEL}{DEL}{DEL}{DEL}93560{ENTER}", "{ENTER}", "{TAB}", "4000", "{ENTER}", "{TAB}", "1{ENTER}")
+        ' F9 picks the first line (202612, 95,000); 入金金額 93,560 + 440 and 修繕負担 4,000 in the grid,
+        ' whose Enter on the one contract's row goes on to 確認 over the totals row.
+        YK1I01Tests.K("{F9}", "{DEL}{DEL}{DEL}{DEL}{DEL}93560{ENTER}", "{ENTER}", "{TAB}", "4000", "{ENTER}", "1{ENTER}")
         Assert.Equal({"505|202612|20261210|1|89560|440|104", "506|202612|20261210|11|4000|0|105"}, Income("処理月 = 202612 AND 契約者№ = 1"))
-        Assert.Equal({"104|90000|9", "105|4000|0"}, Plan("104, 105"))
+        Assert.Equal({"104|20261210|90000|9", "105|20261210|4000|0"}, Plan("104, 105"))
         Assert.Equal(507, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
         Assert.Equal(3L, Value("SELECT COUNT(*) FROM 家賃収入情報 WHERE 家賃収入№ IN (502, 503, 504)"))
         Ui.Quit()
@@ -64,8 +67,7 @@ Public Class YK1I02Tests
         Assert.Equal("Text_kaku", Ui.Get(Function() F.ActiveControl.Name))
         YK1I01Tests.K("1{ENTER}")
         Assert.Equal({"502|202701|20261210|1|50000|0|106", "503|202701|20261210|11|0|0|107"}, Income("契約者№ = 1"))
-        Assert.Equal({"104|0|0", "105|0|0"}, Plan("104, 105"))
-        Assert.Equal("00000000", Value("SELECT 入金日 FROM 入金予定情報 WHERE 入金予定№ = 104"))
+        Assert.Equal({"104|00000000|0|0", "105|00000000|0|0"}, Plan("104, 105"))
         Assert.Equal(505, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
         Ui.Quit()
     End Sub
@@ -77,11 +79,11 @@ Public Class YK1I02Tests
         ' Tenant 2's one-item payment is changed to 9,000 and then, in the same run, to 8,000.
         For Each Amount In {"9000", "8000"}
             Find("1", "2")
-            YK1I01Tests.K("{F9}", "{DEL}{DEL}{DEL}{DEL}{DEL}" & Amount & "{ENTER}", "{ENTER}", Amount, "{ENTER}", "{TAB}", "1{ENTER}")
+            YK1I01Tests.K("{F9}", "{DEL}{DEL}{DEL}{DEL}{DEL}" & Amount & "{ENTER}", "{ENTER}", Amount, "{ENTER}", "1{ENTER}")
             YK1I01Tests.K("{UP}", "{UP}", "{UP}")
         Next
         Assert.Equal({"506|202612|20261210|1|8000|0|200"}, Income("契約者№ = 2"))
-        Assert.Equal({"200|8000|0"}, Plan("200"))
+        Assert.Equal({"200|20261210|8000|0"}, Plan("200"))
         Assert.Equal(507, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
         Ui.Quit()
     End Sub
@@ -115,7 +117,7 @@ Public Class YK1I02Tests
         Assert.Equal({"508|202702|20261210|1|90000|0|108", "509|202702|20261210|11|5000|0|109",
                       "510|202703|20261210|1|90000|0|110", "511|202703|20261210|11|5000|0|111",
                       "512|202703|20261210|1|8000|0|300", "513|202703|20261210|7|20000|0|301"}, Income("1 = 1"))
-        Assert.Equal({"108|90000|9", "109|5000|9", "110|90000|9", "111|5000|9", "300|8000|9", "301|20000|9"}, Plan("108, 109, 110, 111, 300, 301"))
+        Assert.Equal({"108|20261210|90000|9", "109|20261210|5000|9", "110|20261210|90000|9", "111|20261210|5000|9", "300|20261210|8000|9", "301|20261210|20000|9"}, Plan("108, 109, 110, 111, 300, 301"))
         Assert.Equal(514, Value("SELECT 家賃収入№ FROM システムコントロール情報"))
         Ui.Quit()
     End Sub
