@@ -83,13 +83,13 @@ Partial Public Class GaidoSetProc
             objNM(3, intRowCount - 1).Value = ""
 
             '処理名
-            If VstrGD_r(6) = 1 And VstrGD_r(2) = 1 Then
+            If VstrGD_r(10) = 1 And VstrGD_r(2) = 1 Then
                 objNM(3, intRowCount - 1).Value = "部　屋"
-            ElseIf VstrGD_r(6) = 1 And VstrGD_r(2) = 2 Then
+            ElseIf VstrGD_r(10) = 1 And VstrGD_r(2) = 2 Then
                 objNM(3, intRowCount - 1).Value = "駐車場"
-            ElseIf VstrGD_r(6) = 2 Then
+            ElseIf VstrGD_r(10) = 2 Then
                 objNM(3, intRowCount - 1).Value = "駐車場"
-            ElseIf VstrGD_r(6) = 3 Then
+            ElseIf VstrGD_r(10) = 3 Then
                 objNM(3, intRowCount - 1).Value = "土　地"
             Else
                 objNM(3, intRowCount - 1).Value = ""

@@ -390,10 +390,10 @@ Label00:
         sSQLc &= " 入金日 = '" & Sei_YMD & "',"
         sSQLc &= " 預かり金 = " & CDbl(Labe_Yokin.Text) & ","
         sSQLc &= " 入金金額 = " & w_Nyukin_Kei
-        ' The payment is marked complete only when the entered amount reaches the planned amount.
-        ' For example, planned 80000 and paid 80000 sets 9, while paid 50000 leaves the flag as it
+        ' The payment is marked complete only when the entered amount reaches the 税抜き金額.
+        ' For example, due 80000 and paid 80000 sets 9, while paid 50000 leaves the flag as it
         ' was.
-        If CDbl(w_Nyukin_Kei) >= CDbl(Nyu_Keikaku_read(11)) Then
+        If CDbl(w_Nyukin_Kei) >= CDbl(Nyu_Keikaku_read(22)) Then
             sSQLc &= ", 入金完了区分 = " & 9
         End If
         sSQLc &= " ,ＵＰＤ日付 = '" & UP_YMD & "',"

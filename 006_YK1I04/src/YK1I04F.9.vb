@@ -82,11 +82,7 @@ Partial Public Class YK1I04F
         KYK_ij = 1
         KYK_i = 2
 
-        If Label_Siharai.Text = "0" Then
-            SeisanKin = CDbl(Labe_Sasihiki.Text) * -1								'精算金支払
-        Else
-            SeisanKin = CDbl(Labe_Sasihiki.Text)									'精算金受取
-        End If
+        SeisanKin = CDbl(Labe_Sasihiki.Text)									'精算金（支払＋・徴収－）
 
 
         Do Until READ_NYK(KYK_r_max) = "EOF" Or READ_NYK(KYK_r_max) = "ERR"
@@ -353,8 +349,8 @@ Partial Public Class YK1I04F
             File_Read = File_Read & " 入金日 = " & "'" & Sei_YMD & "',"								'入金日
             File_Read = File_Read & " 入金金額 = " & CDbl(MoveWk) + CDbl(READ_NYK(18))				'入金金額
 
-            '入金完了区分（入金金額>=入金予定金額ならば完了とする）
-            If CDbl(MoveWk) + CDbl(READ_NYK(18)) >= CDbl(READ_NYK(11)) Then
+            '入金完了区分（入金金額>=税抜き金額ならば完了とする）
+            If CDbl(MoveWk) + CDbl(READ_NYK(18)) >= CDbl(READ_NYK(22)) Then
                 File_Read = File_Read & ", 入金完了区分 = 9"
             End If
 
@@ -629,11 +625,7 @@ Partial Public Class YK1I04F
         YYY_No = CDbl(SysCon_r(21))			'システムコントロール情報から家賃収入№取得
         KYK_ij = 1
         KYK_i = 1
-        If Label_Siharai.Text = "0" Then
-            SeisanKin = CDbl(Labe_Sasihiki.Text) * -1								'精算金支払
-        Else
-            SeisanKin = CDbl(Labe_Sasihiki.Text)
-        End If
+        SeisanKin = CDbl(Labe_Sasihiki.Text)									'精算金（支払＋・徴収－）
 
         Do Until READ_NYK(KYK_r_max) = "EOF" Or READ_NYK(KYK_r_max) = "ERR"
             READ_NYK = MltRead.DbIndxMltReadFuc(DB_KBN)			'次レコードリード
@@ -661,11 +653,10 @@ Partial Public Class YK1I04F
             File_Read = ""
             File_Read = File_Read & "UPDATE 入金予定情報 SET "
             File_Read = File_Read & " 入金日 = " & "'" & Rec_Upd_YMD & "',"							'入金日
-            File_Read = File_Read & " 預かり金 = " & CStr(CDbl(Labe_Yokin.Text)) & ","			'預かり金
             File_Read = File_Read & " 入金金額 = " & CDbl(READ_NYK(18)) - CDbl(Rec_Upd_Sagaku(CInt(CDbl(READ_NYK(4)))))				'入金金額
 
-            '入金完了区分（入金金額>=入金予定金額ならば完了とする）
-            If CDbl(READ_NYK(18)) - CDbl(Rec_Upd_Sagaku(CInt(CDbl(READ_NYK(4))))) >= CDbl(READ_NYK(11)) Then
+            '入金完了区分（入金金額>=税抜き金額ならば完了とする）
+            If CDbl(READ_NYK(18)) - CDbl(Rec_Upd_Sagaku(CInt(CDbl(READ_NYK(4))))) >= CDbl(READ_NYK(22)) Then
                 File_Read = File_Read & ", 入金完了区分 = 9"
             End If
 
