@@ -468,6 +468,7 @@ Public Class YK1P08F
         i = 0
         Yatin_Sum = 0
         Cal1_Zanyatin = 0
+        Labe_MiNyuGouKei.Text = ""
 
 
         ' The two-digit era year plus the era start year gives the western year. For example,
@@ -477,10 +478,10 @@ Public Class YK1P08F
         '11/04修正
         wk_Syori_NYMD = Format(CInt(Syori_Nengetu), "00") & Text_MM.Text
 
-        ' Result columns by index: 0 契約者№, 1 物件コード, 2 物件区分, 3 貸付区分, 4 契約№, 5 scheduled sum, 6 paid
+        ' Result columns by index: 0 契約者№, 1 物件コード, 2 物件区分, 3 貸付区分, 4 契約№, 5 税抜き金額 sum, 6 paid
         ' sum. The grouping also includes 賃貸契約№, which is not selected, so several grid rows can
         ' show the same visible keys.
-        Strsql = "SELECT 契約者№, 物件コード, 物件区分, 貸付区分, 契約№, SUM(入金予定金額), SUM(入金金額) "
+        Strsql = "SELECT 契約者№, 物件コード, 物件区分, 貸付区分, 契約№, SUM(税抜き金額), SUM(入金金額) "
         Strsql = Strsql & " FROM 入金予定情報 "
         Strsql = Strsql & " WHERE 処理月 <= " & wk_Syori_NYMD
         Strsql = Strsql & " GROUP BY 契約者№,物件コード,物件区分,貸付区分,契約№,賃貸契約№"
