@@ -416,6 +416,19 @@ CREATE TABLE 保証金敷金管理表 (
     作成日 VARCHAR(8)
 );
 
+CREATE TABLE 入金一覧表 (
+    入金年月 VARCHAR(20),
+    入金日 VARCHAR(8),
+    物件コード VARCHAR(6),
+    物件名称 VARCHAR(20),
+    契約№ VARCHAR(6),
+    氏名 VARCHAR(10),
+    管理項目名 VARCHAR(10),
+    入金金額 CURRENCY,
+    振込手数料 CURRENCY,
+    作成日 VARCHAR(8)
+);
+
 -- Names starting with a digit must be quoted in SQLite.
 CREATE TABLE 入金実績一覧表 (
     物件名称 VARCHAR(20),

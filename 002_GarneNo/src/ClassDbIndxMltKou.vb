@@ -4,7 +4,7 @@ Imports System.Data.OracleClient
 ''' <summary>
 ''' Holds one connection, command and transaction per provider in fields, so calls must run in order
 ''' on the same instance: open, then any number of statements, then close. Every method returns the
-''' text "True" or "False".
+''' text "True" or "False". DbIndxMltKouFuc's Prm are the values of the SQL's ? placeholders, in order (MDB).
 ''' </summary>
 Public Class ClassDbIndxMltKou
     ''SQLサーバ
@@ -80,7 +80,7 @@ LogOuT:
         Return CStr(False)
     End Function
 
-    Public Function DbIndxMltKouFuc(ByVal DB_Kbn As String, ByVal Sql As String) As String
+    Public Function DbIndxMltKouFuc(ByVal DB_Kbn As String, ByVal Sql As String, ByVal ParamArray Prm() As Object) As String
         Dim InI As New ClassIni
         Dim ErRG As New ClassErrRog
         If DB_Kbn = "SQL" Then
@@ -101,6 +101,10 @@ LogOuT:
         If DB_Kbn = "MDB" Then
             Try
                 MdbDBSql.CommandText = Sql
+                MdbDBSql.Parameters.Clear()
+                For Each P As Object In Prm
+                    MdbDBSql.Parameters.AddWithValue("?", P)
+                Next
                 MdbDBSql.ExecuteNonQuery()
             Catch ex As Exception
                 MdbDBTrn.Rollback()

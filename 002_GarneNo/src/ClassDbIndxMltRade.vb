@@ -5,6 +5,7 @@ Imports System.Data.OracleClient
 ''' マルチレコード読取クラス：DbIndxMltRadeOpenFnc で SQL の結果を読み込み、DbIndxMltReadFuc で１行ずつ返す。
 ''' 配列の形は ClassDbIndxMSTRead と同じ（項目値＋最後に状態）。
 ''' Open の状態は件数（０件は "EOF"、エラーは "ERR"）、Read の状態は ""、最終行の次は "EOF"。
+''' Prm は SQL の ? に順に渡す値（MDB）。
 ''' </summary>
 Public Class ClassDbIndxMltRade
     Dim RdTbl As DataTable                  '読込結果
@@ -13,7 +14,8 @@ Public Class ClassDbIndxMltRade
     Public Function DbIndxMltRadeOpenFnc(ByVal DB_KBN As String, _
                                          ByVal COMKBN As String, _
                                          ByVal SQL As String, _
-                                         ByVal Tbl_NM As String) As String()
+                                         ByVal Tbl_NM As String, _
+                                         ByVal ParamArray Prm() As Object) As String()
         Dim dsO As New DataSet(Tbl_NM)
         Dim IniFile As New ClassIni
         Dim ExpErr As New ClassErrRog
@@ -32,6 +34,9 @@ Public Class ClassDbIndxMltRade
                 Dim SqlCnnM As New OleDbConnection
                 SqlCnnM.ConnectionString = IniFile.ComminiRard(COMKBN)
                 Dim MDB_CNT As New OleDbDataAdapter(SQL, SqlCnnM)
+                For Each P As Object In Prm
+                    MDB_CNT.SelectCommand.Parameters.AddWithValue("?", P)
+                Next
                 MDB_CNT.Fill(dsO, Tbl_NM)
                 SqlCnnM.Dispose()
             End If

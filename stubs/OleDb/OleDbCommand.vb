@@ -1,5 +1,6 @@
 ' Replacement for the Access (Jet) engine: System.Data.OleDb's command, handed on to SQLite (Mono.Data.Sqlite).
-' The given Jet SQL is passed on as it is, except that names starting with a digit are quoted.
+' The given Jet SQL is passed on as it is, except that names starting with a digit are quoted; the values
+' of its ? placeholders are bound in the order they were added.
 Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
@@ -10,6 +11,7 @@ Namespace Global.System.Data.OleDb
         Public Property CommandText As String = ""
         Public Property Connection As OleDbConnection
         Public Property Transaction As OleDbTransaction
+        Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
         End Sub
@@ -27,6 +29,9 @@ Namespace Global.System.Data.OleDb
             Dim Sql As String = DigitName.Replace(CommandText, Function(m) If(m.Groups(1).Success, m.Value, """" & m.Value & """"))
             Dim Cmd As New SqliteCommand(Sql, Connection.Inner)
             If Transaction IsNot Nothing Then Cmd.Transaction = Transaction.Inner
+            For Each V As Object In Parameters.Values
+                Cmd.Parameters.Add(New SqliteParameter With {.Value = V})
+            Next
             Return Cmd
         End Function
 
@@ -43,6 +48,18 @@ Namespace Global.System.Data.OleDb
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
+    End Class
+
+    Friend Class OleDbParameterCollection
+        Friend ReadOnly Values As New List(Of Object)
+
+        Public Sub AddWithValue(ByVal parameterName As String, ByVal value As Object)
+            Values.Add(value)
+        End Sub
+
+        Public Sub Clear()
+            Values.Clear()
+        End Sub
     End Class
 
     Friend Class OleDbTransaction
@@ -62,14 +79,14 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Friend Class OleDbDataAdapter
-        Private Cmd As OleDbCommand
+        Public ReadOnly Property SelectCommand As OleDbCommand
 
         Public Sub New(ByVal selectCommandText As String, ByVal conn As OleDbConnection)
-            Cmd = New OleDbCommand(selectCommandText, conn)
+            SelectCommand = New OleDbCommand(selectCommandText, conn)
         End Sub
 
         Public Function Fill(ByVal ds As DataSet, ByVal srcTable As String) As Integer
-            Using Adp As New SqliteDataAdapter(Cmd.Build())
+            Using Adp As New SqliteDataAdapter(SelectCommand.Build())
                 Return Adp.Fill(ds, srcTable)
             End Using
         End Function
