@@ -1,8 +1,4 @@
 Imports GarneNo
-Imports GaidoDsp
-Imports CrystalDecisions.CrystalReports.Engine
-Imports CrystalDecisions.Shared
-Imports CrystalDecisions.Windows.Forms
 
 Public Class YK1P07F
 
