@@ -10,7 +10,7 @@ Public Class MenusTests
         Ui.WaitForm("YKMN00F")
         For Each Menu In {"1:YKMN01:1 YK1M07,2 YK1M06,3 YK1M05,4 YK1M04,6 YK1M08",
                           "2:YKMN02:1 YK1I01,2 YK1I02,3 YK1I03,4 YK1I04,5 YK1I05",
-                          "3:YKMN03:01 YK1P01,02 YK1P02,03 YK1P03,04 YK1P04,05 YK1P05,06 YK1P06,08 YK1P08,09 YK1P09,10 YK1P10",
+                          "3:YKMN03:01 YK1P01,02 YK1P02,03 YK1P03,04 YK1P04,05 YK1P05,06 YK1P06,07 YK1P07,08 YK1P08,09 YK1P09,10 YK1P10",
                           "4:YKMN04:1 YK1P11"}
             Dim Part = Menu.Split(":"c)
             Ui.Keys(Part(0) & "{ENTER}")

@@ -579,7 +579,11 @@ Partial Public Class YK1I02F
                 ky_bf_Str = ky_bf_Str + "UPDATE 入金予定情報 SET "
 
                 ky_bf_Str = ky_bf_Str + " 入金金額 = " + wk_Kin_Syu
-                ky_bf_Str = ky_bf_Str + ", 入金日 = '" + Nyu_YYYYMMDD + "' "
+                If CDbl(wk_Kin_Syu) = 0 Then
+                    ky_bf_Str = ky_bf_Str + ", 入金日 = '" + "00000000" + "' "
+                Else
+                    ky_bf_Str = ky_bf_Str + ", 入金日 = '" + Nyu_YYYYMMDD + "' "
+                End If
 
                 If CDbl(wk_Kin_Syu) >= CDbl(Karray(22)) Then
                     ky_bf_Str = ky_bf_Str + ", 入金完了区分 = 9"
