@@ -32,14 +32,15 @@ Public Class MenusTests
                                        End Function), Program)
                 ' The program that the menu (in this process) started ([.] keeps pgrep's own command line out). Esc goes
                 ' to its window, focused, as a user types it, and again while it runs (a key before it has its focus is lost).
-                Dim Running = "/proc/" & Ui.Run("pgrep -n -P " & Process.GetCurrentProcess().Id & " -f " & Program & "[.]exe")(0)
+                Dim Pid = Ui.Run("pgrep -n -P " & Process.GetCurrentProcess().Id & " -f " & Program & "[.]exe")(0)
+                Dim Running = "/proc/" & Pid
                 Threading.Thread.Sleep(1000)
                 Dim Ended = Ui.WaitFor(Function()
                                            If Directory.Exists(Running) Then Ui.XDoTool("windowfocus --sync " & Window & " key Escape")
                                            Return Ui.WaitFor(Function() Not Directory.Exists(Running), 3)
                                        End Function, 30)
                 ' A program that does not end is ended by its id, so that the menu does not wait for it.
-                If Not Ended Then Ui.Run("kill -9 " & Path.GetFileName(Running))
+                If Not Ended Then Ui.Run("kill -9 " & Pid)
                 Assert.True(Ended, Program & " did not end on Esc")
             Next
             Ui.Keys("{ESC}")
