@@ -63,13 +63,16 @@ Public Class YK1P10F
 
     Dim Key_Up_Sw As String
     Dim Key_Dwn_Sw As String
+    Dim Key_F9_Sw As String
 
     Private Sub YK1P10F_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         Key_Dwn_Sw = ""
         Key_Up_Sw = ""
+        Key_F9_Sw = ""
 
         If Me.ActiveControl.Name <> "DataGridViewEX1" Then
+            If e.KeyCode = Keys.F9 Then Key_F9_Sw = "ON"
             If e.KeyCode = Keys.Enter Then
                 If e.Control = False Then
                     Me.SelectNextControl(Me.ActiveControl, Not e.Shift, True, True, True)
@@ -293,7 +296,7 @@ Public Class YK1P10F
 
     End Sub
     Private Sub Text_BukencD_T_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BukencD_T.Leave
-        If Key_Dwn_Sw = "ON" Or Key_Up_Sw = "ON" Then Exit Sub
+        If Key_Dwn_Sw = "ON" Or Key_Up_Sw = "ON" Or Key_F9_Sw = "ON" Then Exit Sub
 
         If Text_BukencD_T.Text = "" Then Text_BukencD_T.Text = "999999"
         '物件コードFromが大きい場合のチェック

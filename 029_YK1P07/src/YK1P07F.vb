@@ -50,13 +50,16 @@ Public Class YK1P07F
 
     Dim Key_Up_Sw As String
     Dim Key_Dwn_Sw As String
+    Dim Key_F9_Sw As String
 
     Private Sub YK1P07F_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         Key_Dwn_Sw = ""
         Key_Up_Sw = ""
+        Key_F9_Sw = ""
 
         If Me.ActiveControl.Name <> "DataGridViewEX1" Then
+            If e.KeyCode = Keys.F9 Then Key_F9_Sw = "ON"
             If e.KeyCode = Keys.Enter Then
                 If e.Control = False Then
                     Me.SelectNextControl(Me.ActiveControl, Not e.Shift, True, True, True)
@@ -228,7 +231,7 @@ Public Class YK1P07F
         If e.KeyCode = Keys.F9 Then Call Gaido_Dsp(32, Text_BukencD_T)
     End Sub
     Private Sub Text_BukencD_T_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_BukencD_T.Leave
-        If Key_Dwn_Sw = "ON" Or Key_Up_Sw = "ON" Then Exit Sub
+        If Key_Dwn_Sw = "ON" Or Key_Up_Sw = "ON" Or Key_F9_Sw = "ON" Then Exit Sub
 
         If Text_BukencD_T.Text = "" Then Text_BukencD_T.Text = "999999"
         '物件コードFromが大きい場合のチェック
