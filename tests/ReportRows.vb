@@ -38,6 +38,29 @@ INSERT INTO 家賃収入情報 VALUES (8,2,0,202605,'20260512',11,43,2,2,0,1,'�
 ")
     End Sub
 
-
+    ''' <summary>
+    ''' F9 on 物件コード To of a report for 令和08年04月: the property guide (000001, 000002), then F9 on its first
+    ''' line. To becomes 000001, the focus goes to 印刷, and 3 + Enter writes only that property's lines.
+    ''' </summary>
+    Public Sub PickTheLastPropertyInTheGuide(ByVal Program As String, ByVal Sql As String, ParamArray Expected() As String)
+        Env.NewDb()
+        Insert()
+        Ui.Start(Program)
+        Dim F = Ui.WaitForm(Program & "F")
+        Ui.Keys("{UP}{UP}08{ENTER}04{ENTER}{ENTER}{F9}")
+        Dim Codes = Ui.Get(Function()
+                               Dim G = CType(F.Controls.Find("DataGridViewEX1", True)(0), DataGridView)
+                               Return String.Join("|", G.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                           End Function)
+        Assert.Equal("000001|000002", Codes)
+        Ui.Keys("{F9}")
+        Assert.Equal("000001", Ui.Get(Function() F.Controls.Find("Text_BukencD_T", True)(0).Text))
+        Assert.Equal("Text_kaku", Focused(F))
+        Ui.Keys("3{ENTER}")
+        Assert.Equal(Expected, Lines(Sql))
+        Ui.Keys("{ESC}")
+        Assert.True(Ui.Ended(), Ui.State())
+        Assert.Empty(Env.Errors)
+    End Sub
 
 End Module

@@ -48,24 +48,7 @@ Public Class YK1P07Tests
 
     <Fact>
     Public Sub F9OnTheLastPropertyOpensTheGuideAndOnlyThePickedRangeIsListed()
-        Env.NewDb()
-        ReportRows.Insert()
-        Ui.Start("YK1P07")
-        Dim F = Ui.WaitForm("YK1P07F")
-        Ui.Keys("{UP}{UP}08{ENTER}04{ENTER}{ENTER}{F9}")
-        Dim Codes = Ui.Get(Function()
-                               Dim G = CType(F.Controls.Find("DataGridViewEX1", True)(0), DataGridView)
-                               Return String.Join("|", G.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
-                           End Function)
-        Assert.Equal("000001|000002", Codes)
-        Ui.Keys("{F9}")
-        Assert.Equal("000001", Ui.Get(Function() F.Controls.Find("Text_BukencD_T", True)(0).Text))
-        Assert.Equal("Text_kaku", Focused(F))
-        Ui.Keys("3{ENTER}")
-        Assert.Equal({"賃貸料", "敷金", "礼金"}, Lines("SELECT 管理項目名 FROM 入金一覧表 ORDER BY rowid"))
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
+        ReportRows.PickTheLastPropertyInTheGuide("YK1P07", "SELECT 管理項目名 FROM 入金一覧表 ORDER BY rowid", "賃貸料", "敷金", "礼金")
     End Sub
 
 End Class
