@@ -214,8 +214,9 @@ Partial Public Class GaidoSetProc
             '軽減消費税
             objNM(4, intRowCount - 1).Value = VstrGD_r(4)
 
-            ' These period dates have no zero check, so an empty start or end field makes CInt
-            ' fail.
+            ' These period dates are converted only when the start or end field holds a nonzero
+            ' value.
+            If Val(VstrGD_r(5)) <> 0 Then
             Wareki = Mid(VstrGD_r(5), 1, 4)
             Wareki = CStr(CInt(Wareki) - Kei_Seiyy)
             Wareki = Format(CInt(Wareki), "00")
@@ -224,13 +225,18 @@ Partial Public Class GaidoSetProc
             ' Example: start 20100401 and end 20100430 with offset 2000 give the short era name
             ' and 10/04/01 ～, then the short era name and 10/04/30.
             objNM(5, intRowCount - 1).Value = Wareki_NM_r & Wareki & "/" & Month & "/" & Day & " ～ "
+            Else
+                objNM(5, intRowCount - 1).Value = " ～ "
+            End If
 
+            If Val(VstrGD_r(6)) <> 0 Then
             Wareki = Mid(VstrGD_r(6), 1, 4)
             Wareki = CStr(CInt(Wareki) - Kei_Seiyy)
             Wareki = Format(CInt(Wareki), "00")
             Month = Mid(VstrGD_r(6), 5, 2)
             Day = Mid(VstrGD_r(6), 7, 8)
             objNM(5, intRowCount - 1).Value = objNM(5, intRowCount - 1).Value + Wareki_NM_r + Wareki + "/" + Month + "/" + Day
+            End If
 
             'コースＣＤ
             objNM(6, intRowCount - 1).Value = Format(CInt(VstrGD_r(10)), "000000")
