@@ -29,7 +29,7 @@ Public Class ClassChraTxt
     End Sub
     ' ############# キーイベント ------------------------------------------------------------
     Public Sub NomalBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles NomalBox.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
+        Dim KeyAscii As Integer = Asc(eventArgs.KeyChar)
         Dim txt As String
         With NomalBox
             txt = NomalBox.Text & ""
