@@ -128,14 +128,17 @@ Public Class ClassComboTxt
                 SqlCon.Dispose()
             Catch ex As Exception
                 ' Any failure jumps to ErrProc, which logs the SQL text and returns False.
+                If SqlDR IsNot Nothing Then SqlDR.Close()
+                SqlCon.Close()
                 GoTo ErrProc
             End Try
         End If
-        ' This branch has no Try, so an exception here goes to the caller and is not logged.
+        ' This branch has no Catch, so an exception here goes to the caller and is not logged.
         If DbKbn = "MDB" Then
             OledbCon.ConnectionString = IniClass.ComminiRard(kbnNM)
             OledbDA = New System.Data.OleDb.OleDbDataAdapter(SqlSET, OledbCon)
             OledbDA.Fill(Sqlds, Tbl_NM)
+            Try
             OledbCon.Open()
             OledbCm = New OleDbCommand(SqlSET, OledbCon)
             OledbDR = OledbCm.ExecuteReader
@@ -185,6 +188,10 @@ Public Class ClassComboTxt
             OledbDR.Dispose()
 
             OledbCon.Dispose()
+            Finally
+                If OledbDR IsNot Nothing Then OledbDR.Close()
+                OledbCon.Dispose()
+            End Try
         End If
         ' Any DbKbn other than SQL, MDB or ORA loads nothing and still returns True.
         If DbKbn = "ORA" Then
@@ -240,6 +247,8 @@ Public Class ClassComboTxt
                 OraDR.Dispose()
                 OraCon.Dispose()
             Catch ex As Exception
+                If OraDR IsNot Nothing Then OraDR.Close()
+                OraCon.Close()
                 GoTo ErrProc
             End Try
         End If
@@ -264,14 +273,13 @@ ErrProc:
         Iid = Val(strTxt)
         i = 0
         NOW_ID = -1
-        ' Selection is done by setting SelectedIndex on each item in turn, which raises the change
-        ' event each time. With no match, the last item stays selected and -1 is returned. An
-        ' empty combo returns -1 and its selection is left alone.
+        ' Items are compared without selecting them, and only a matching item is selected. With
+        ' no match, or with an empty combo, -1 is returned and the selection is left alone.
         Do Until i = objNM.Items.Count
-            objNM.SelectedIndex = i
-            ComboSet = objNM.SelectedItem
+            ComboSet = objNM.Items(i)
             ' CInt throws if an ID is not numeric.
             If CInt(ComboSet.ID.ToString) = Iid Then
+                objNM.SelectedIndex = i
                 NOW_ID = i
                 Exit Do
             End If
