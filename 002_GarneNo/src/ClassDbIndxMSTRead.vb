@@ -125,6 +125,9 @@ Public Class ClassDbIndxMSTRead
                 oRdrS.Dispose()
                 SqlCnnS.Dispose()
             Catch ex As Exception
+                If oRdrS IsNot Nothing Then oRdrS.Close()
+                If SqlCmdS IsNot Nothing Then SqlCmdS.Dispose()
+                SqlCnnS.Dispose()
                 ' If the failure happens before the field count is known, FIELD_CNT is still 0 and
                 ' "ERR" goes into element 0.
                 VAR_DATA(FIELD_CNT) = "ERR"
@@ -205,6 +208,9 @@ Public Class ClassDbIndxMSTRead
                 oRdrM.Dispose()
                 SqlCnnM.Dispose()
             Catch ex As Exception
+                If oRdrM IsNot Nothing Then oRdrM.Close()
+                If SqlCmdM IsNot Nothing Then SqlCmdM.Dispose()
+                SqlCnnM.Dispose()
                 VAR_DATA(FIELD_CNT) = "ERR"
                 GoTo LE_Exit
             End Try
@@ -283,6 +289,9 @@ Public Class ClassDbIndxMSTRead
                 oRdrX.Dispose()
                 SqlCnnX.Dispose()
             Catch ex As Exception
+                If oRdrX IsNot Nothing Then oRdrX.Close()
+                If SqlCmdX IsNot Nothing Then SqlCmdX.Dispose()
+                SqlCnnX.Dispose()
                 VAR_DATA(FIELD_CNT) = "ERR"
                 GoTo LE_Exit
             End Try
