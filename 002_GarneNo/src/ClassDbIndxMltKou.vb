@@ -174,7 +174,10 @@ LogOuT:
                 ' cleanup.
                 SqlDBTrn.Commit()
             Catch ex As Exception
-                SqlDBTrn.Rollback()
+                Try
+                    SqlDBTrn.Rollback()
+                Catch
+                End Try
                 SqlDBcn.Close()
                 SqlDBSql.Dispose()
                 SqlDBcn.Dispose()
@@ -189,7 +192,10 @@ LogOuT:
             Try
                 MdbDBTrn.Commit()
             Catch ex As Exception
-                MdbDBTrn.Rollback()
+                Try
+                    MdbDBTrn.Rollback()
+                Catch
+                End Try
                 MdbDBcn.Close()
                 MdbDBSql.Dispose()
                 MdbDBcn.Dispose()
@@ -203,7 +209,10 @@ LogOuT:
             Try
                 oraDBTrn.Commit()
             Catch ex As Exception
-                oraDBTrn.Rollback()
+                Try
+                    oraDBTrn.Rollback()
+                Catch
+                End Try
                 OraDBcn.Close()
                 OraDBSql.Dispose()
                 OraDBcn.Dispose()
@@ -217,5 +226,19 @@ LogOuT:
 LogOuT:
         ErRG.ErrLogTextOut(ClassItem.PgId & "(" & ClassItem.PgNM & ")", "DbIndxMltKouCloseFuc", "異常終了（致命的エラー）。") '###Debug
         Return CStr(False)
+    End Function
+    ''' <summary>
+    ''' For a failure that is not a statement's: like a failed statement, it undoes every statement
+    ''' run since open and closes the connection. After a failed statement it has nothing left to do.
+    ''' </summary>
+    Public Function DbIndxMltKouRollbackFuc(ByVal DB_Kbn As String) As String
+        Try
+            If DB_Kbn = "SQL" Then SqlDBTrn.Rollback() : SqlDBcn.Close()
+            If DB_Kbn = "MDB" Then MdbDBTrn.Rollback() : MdbDBcn.Close()
+            If DB_Kbn = "ORA" Then oraDBTrn.Rollback() : OraDBcn.Close()
+        Catch ex As Exception
+            Return CStr(False)
+        End Try
+        Return CStr(True)
     End Function
 End Class
