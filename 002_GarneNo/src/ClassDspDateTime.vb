@@ -26,13 +26,13 @@ Public Class ClassDspDateTime
         Dim I_JIKAN As String
         Dim NOW_YMD As Date = Date.Now
 
-        I_JIKAN = Format(Date.Now.Hour, "00") & "時" _
-                 & Format(Date.Now.Minute, "00") & "分" _
-                 & Format(Date.Now.Second, "00") & "秒"
+        I_JIKAN = Format(NOW_YMD.Hour, "00") & "時" _
+                 & Format(NOW_YMD.Minute, "00") & "分" _
+                 & Format(NOW_YMD.Second, "00") & "秒"
 
-        I_HIDUKE = Format(Date.Now.Year, "0000") & "年" _
-                 & Format(Date.Now.Month, "00") & "月" _
-                 & Format(Date.Now.Day, "00") & "日"
+        I_HIDUKE = Format(NOW_YMD.Year, "0000") & "年" _
+                 & Format(NOW_YMD.Month, "00") & "月" _
+                 & Format(NOW_YMD.Day, "00") & "日"
 
         If Not (DayOfWeek.Sunday <> NOW_YMD.DayOfWeek) Then
             YOUBI = "(日曜日)"
