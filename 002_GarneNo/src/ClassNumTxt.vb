@@ -121,9 +121,11 @@ Public Class ClassNumTxt
                             FixLen = Len(sTmp)
                         End If
 
-                        ' The new character is counted as if appended at the end. With MaxDecLen
+                        ' With the caret after the '.', the new character is counted as if appended at the end. With MaxDecLen
                         ' 2, "1.25" plus '7' gives 5 - 2 = 3 decimals and is refused.
-                        If Len(WkTextBox.Text & Chr(sKey)) - InStr(1, WkTextBox.Text & Chr(sKey), ".") > MaxDecLen Then
+                        If WkTextBox.SelectionStart < InStr(1, sTmp, ".") Then
+                            FixLen = FixLen + 1
+                        ElseIf Len(WkTextBox.Text & Chr(sKey)) - InStr(1, WkTextBox.Text & Chr(sKey), ".") > MaxDecLen Then
                             sKey = 0
                         End If
                     End If
@@ -203,7 +205,7 @@ Break:
         If IsNumeric(NumBox.Text) = True Then
             If MaxLen <> 0 Then
                 If InStr(1, NumBox.Text, ".") <> 0 Then
-                    FixLen = Len(Format(Fix(CLng(NumBox.Text)), "###0")) - 1
+                    FixLen = Len(Format(Fix(Math.Abs(CDbl(NumBox.Text))), "###0"))
                 ElseIf InStr(1, NumBox.Text, "-") <> 0 Then
                     FixLen = Len(Format(Fix(CLng(NumBox.Text)), "###0")) - 1
                 Else
@@ -226,8 +228,12 @@ Break:
             ' Zero padding is skipped with commas. Otherwise the integer part is padded to MaxLen
             ' digits, e.g. MaxLen 5 turns "42" into "00042", and MaxLen 0 adds nothing.
             If ZeroStart = True And Comma = False Then
-                For jc = MaxLen - Len(Format(Fix(Val(NumBox.Text)), "")) To 1 Step -1
-                    NumBox.Text = "0" & NumBox.Text
+                For jc = MaxLen - Len(Format(Fix(Math.Abs(Val(NumBox.Text))), "")) To 1 Step -1
+                    If Left(NumBox.Text, 1) = "-" Then
+                        NumBox.Text = "-0" & Mid(NumBox.Text, 2)
+                    Else
+                        NumBox.Text = "0" & NumBox.Text
+                    End If
                 Next
             End If
         End If
