@@ -454,7 +454,7 @@ Public Class ClassOrgGridSet
             End If
 
             'セルの表示域の調整
-            spaceBounds.Offset(cellStyle.Padding.Right, cellStyle.Padding.Top)
+            spaceBounds.Offset(cellStyle.Padding.Left, cellStyle.Padding.Top)
             spaceBounds.Width -= cellStyle.Padding.Horizontal
             spaceBounds.Height -= cellStyle.Padding.Vertical
 
