@@ -391,8 +391,8 @@ Partial Public Class YK1I02F
     End Sub
     Private Sub Text_MM_Leave(ByVal sender As Object, e As System.EventArgs) Handles Text_MM.Leave
         If Text_MM.Text <> "" Then
-            ' Compared as text against "01" and "12"; a rejected month is cleared and keeps focus.
-            If Text_MM.Text < "01" Or Text_MM.Text > "12" Then
+            ' Compared as a number against 1 and 12; a rejected month is cleared and keeps focus.
+            If Val(Text_MM.Text) < 1 Or Val(Text_MM.Text) > 12 Then
                 Text_MM.Text = ""
                 Text_MM.Focus()
                 Exit Sub
