@@ -75,6 +75,7 @@ Partial Public Class YK1I02F
                     ' The editor shows the value as a plain integer for typing. For example,
                     ' 1200.4 shows as 1200.
                     TextEditCtrl.Text = Format(CDbl(DataGridViewEXA1(colNo, rowNo).Value), "##0")
+                    RemoveHandler TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
                     AddHandler TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
                 End If
         End Select
