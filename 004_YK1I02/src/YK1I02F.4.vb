@@ -272,9 +272,9 @@ Partial Public Class YK1I02F
         ' once from the opened result and reused for every record read, so every record must have
         ' the same number of fields.
         Lenn = Idx_r.Length - 1
-        ' When nothing matches, the sub leaves here, before RowCount is set to 0 below, so the
-        ' grid keeps the rows it held before.
+        ' When nothing matches, the grid is emptied and the sub leaves here.
         If Idx_r(Lenn) = "EOF" Or Idx_r(Lenn) = "ERR" Then
+            Me.DataGridViewEX2.RowCount = Row_Idx
             Exit Sub
         End If
 
