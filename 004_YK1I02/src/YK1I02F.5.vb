@@ -374,6 +374,7 @@ Partial Public Class YK1I02F
         If Karray(Ny_CNT) <> "EOF" And Karray(Ny_CNT) <> "ERR" Then
         Else
             OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,読込できませんでした。(家賃収入情報)")
+            MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
             Return False
         End If
         Do Until Karray(Ny_CNT) = "EOF" Or Karray(Ny_CNT) = "ERR"
@@ -382,6 +383,7 @@ Partial Public Class YK1I02F
                 If Ny_MIX = "ON" Then 'ファイル内に予定が何行あるか
                     If File_Nyj_UP_Proc() = False Then
                         OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(家賃収入情報)")
+                        MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
                         Return False
                     End If
                 End If
@@ -392,6 +394,7 @@ Partial Public Class YK1I02F
             Else
                 If Ny_MIX = "ON" Then
                     If File_Nyj_UP_Proc() = False Then
+                        MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
                         Return False
                     End If
                     Nyj_No = Karray(26)
@@ -467,6 +470,7 @@ Partial Public Class YK1I02F
                 Karray = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, ky_bf_Str, "入金予定情報", "")
                 Ny_CNT = Karray.Length - 1
                 If Karray(Ny_CNT) = "EOF" Or Karray(Ny_CNT) = "ERR" Then
+                    MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
                     Return False
                 End If
 
@@ -602,6 +606,15 @@ Partial Public Class YK1I02F
                 End If
 
                 tmp_Ix = tmp_Ix + 1
+            ElseIf Row_idx > Max_Row_Cnt Or Tmp_Grid_Ix(tmp_Ix) < Row_idx Or _
+                   (Tmp_Grid_Ix(tmp_Ix) = Row_idx And Tmp_Dsp_Ix(tmp_Ix) < Col_idx) Then
+                tmp_Ix = tmp_Ix + 1
+            Else
+                Col_idx = Col_idx + 1
+                If Col_idx > Max_Row_Retu Then
+                    Col_idx = 3
+                    Row_idx = Row_idx + 1
+                End If
             End If
         Loop
 
