@@ -61,17 +61,24 @@ Partial Public Class YK1I02F
 
         If ReadDATA(TBL_Count) = "EOF" Or ReadDATA(TBL_Count) = "ERR" Then
             Call OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,読込できませんでした。(家賃収入情報)")
+            Call MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
             Return False
         Else
 
             Do
                 ReadDATA = MltRead.DbIndxMltReadFuc(DB_KBN)
+                If ReadDATA(TBL_Count) = "ERR" Then
+                    Call OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,読込できませんでした。(家賃収入情報)")
+                    Call MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
+                    Return False
+                End If
                 If ReadDATA(TBL_Count) = "EOF" Or ReadDATA(TBL_Count) = "ERR" Then
                     ' The last group never sees a change of number, so it is applied here at end
                     ' of data.
                     If KEKKA = "ON" Then
                         If File_Nyj_UP_Proc() = False Then
                             Call OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(家賃収入情報)")
+                            Call MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
                             Return False
                         End If
                     End If
@@ -91,6 +98,7 @@ Partial Public Class YK1I02F
                         ' applied before New_Kin is restarted.
                         If KEKKA = "ON" Then '入金予定№が異なっている時
                             If File_Nyj_UP_Proc() = False Then
+                                Call MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
                                 Return False
                             End If
                         End If
@@ -104,7 +112,7 @@ Partial Public Class YK1I02F
 
                 End If
 
-                ' ERR ends the loop the same way as EOF, and the delete below still runs.
+                ' EOF ends the loop, and the delete below then runs.
                 If ReadDATA(TBL_Count) = "EOF" Or ReadDATA(TBL_Count) = "ERR" Then
                     Exit Do
                 End If
