@@ -381,6 +381,9 @@ Partial Public Class YK1I03F
         If Key_Dwn_Sw = "ON" Then              ' ↓キー操作チェック
             Exit Sub
         End If
+        If Key_F9_Sw = "ON" Then               ' F9キー操作チェック
+            Exit Sub
+        End If
         ' An empty lending type becomes "0", so the query below filters on 貸付区分 = 0 instead of
         ' leaving the filter out.
         If Text_KashiKbn.Text = "" Then
