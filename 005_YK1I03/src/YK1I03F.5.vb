@@ -354,6 +354,10 @@ Partial Public Class YK1I03F
         If ret_array(SQLcnt) = "EOF" Then
             Return True
         End If
+        If ret_array(SQLcnt) = "ERR" Then
+            Call OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,読込できませんでした。(家賃収入情報)")
+            Return False
+        End If
 
         ret_array = MltRead.DbIndxMltReadFuc(DB_KBN)
         Yr = ""
