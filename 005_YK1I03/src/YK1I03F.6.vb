@@ -100,7 +100,8 @@ Partial Public Class YK1I03F
         DB_ACCR_Name = DB_ACCR_Name & " ORDER BY 物件コード"
         DB_ACCR_RS = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, DB_ACCR_Name, "物件デｨテール１情報", "")
         Dim i As Integer = DB_ACCR_RS.Length - 1
-        If DB_ACCR_RS(i) = "EOF" And DB_ACCR_RS(i) = "ERR" Then
+        If DB_ACCR_RS(i) = "EOF" Or DB_ACCR_RS(i) = "ERR" Then
+            MltIO.DbIndxMltKouCloseFuc(DB_KBN)
             Return True
         End If
 
