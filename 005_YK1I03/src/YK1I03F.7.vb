@@ -95,7 +95,7 @@ Partial Public Class YK1I03F
         strSQLStreing = strSQLStreing & " 更新回数 = " & read_T_Hed(1)
         If MltIO.DbIndxMltKouFuc(DB_KBN, strSQLStreing) = False Then
             OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(システムコントロール情報)")
-            Return False
+            GoTo F
         End If
 
         '--------------------------------------------------------------
@@ -112,7 +112,8 @@ Partial Public Class YK1I03F
         '物件デｨテール１情報の読込()
         u_read_r = CType(MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, YY, "物件デｨテール１情報", ""), Object())
         J = u_read_r.Length - 1                                             '配列数
-        If u_read_r(J) = "EOF" And u_read_r(J) = "ERR" Then
+        If u_read_r(J) = "EOF" Or u_read_r(J) = "ERR" Then
+            MltIO.DbIndxMltKouCloseFuc(DB_KBN)
             Return True
         End If
 
@@ -152,7 +153,7 @@ Partial Public Class YK1I03F
         End If
 
         If TinKeyDtl_tbl_read() = False Then
-            Return False
+            GoTo F
         End If
 
         Select Case Val(read_T_Hed(8))
@@ -488,6 +489,7 @@ Partial Public Class YK1I03F
 
         Return True
 F:
+        MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
         Return False
     End Function
 
