@@ -84,7 +84,8 @@ Partial Public Class YK1I03F
         SqlStr &= " ORDER BY 物件コード"
         Buken_r = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, SqlStr, "物件デｨテール１情報", "")
         Rec_Cnt = Buken_r.Length - 1
-        If Buken_r(Rec_Cnt) = "EOF" And Buken_r(Rec_Cnt) = "ERR" Then
+        If Buken_r(Rec_Cnt) = "EOF" Or Buken_r(Rec_Cnt) = "ERR" Then
+            MltIO.DbIndxMltKouCloseFuc(DB_KBN)
             Return True
         End If
 
@@ -120,6 +121,7 @@ Partial Public Class YK1I03F
 
         '賃貸契約ディテール情報READ
         If TinKeyDtl_tbl_read() = False Then
+            MltIO.DbIndxMltKouRollbackFuc(DB_KBN)
             Return False
         End If
 
