@@ -28,6 +28,7 @@ Partial Public Class YK1I04F
         Wareki_NM = Iniset.ComminiRard("Wareki")
         If Wareki_NM = "" Then Application.Exit() : Exit Sub
         '
+        If Iniset.ComminiRard("Wareki_Sta_yy") = "" Then Application.Exit() : Exit Sub
         Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
         ' A missing or zero start year ends the program, because the era year below subtracts from
         ' it.
@@ -288,6 +289,7 @@ Partial Public Class YK1I04F
         wk_sql &= " 賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№,賃貸契約ヘッダー情報.契約者№"
 
         If GaidoSet.Tbl_Sel_Set_7(DataGridViewEX2, DB_KBN, DB_SET, wk_sql) = True Then
+            Grd_Dsp_No = 7
             If DataGridViewEX2.RowCount = 1 Then
                 '賃貸契約№
                 Tintai_Keiyaku_No = DataGridViewEX2.Rows(0).Cells(5).Value
