@@ -149,9 +149,8 @@ Partial Public Class YK1I04F
     End Sub
 
     Private Sub Text_MM_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_MM.Leave
-        ' The comparison is textual, so two-digit text is expected. "05" passes, while "00" and
-        ' "13" are cleared.
-        If Text_MM.Text <> "" AndAlso (Text_MM.Text < "01" Or Text_MM.Text > "12") Then
+        ' The comparison is numeric, so "5" and "05" pass, while "00" and "13" are cleared.
+        If Text_MM.Text <> "" AndAlso (Val(Text_MM.Text) < 1 Or Val(Text_MM.Text) > 12) Then
             Text_MM.Text = ""
             Text_MM.Focus()
         End If
@@ -313,11 +312,12 @@ Partial Public Class YK1I04F
             Case 1
                 TextEditCtrl = CType(e.Control, DataGridViewTextBoxEditingControl)
                 ' Separators are removed for editing, e.g. "1,200" shows as "1200". The digit
-                ' filter is attached only when the cell already holds text.
+                ' filter is attached whether or not the cell already holds text.
                 If TextEditCtrl.Text <> "" Then
                     TextEditCtrl.Text = Format(CDbl(DataGridViewEXA1(colNo, rowNo).Value), "##0")
-                    AddHandler TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
                 End If
+                RemoveHandler TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
+                AddHandler TextEditCtrl.KeyPress, AddressOf TextEditCtrl_KeyPress
         End Select
 
         If TypeOf e.Control Is DataGridViewTextBoxEditingControl Then
@@ -334,7 +334,7 @@ Partial Public Class YK1I04F
     End Sub
 
     Private Sub DataGridViewEXA1_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles DataGridViewEXA1.PreviewKeyDown
-        If e.KeyCode = Keys.Up Then
+        If e.KeyCode = Keys.Up AndAlso sender IsNot DataGridViewEXA1 Then
             Text_DD.Focus()
         End If
     End Sub
