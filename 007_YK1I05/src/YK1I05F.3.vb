@@ -105,7 +105,7 @@ Partial Public Class YK1I05F
                     Else
                         ' Grd_Dsp_No is a String, so 10 is stored as "10". Each F5 handler that
                         ' shows a multi-row list sets its own value in Dgex1_10_SW: "02" from the
-                        ' property code and "04" from the contract number.
+                        ' property code, "03" from the lease type and "04" from the contract number.
                         Grd_Dsp_No = 10
                         Me.Dgex1_10_SW = "02"
                         DataGridViewEX1.Focus()
@@ -307,6 +307,7 @@ Partial Public Class YK1I05F
                         DataGridViewEX1.RowCount = 0
                     Else
                         Grd_Dsp_No = 10
+                        Me.Dgex1_10_SW = "03"
                         DataGridViewEX1.Focus()
                     End If
                 Else
