@@ -137,9 +137,9 @@ Partial Public Class YK1I05F
 
     Private Sub Text_MM_f_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_MM_f.Leave
         If Text_MM_f.Text <> "" Then
-            ' This is a text comparison, so it holds only for two-digit input. "2" sorts after
-            ' "12" and is cleared, while "1" passes.
-            If Text_MM_f.Text < "01" Or Text_MM_f.Text > "12" Then
+            ' The month is compared as a number, so one-digit and two-digit input are both
+            ' accepted when they fall between 1 and 12.
+            If Val(Text_MM_f.Text) < 1 Or Val(Text_MM_f.Text) > 12 Then
                 Text_MM_f.Text = ""
                 Text_MM_f.Focus()
             End If
@@ -250,7 +250,7 @@ Partial Public Class YK1I05F
 
     Private Sub Text_MM_t_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_MM_t.Leave
         If Text_MM_t.Text <> "" Then
-            If Text_MM_t.Text < "01" Or Text_MM_t.Text > "12" Then
+            If Val(Text_MM_t.Text) < 1 Or Val(Text_MM_t.Text) > 12 Then
                 Text_MM_t.Text = ""
                 Text_MM_t.Focus()
             End If
