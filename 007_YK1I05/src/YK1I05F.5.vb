@@ -530,6 +530,8 @@ Partial Public Class YK1I05F
             ' Val turns a non-numeric entry into 0.
             sqlTxt = "SELECT * FROM 物件ヘッダー情報 WHERE 物件コード = " & Val(Text_BuKenCD.Text) & " AND "
             sqlTxt = sqlTxt & "貸付区分 = " & Val(Text_KashiKbn.Text)
+        Else
+            Exit Sub
         End If
         Tin_HedRr = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, sqlTxt, "物件ヘッダー情報", "物件ヘッダー情報は存在しません。")
 
