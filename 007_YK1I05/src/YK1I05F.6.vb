@@ -364,7 +364,7 @@ Partial Public Class YK1I05F
         Text_Kin09.Text = ""
         Text_kin10.Text = ""
 
-        For T_OUT_FLG = 0 To 8
+        For T_OUT_FLG = 0 To 9
             KIN_NM(T_OUT_FLG) = ""
             KIN_NM_CD(T_OUT_FLG) = ""
             DT2_ADD_KBN(T_OUT_FLG) = "0"
