@@ -132,7 +132,7 @@ Public Class YK1M00F
             Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = CInt(Val(Iniset.ComminiRard("Wareki_Sta_yy")))
         ' A start year of 0 is treated as missing and closes the application.
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
