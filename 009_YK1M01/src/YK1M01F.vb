@@ -875,8 +875,8 @@ Public Class YK1M01F
             SQLSTR = SQLSTR & " 入金処理表示位置 = " & Val(Text_NyuIti.Text) & ", "
             SQLSTR = SQLSTR & " 解約精算表示位置 = " & Val(Text_SeiIti.Text) & ", "
             SQLSTR = SQLSTR & " 金額分割優先順位 = " & Val(Text_KinBun.Text) & ", "
-            SQLSTR = SQLSTR & " ＵＰＤ日付 = " & UpDate & ", "
-            SQLSTR = SQLSTR & " ＵＰＤ時間 = " & UpTime & " "
+            SQLSTR = SQLSTR & " ＵＰＤ日付 = '" & UpDate & "', "
+            SQLSTR = SQLSTR & " ＵＰＤ時間 = '" & UpTime & "' "
             SQLSTR = SQLSTR & " WHERE "
             ' The code is only used as the key. Typing a different code reloads the record through
             ' Text_KouCd_Leave and resets Up_Md before a confirm.
