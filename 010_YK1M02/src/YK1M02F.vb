@@ -69,7 +69,7 @@ Public Class YK1M02F
             Exit Sub
         End If
 
-        Wareki_Sta_yy = CInt(Iniset.ComminiRard("Wareki_Sta_yy"))
+        Wareki_Sta_yy = CInt(Val(Iniset.ComminiRard("Wareki_Sta_yy")))
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub
@@ -930,9 +930,9 @@ Public Class YK1M02F
             SQLCmd = SQLCmd & " 更新出力区分 = " & Val(Text_kousinkbn.Text) & ", "
 
             '09
-            SQLCmd = SQLCmd & " ＵＰＤ日付 = " & YMD & ", "
+            SQLCmd = SQLCmd & " ＵＰＤ日付 = '" & YMD & "', "
             '10
-            SQLCmd = SQLCmd & " ＵＰＤ時間 = " & HMS & " "
+            SQLCmd = SQLCmd & " ＵＰＤ時間 = '" & HMS & "' "
             '00
             SQLCmd = SQLCmd & " WHERE "
             SQLCmd = SQLCmd & " 物件区分 = " & Val(Text_bukenkbn.Text) & " AND "
