@@ -115,7 +115,12 @@ Public Class YK1M03F
             Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Dim WK_StaYY As String = Iniset.ComminiRard("Wareki_Sta_yy")
+        If WK_StaYY = "" Then
+            Application.Exit()
+            Exit Sub
+        End If
+        Wareki_Sta_yy = WK_StaYY
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub
@@ -1098,7 +1103,7 @@ Public Class YK1M03F
             ' order.
             If WK_Int1 < WK_Int2 Then
             Else
-                Text_KIKAN_TODD.Focus()
+                Text_LOCK_YY.Focus()
                 Exit Sub
             End If
 
@@ -1381,6 +1386,7 @@ Public Class YK1M03F
         Else
             WK_HIWARIKEISAN = Text_HIWARIKEISAN.Text
             WK_HIWARIKOTEI = Text_HIWARIKOTEI.Text
+            If WK_HIWARIKOTEI = "" Then WK_HIWARIKOTEI = "0"
         End If
 
         'Update日付
