@@ -323,9 +323,8 @@ Partial Public Class YK1M05F
 
         up_mode = 0
         ' Only 1 confirms. Up_Md 0 gives up_mode 1 and Up_Md 1 gives up_mode 2; any other digit or
-        ' Up_Md leaves up_mode 0 and keeps focus here. CDbl raises if the box is empty at this
-        ' point.
-        If CDbl(Text_kaku.Text) = 1 Then
+        ' Up_Md leaves up_mode 0 and keeps focus here. An empty box also leaves up_mode 0.
+        If Text_kaku.Text <> "" AndAlso CDbl(Text_kaku.Text) = 1 Then
             If CDbl(Up_Md) = 0 Then
                 up_mode = 1
             ElseIf CDbl(Up_Md) = 1 Then
