@@ -305,7 +305,7 @@ Partial Public Class YK1M05F
                             DataGridViewEX2.Rows(Row_Idx - 1).Cells(IDX).Value = ""
                         Next
                         DataGridViewEX2.RowCount = Row_Idx - 1
-                        Exit While
+                        Exit For
                     End If
                 End While
                 For IDX = 0 To Max_Col
