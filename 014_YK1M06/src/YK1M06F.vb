@@ -100,7 +100,7 @@ Public Class YK1M06F
         ''年月日（和暦）条件
         Wareki_NM = Iniset.ComminiRard("Wareki")                 '和暦設定
         If Wareki_NM = "" Then Application.Exit() : Exit Sub
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")       '和暦開始年
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))       '和暦開始年
         ' A start year of 0 counts as missing, the same as an empty string above.
         If Wareki_Sta_yy = 0 Then Application.Exit() : Exit Sub
         '画面上部表示エリア編集
@@ -465,7 +465,7 @@ Public Class YK1M06F
     'Text_DelMMのLeave時の処理
     Private Sub Text_DelMM_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_DelMM.Leave
         ' With no deletion year, any month or day that was typed is overwritten with "00".
-        If CDbl(Text_DelYY.Text) = 0 Then
+        If Val(Text_DelYY.Text) = 0 Then
             Text_DelMM.Text = "00"  '内容に関係なく月は"００"にする
             Text_DelDD.Text = "00"  '月がゼロの時は日もゼロにする
             Exit Sub
