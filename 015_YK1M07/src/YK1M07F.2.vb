@@ -259,7 +259,7 @@ Partial Public Class YK1M07F
             WK_SQL = WK_SQL & " 物件ヘッダー情報.物件名, 賃貸契約ヘッダー情報.貸付区分, 賃貸契約ヘッダー情報.契約№,"
             WK_SQL = WK_SQL & " 賃貸契約ヘッダー情報.契約期間FROM, 賃貸契約ヘッダー情報.契約期間TO, 賃貸契約ヘッダー情報.解約日"
             WK_SQL = WK_SQL & " FROM (賃貸契約ヘッダー情報 INNER JOIN 契約者情報 ON 賃貸契約ヘッダー情報.契約者№ = 契約者情報.契約者№)"
-            WK_SQL = WK_SQL & " INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分) AND"
+            WK_SQL = WK_SQL & " INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件区分 = 物件ヘッダー情報.物件区分) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分) AND"
             WK_SQL = WK_SQL & " (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード)"
             ' Val turns the contract text into a number, so only a number reaches the SQL. A blank
             ' or non-numeric box gives 0.
