@@ -468,6 +468,9 @@ Partial Public Class YK1M07F
                     WorkInf = "SELECT * FROM 物件ヘッダー情報 WHERE 物件コード = " & NumLiteral(Text_BuKenCD.Text) & " AND "
                     WorkInf = WorkInf & "物件区分 = " & NumLiteral(Text_BukenKbn.Text) & " AND "
                     WorkInf = WorkInf & "貸付区分 = " & NumLiteral(Text_KashiKbn.Text)
+                Else
+                    'レコードなし→貸付区分未入力
+                    Exit Sub
                 End If
 
             End If
