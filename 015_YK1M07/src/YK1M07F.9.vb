@@ -411,13 +411,13 @@ Partial Public Class YK1M07F
             End If
             '何も入っていないとき
             If wkesu = "" Then
-                wkesu = "000000000"
+                wkesu = "00000000"
             End If
 
             'SQL文組立
             WHERE_CLAUSE = ""
             WHERE_CLAUSE = WHERE_CLAUSE & "UPDATE 物件デｨテール１情報 SET "                '更新テーブル
-            WHERE_CLAUSE = WHERE_CLAUSE & " 空室年月日 = " & wkesu & " "                  '空室年月日
+            WHERE_CLAUSE = WHERE_CLAUSE & " 空室年月日 = '" & wkesu & "' "                  '空室年月日
             WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
             WHERE_CLAUSE = WHERE_CLAUSE & " 物件コード = " & Text_BuKenCD.Text & " AND "        '物件コード
             WHERE_CLAUSE = WHERE_CLAUSE & " 貸付区分 = " & Text_KashiKbn.Text & " AND "             '貸付区分
