@@ -250,10 +250,10 @@ Partial Public Class YK1M08F
     End Sub
     Private Sub Text_MM_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text_MM.Leave
         If Text_MM.Text <> "" Then
-            ' The comparison is textual, so only two-character text falls between "01" and "12". A
-            ' single "5" sorts after "12" and is cleared.
-            If Text_MM.Text < "01" _
-             Or Text_MM.Text > "12" Then
+            ' The comparison is numeric, so both "5" and "05" fall between 1 and 12 and are kept.
+            ' Anything outside that range is cleared.
+            If Val(Text_MM.Text) < 1 _
+             Or Val(Text_MM.Text) > 12 Then
                 Text_MM.Text = ""
                 Text_MM.Focus()
             End If
