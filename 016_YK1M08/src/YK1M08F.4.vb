@@ -116,6 +116,7 @@ Partial Public Class YK1M08F
 		End If
 
 		If e.KeyCode = Keys.F9 Then
+			If DataGridViewEX1.CurrentCell Is Nothing Then Exit Sub
 			wk_index = DataGridViewEX1.CurrentCell.RowIndex
 			If Grd_Dsp_No = "1" Then
 				Text_TinKeiNo.Text = DataGridViewEX1.Rows.Item(wk_index).Cells(0).Value
@@ -335,7 +336,7 @@ Partial Public Class YK1M08F
 
 	Private Sub Keiyaku_tbl_read()
 		Dim RecCount As Integer
-		Dim c_cmd As String = "SELECT * FROM 契約者情報" & " WHERE 契約者№ = " & Text_KeiYakuShyaNo.Text
+		Dim c_cmd As String = "SELECT * FROM 契約者情報" & " WHERE 契約者№ = " & Val(Text_KeiYakuShyaNo.Text)
 		Dim Keiyaku_r() As String
 
 		Keiyaku_r = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, c_cmd, "契約者情報", "契約者情報は存在しません。")
@@ -364,14 +365,14 @@ Partial Public Class YK1M08F
 		End If
 		If Text_BukenKbn.Text <> 1 Then
 			c_cmd = "SELECT * FROM 物件ヘッダー情報" & _
-					" WHERE 物件コード = " & Text_BuKenCD.Text & " AND "
-			c_cmd = c_cmd & "物件区分 = " & Text_BukenKbn.Text
+					" WHERE 物件コード = " & Val(Text_BuKenCD.Text) & " AND "
+			c_cmd = c_cmd & "物件区分 = " & Val(Text_BukenKbn.Text)
 		Else
 			If Text_KashiKbn.Text <> "" Then
 				c_cmd = "SELECT * FROM 物件ヘッダー情報" & _
-						" WHERE 物件コード = " & Text_BuKenCD.Text & " AND "
-				c_cmd = c_cmd & "物件区分 = " & Text_BukenKbn.Text & " AND "
-				c_cmd = c_cmd & "貸付区分 = " & Text_KashiKbn.Text
+						" WHERE 物件コード = " & Val(Text_BuKenCD.Text) & " AND "
+				c_cmd = c_cmd & "物件区分 = " & Val(Text_BukenKbn.Text) & " AND "
+				c_cmd = c_cmd & "貸付区分 = " & Val(Text_KashiKbn.Text)
 			End If
 		End If
 
@@ -394,10 +395,10 @@ Partial Public Class YK1M08F
 	Private Sub BukenDT1_tbl_read()
 		Dim RecCount As Integer
 		Dim c_cmd As String = "SELECT * FROM 物件デｨテール１情報" & _
-				" WHERE 物件コード = " & Text_BuKenCD.Text
+				" WHERE 物件コード = " & Val(Text_BuKenCD.Text)
 
-		c_cmd = c_cmd & " AND 貸付区分 = " & Text_KashiKbn.Text
-		c_cmd = c_cmd & " AND 契約№ = " & Text_KeiYakuNo.Text
+		c_cmd = c_cmd & " AND 貸付区分 = " & Val(Text_KashiKbn.Text)
+		c_cmd = c_cmd & " AND 契約№ = " & Val(Text_KeiYakuNo.Text)
 		Dim BukenDT1_r() As String
 
 		BukenDT1_r = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, c_cmd, "物件デｨテール１情報", "物件デｨテール１情報は存在しません。")
