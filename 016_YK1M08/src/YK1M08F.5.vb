@@ -66,9 +66,9 @@ Partial Public Class YK1M08F
         While DT2_CLR <> 10
             KIN_NM(DT2_CLR) = ""
             KIN_NM_CD(DT2_CLR) = ""
-            DT2_ADD_KBN(DT2_CNT) = "0"
-            DT2_TUJ_KBN(DT2_CNT) = "0"
-            DT2_KOU_KBN(DT2_CNT) = "0"
+            DT2_ADD_KBN(DT2_CLR) = "0"
+            DT2_TUJ_KBN(DT2_CLR) = "0"
+            DT2_KOU_KBN(DT2_CLR) = "0"
             DT2_CLR = DT2_CLR + 1
         End While
 
@@ -244,7 +244,7 @@ Partial Public Class YK1M08F
             Label_Kaikei_Kikan.Text = Wareki_NM & " " & Start_yy & " 年 " & Start_mm & " 月 " & start_dd & " 日　～　 " & Wareki_NM & " " & End_yy & " 年 " & End_mm & " 月 " & End_dd & " 日"
 
             ' #,##0 groups thousands and drops decimals, so 1234567 shows as 1,234,567.
-            Text_Zenki_Azukari.Text = Format(CInt(All_User_r(12)), "#,##0")       '前期預かり額
+            Text_Zenki_Azukari.Text = Format(CDbl(All_User_r(12)), "#,##0")       '前期預かり額
             Label_Kaikei_Wareki.Text = Wareki_NM      '和暦名称
             Label_Wareki.Text = Wareki_NM             '和暦名称
 
