@@ -253,7 +253,10 @@ Partial Public Class YK1M08F
 
         ' The delete runs before the year check, so saving with the year box at "00" removes this
         ' renewal's category-8 income rows and inserts none.
-        MltIO.DbIndxMltKouFuc(DB_KBN, UPD_SQL)
+        If Not CBool(MltIO.DbIndxMltKouFuc(DB_KBN, UPD_SQL)) Then
+            OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(家賃収入情報)")
+            GoTo NO_UPDATE_step
+        End If
         '*********************************************
 
 
