@@ -53,7 +53,7 @@ Public Class YK1P01F
     ''' <summary>
     ''' Hidden data for each grid row, at the same row index. Columns 0 and 1 hold the address parts
     ''' (fields 7 and 8), columns 2 and 3 the areas from fields 12 and 13 as "0000.00", and column 4
-    ''' field 14 as nine digits. Indices run 0 to 1000, so 1001 rows.
+    ''' field 14 as nine digits. Indices start as 0 to 1000, and the table is enlarged when more rows are read.
     ''' </summary>
     Dim Buken_Tbl(1000, 4) As String
     Dim Owner_Key As Integer = "000001"
@@ -140,7 +140,7 @@ Public Class YK1P01F
         End If
 
         ' A value of 0 counts as missing, since it is the era start year.
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Call Application.Exit()
             Exit Sub
@@ -248,6 +248,10 @@ Public Class YK1P01F
             oConn.Password = ""
             oReportdocument.Database.Tables(0).ApplyLogOnInfo(oLogonInfo)
             CrystalReportViewer1.Refresh()
+            If TypeOf CrystalReportViewer1.ReportSource Is ReportDocument Then
+                DirectCast(CrystalReportViewer1.ReportSource, ReportDocument).Close()
+                DirectCast(CrystalReportViewer1.ReportSource, ReportDocument).Dispose()
+            End If
             CrystalReportViewer1.ReportSource = oReportdocument
             CrystalReportViewer1.Focus()
         Else
@@ -261,6 +265,8 @@ Public Class YK1P01F
             oReportdocument.Database.Tables(0).ApplyLogOnInfo(oLogonInfo)
             ' One copy, not collated; start and end page 0 print all pages.
             oReportdocument.PrintToPrinter(1, False, 0, 0)
+            oReportdocument.Close()
+            oReportdocument.Dispose()
         End If
     End Sub
     Private Sub dsp_init(Optional ByVal ini_Md As Integer = 0)
@@ -316,8 +322,8 @@ Public Class YK1P01F
 
         Up_Md = 0
 
-        ' All 1001 rows are cleared so values from a previous, longer list do not carry over.
-        For j = 0 To 1000
+        ' All rows are cleared so values from a previous, longer list do not carry over.
+        For j = 0 To Buken_Tbl.GetUpperBound(0)
             For k = 0 To 4
                 Buken_Tbl(j, k) = ""
             Next
@@ -333,6 +339,7 @@ Public Class YK1P01F
         ' With no rows or a read error, Up_Md stays 0, so leaving the code box returns focus to
         ' it.
         If fieldData(k) = "EOF" Or fieldData(k) = "ERR" Then
+            DataGridViewEX1.RowCount = 0
             MessageBox.Show(" データが存在しません。")
             Up_Md = 0
             Exit Sub
@@ -348,6 +355,9 @@ Public Class YK1P01F
                 Exit Do
             End If
 
+            If i > Buken_Tbl.GetUpperBound(0) Then
+                Buken_Tbl = Buken_Tbl_Kakucho(Buken_Tbl)
+            End If
             i = i + 1
             DataGridViewEX1.RowCount = i
             DataGridViewEX1.Item(0, i - 1).Value = Format(CInt(fieldData(0)), "000000") '物件コード
@@ -406,6 +416,16 @@ Public Class YK1P01F
 
     End Sub
 
+    Private Function Buken_Tbl_Kakucho(ByVal src As String(,)) As String(,)
+        Dim dst(src.GetUpperBound(0) * 2 + 1, 4) As String
+        For r As Integer = 0 To src.GetUpperBound(0)
+            For c As Integer = 0 To 4
+                dst(r, c) = src(r, c)
+            Next
+        Next
+        Return dst
+    End Function
+
     Private Function File_Rep_UP_Proc()
         Dim strSQL, S As String
         Dim i As Long
@@ -431,7 +451,7 @@ Public Class YK1P01F
             Return False
         End If
 
-        ToolStripProgressBar1.Maximum = j
+        ToolStripProgressBar1.Maximum = Math.Max(j, 0)
         ToolStripProgressBar1.Visible = True
 
         ' Creation date as era year/month/day from UP_YMD_TIME, which is set when the form is
@@ -478,6 +498,7 @@ Public Class YK1P01F
             ' rows already inserted stay in the table.
             If MltIO.DbIndxMltKouFuc(DB_KBN, strSQL) = False Then
                 OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(物件情報一覧表)")
+                ToolStripProgressBar1.Visible = False
                 Return False
             End If
 

@@ -29,6 +29,10 @@ Namespace CrystalDecisions.CrystalReports.Engine
             ' Nothing to render here.
         End Sub
 
+        Public Sub Close()
+            mFileName = ""
+        End Sub
+
     End Class
 
     Public Class Database
