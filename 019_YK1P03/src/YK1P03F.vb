@@ -202,6 +202,7 @@ Public Class YK1P03F
 
         If Up_Md = 0 Then
             Text_KeiyakusyaNo.Focus()
+            Exit Sub
         End If
         ' The report reads the report table, so that table must be rebuilt from the grid before
         ' the report is loaded. On failure, focus stays here.
@@ -232,7 +233,12 @@ Public Class YK1P03F
             myConnectionInfo.Password = ""
             myAccessreport.Database.Tables(0).ApplyLogOnInfo(aTableLogOnInfo)
             CrystalReportViewer1.Refresh()
+            Dim oldReport As Object = CrystalReportViewer1.ReportSource
             CrystalReportViewer1.ReportSource = myAccessreport
+            If TypeOf oldReport Is CrystalDecisions.CrystalReports.Engine.ReportDocument Then
+                CType(oldReport, CrystalDecisions.CrystalReports.Engine.ReportDocument).Close()
+                CType(oldReport, CrystalDecisions.CrystalReports.Engine.ReportDocument).Dispose()
+            End If
             CrystalReportViewer1.Focus()
         Else
             myAccessreport.Load(Rep_CryRep_Dir & Rep_Name)
@@ -245,6 +251,8 @@ Public Class YK1P03F
             myAccessreport.Database.Tables(0).ApplyLogOnInfo(aTableLogOnInfo)
             ' Prints one uncollated copy; a start and end page of 0 print all pages.
             myAccessreport.PrintToPrinter(1, False, 0, 0)
+            myAccessreport.Close()
+            myAccessreport.Dispose()
 
         End If
         ' Cleared so that leaving the box again does not repeat the output.
@@ -397,7 +405,7 @@ Public Class YK1P03F
             Return False
         End If
 
-        ToolStripProgressBar1.Maximum = Grd_Max_Line
+        ToolStripProgressBar1.Maximum = Math.Max(Grd_Max_Line, 0L)
         ToolStripProgressBar1.Visible = True
 
         ' The creation date uses era year/month/day; for example, era year 5, month 3, day 7 gives
@@ -436,6 +444,7 @@ Public Class YK1P03F
             If Ret_Sts = False Then
                 'エラーログ出力
                 OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(契約者一覧表)")
+                ToolStripProgressBar1.Visible = False
                 Return False
             End If
 
