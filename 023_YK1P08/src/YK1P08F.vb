@@ -152,7 +152,7 @@ Public Class YK1P08F
             Exit Sub
         End If
 
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub
@@ -357,6 +357,8 @@ Public Class YK1P08F
 
             ' One copy, not collated; start and end page 0 print all pages.
             cryRpt.PrintToPrinter(1, False, 0, 0)
+            cryRpt.Close()
+            cryRpt.Dispose()
 
         End If
 
@@ -491,6 +493,7 @@ Public Class YK1P08F
         ' same length.
         Mlt_RecCnt = Yatin_r.Length - 1
         If Yatin_r(Mlt_RecCnt) = "EOF" Or Yatin_r(Mlt_RecCnt) = "ERR" Then
+            DataGridViewEX1.RowCount = 0
             Exit Sub
         End If
 
@@ -742,6 +745,7 @@ Public Class YK1P08F
 
             If MltIO.DbIndxMltKouFuc(DB_KBN, Ins_Strsql) = False Then
                 OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(レポート出力)")
+                ToolStripProgressBar1.Visible = False
                 Return False
             End If
         Next
