@@ -364,7 +364,7 @@ Public Class YK1P10F
         If Text_YY.Text = "" Then Text_YY.Focus()
         If Text_MM.Text = "" Then Text_MM.Focus()
 
-        If Grd_Dsp_No <> 99 Then
+        If Grd_Dsp_No <> "99" Then
             Text_kaku.Focus()
             Exit Sub
         Else
@@ -414,7 +414,9 @@ Public Class YK1P10F
                 rpt.SetParameterValue("項目11", DataGridViewEX1.Columns(14).HeaderText)
                 rpt.SetParameterValue("項目12", DataGridViewEX1.Columns(15).HeaderText)
 
+                Dim Old_Rpt As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
                 CrystalReportViewer1.ReportSource = rpt
+                If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
                 CrystalReportViewer1.Focus()
             Else
                 rpt.Load(Rep_CryRep_Dir + Rep_Name)
@@ -442,6 +444,8 @@ Public Class YK1P10F
                 rpt.SetParameterValue("項目12", DataGridViewEX1.Columns(15).HeaderText)
 
                 rpt.PrintToPrinter(1, False, 0, 0)
+                rpt.Close()
+                rpt.Dispose()
 
             End If
 
@@ -683,6 +687,7 @@ Public Class YK1P10F
 
         '対象が存在しない場合
         If arr_Stantei(Set_Reci) = "EOF" Or arr_Stantei(Set_Reci) = "ERR" Then
+            DataGridViewEX1.RowCount = dsp_int
             Exit Sub
         End If
         DataGridViewEX1.RowCount = dsp_int
@@ -705,9 +710,9 @@ Public Class YK1P10F
                 Rec_Reci = arr_Stantei_Rec.Length - 1
                 If arr_Stantei_Rec(Rec_Reci) <> "EOF" And arr_Stantei_Rec(Rec_Reci) <> "ERR" Then
                     DataGridViewEX1.Item(3, dsp_int - 1).Value = arr_Stantei_Rec(1)
+                    DataGridViewEX1.Item(19, dsp_int - 1).Value = Format(CInt(arr_Stantei_Rec(0)), "000000")
                 End If
                 DataGridViewEX1.Item(2, dsp_int - 1).Value = Format(CInt(arr_Stantei(10)), "000000")
-                DataGridViewEX1.Item(19, dsp_int - 1).Value = Format(CInt(arr_Stantei_Rec(0)), "000000")
                 DataGridViewEX1.Item(17, dsp_int - 1).Value = Format(CInt(arr_Stantei(7)), "000000")
                 DataGridViewEX1.Item(18, dsp_int - 1).Value = Format(CInt(arr_Stantei(9)), "0")
                 Brk_Bukken = arr_Stantei(7)
@@ -807,8 +812,10 @@ Public Class YK1P10F
     Private Sub dsp_init(Optional ByVal ini_Md As Integer = 0)
         '★★システムコントロール情報読込
         Call SysCon_tbl_read()
+        If SysCon_r(SysCon_r.Length - 1) = "EOF" Or SysCon_r(SysCon_r.Length - 1) = "ERR" Then Exit Sub
         '★★オーナー基本情報読込
         Call Ohnar_tbl_read()
+        If Ohnar_r(Ohnar_r.Length - 1) = "EOF" Or Ohnar_r(Ohnar_r.Length - 1) = "ERR" Then Exit Sub
 
         '年度表示
         Text_YY.Text = Format(CDbl(Mid(Ohnar_r(8), 1, 4)) - Wareki_Sta_yy, "00")
@@ -953,6 +960,7 @@ Public Class YK1P10F
             '----実績Write
             If MltIO.DbIndxMltKouFuc(DB_KBN, WK_Sql) = False Then
                 OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(レポート出力)")
+                ToolStripProgressBar1.Visible = False
                 Exit Function
             End If
             xcou = xcou + 1
