@@ -215,7 +215,7 @@ Public Class YK1P11F
 
         '**INIファイル情報取得
         '-システム開始年度
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
 
         '致命的なエラー時、処理終了
         If Wareki_Sta_yy = 0 Then
@@ -546,7 +546,13 @@ Public Class YK1P11F
         ' minus Kei_Seiyy in two digits. Example: a stored 2010 with a Kei_Seiyy of 2000 shows
         ' "10".
         SysCon_tbl_read()
+        If SysCon_r(SysCon_r.Length - 1) = "EOF" Or SysCon_r(SysCon_r.Length - 1) = "ERR" Then
+            Exit Sub
+        End If
         Ohnar_tbl_read()
+        If Ohnar_r(Ohnar_r.Length - 1) = "EOF" Or Ohnar_r(Ohnar_r.Length - 1) = "ERR" Then
+            Exit Sub
+        End If
 
         Labe_Kaikei_YMD.Text = SysCon_r(17) & Format(Ohnar_r(7) - Kei_Seiyy, "00") & "年"
 
@@ -710,7 +716,12 @@ Public Class YK1P11F
 
             read_YatNyu = MltRead.DbIndxMltReadFuc(DB_KBN)
 
-            ' The read that returns EOF or ERR comes after the last row, so the final group is
+            If CStr(read_YatNyu(w_BMAXCNT)) = "ERR" Then
+                OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,読込できませんでした。(家賃収入情報)")
+                GoTo FIL_END_PROC
+            End If
+
+            ' The read that returns EOF comes after the last row, so the final group is
             ' written here. Without this step the last contract would be missing from the report.
             If CStr(read_YatNyu(w_BMAXCNT)) = "EOF" Or CStr(read_YatNyu(w_BMAXCNT)) = "ERR" Then
 
