@@ -77,7 +77,7 @@ Public Class YKMN00F
             Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")       '和暦年開始
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))  '和暦年開始
         ' An Integer compared with Nothing is compared with 0, so a start year of 0 is also
         ' treated as unset.
         If Wareki_Sta_yy = Nothing Then                           '戻り値が未設定
@@ -197,6 +197,7 @@ Public Class YKMN00F
         Dim Process1 As New System.Diagnostics.Process()
         Process1.StartInfo.FileName = Help_Pass & "操作マニュアル.pdf"
         Process1.Start()
+        Process1.Dispose()
     End Sub
 
     Private Sub バージョン情報ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles バージョン情報ToolStripMenuItem.Click
