@@ -65,9 +65,9 @@ Public Class YKMN01F
         If DB_KBN = "" Then
             DB_KBN = Iniset.ComminiRard("DB_CAT")           ' データベース区分の読込み        "DB_CAT"
             If DB_KBN = "" Then
-                ' Close does not leave this handler, so the remaining settings are still read
-                ' after any empty one.
+                ' Close does not leave this handler, so Exit Sub follows each Close below.
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -75,6 +75,7 @@ Public Class YKMN01F
             DB_SET = Iniset.ComminiRard("DB_SET")
             If DB_SET = "" Then
                 Me.Close()
+                Exit Sub
             End If
         End If
 
@@ -83,28 +84,33 @@ Public Class YKMN01F
         Exe_Pass = Iniset.ComminiRard("Bin_Pass")        ' EXEファイルフォルダの読込み     "Bin_Pass"
         If Exe_Pass = "" Then
             Me.Close()
+            Exit Sub
         End If
 
         Help_Pass = Iniset.ComminiRard("Help_Pass")     ' ヘルプフォルダの読込み          "Help_Pass"
         If Help_Pass = "" Then
             Me.Close()
+            Exit Sub
         End If
 
         Version = Iniset.ComminiRard("Version")         ' バージョンの読込み              "Version"
         If Version = "" Then
             Me.Close()
+            Exit Sub
         End If
 
         Wareki_NM = Iniset.ComminiRard("Wareki")          ' 和暦表記
         If Wareki_NM = "" Then
             Me.Close()
+            Exit Sub
         End If
 
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")  ' 和暦開始年
+        Integer.TryParse(Iniset.ComminiRard("Wareki_Sta_yy"), Wareki_Sta_yy)  ' 和暦開始年
         ' For an Integer, Nothing is 0, so this closes the form only when the start year reads as
-        ' 0. Whatever ComminiRard returns is converted to Integer on assignment.
+        ' 0. A value that is missing or not numeric is read as 0.
         If Wareki_Sta_yy = Nothing Then
             Me.Close()
+            Exit Sub
         End If
 
         ' Era year is the current year minus the era start year. For example, 2025 − 2019 = 6,
@@ -370,6 +376,7 @@ Public Class YKMN01F
         ' wait, so the menu stays visible.
         pp.StartInfo.FileName = Help_Pass + "操作マニュアル.pdf"
         pp.Start()
+        pp.Dispose()
     End Sub
 
     ''' <summary>
@@ -389,5 +396,6 @@ Public Class YKMN01F
         Dim pp As New Process
         pp.StartInfo.FileName = Help_Pass + "導入手順書.pdf"
         pp.Start()
+        pp.Dispose()
     End Sub
 End Class
