@@ -386,6 +386,7 @@ Public Class YKMN02F
         ' in its associated program, and this menu does not wait for it.
         myProcess.StartInfo.FileName = Help_Pass & "操作マニュアル.pdf"
         Call myProcess.Start()
+        myProcess.Dispose()
 
         Return
 
@@ -420,6 +421,7 @@ Public Class YKMN02F
 
         myProcess.StartInfo.FileName = Help_Pass & "導入手順書.pdf"
         Call myProcess.Start()
+        myProcess.Dispose()
 
         Return
 
