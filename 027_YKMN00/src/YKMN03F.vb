@@ -576,6 +576,7 @@ Public Class YKMN03F
         ' PDF is opened without waiting, and the menu stays usable.
         p.StartInfo.FileName = Help_Pass + "操作マニュアル.pdf"
         p.Start()
+        p.Dispose()
     End Sub
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
@@ -593,6 +594,7 @@ Public Class YKMN03F
 
         p.StartInfo.FileName = Help_Pass + "導入手順書.pdf"
         p.Start()
+        p.Dispose()
 
     End Sub
 
