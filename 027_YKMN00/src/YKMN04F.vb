@@ -86,7 +86,7 @@ Public Class YKMN04F
         End If
 
         ' A zero start year closes the form, as an empty key does.
-        Wareki_Sta_yy = CInt(Iniset.ComminiRard("Wareki_Sta_yy"))
+        Integer.TryParse(Iniset.ComminiRard("Wareki_Sta_yy"), Wareki_Sta_yy)
         If Wareki_Sta_yy = 0 Then
             Me.Close()
             Return
@@ -228,6 +228,7 @@ Public Class YKMN04F
         ' Help_Pass must end with a path separator. The PDF opens in its associated application.
         HELL.StartInfo.FileName = Help_Pass & "操作マニュアル.pdf"
         HELL.Start()
+        HELL.Dispose()
     End Sub
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
@@ -248,6 +249,7 @@ Public Class YKMN04F
 
         HELL.StartInfo.FileName = Help_Pass & "導入手順書.pdf"
         HELL.Start()
+        HELL.Dispose()
     End Sub
 
 
