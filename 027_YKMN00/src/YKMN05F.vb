@@ -86,7 +86,12 @@ Public Class YKMN05F
 
         ' The setting is converted to Integer implicitly; zero closes the form like an empty
         ' setting.
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Dim Wk_Sta_Str As String = Iniset.ComminiRard("Wareki_Sta_yy")
+        If Wk_Sta_Str = "" Then
+            Me.Close()
+            Exit Sub
+        End If
+        Wareki_Sta_yy = Wk_Sta_Str
         If Wareki_Sta_yy = 0 Then
             Me.Close()
             Exit Sub
@@ -196,6 +201,7 @@ Public Class YKMN05F
         ' separator.
         myPro.StartInfo.FileName = Help_Pass + "操作マニュアル.pdf"
         myPro.Start()
+        myPro.Dispose()
     End Sub
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
@@ -213,6 +219,7 @@ Public Class YKMN05F
 
         myPro.StartInfo.FileName = Help_Pass + "導入手順書.pdf"
         myPro.Start()
+        myPro.Dispose()
     End Sub
 
 End Class
