@@ -39,7 +39,7 @@ Public Class ClassNumTxt
                                ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) _
                                Handles NumBox.KeyPress
 
-        Dim sKey As Short
+        Dim sKey As Integer
         Dim FixLen As Double
         Dim sTmp As String
         Dim WkTextBox As TextBox

@@ -966,7 +966,7 @@ Public Class YK1I01F
     ''' matches the nine-digit Text_Nyu_Kin.
     ''' </summary>
     Private Sub TextEditCtrl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim c As Short = Asc(e.KeyChar)
+        Dim c As Integer = Asc(e.KeyChar)
         Dim WK_lenのカウント As Double
         Select Case colNo
             Case 3, 4, 5, 6, 7, 8, 9, 10, 11, 12

@@ -101,7 +101,7 @@ Partial Public Class YK1I02F
     End Sub
 
     Private Sub TextEditCtrl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
+        Dim KeyAscii As Integer = Asc(e.KeyChar)
         Select Case colNo
             Case 3, 4, 5, 6, 7, 8, 9, 10, 11, 12
                 Dim Txt_Len As Double

@@ -340,7 +340,7 @@ Partial Public Class YK1I04F
     End Sub
 
     Private Sub TextEditCtrl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        Dim KeyAscii As Short = CShort(Asc(e.KeyChar))
+        Dim KeyAscii As Integer = Asc(e.KeyChar)
         Dim dblLen As Double
 
         Select Case colNo
