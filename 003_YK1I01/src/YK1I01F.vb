@@ -168,7 +168,7 @@ Public Class YK1I01F
             Call Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Call Application.Exit()
             Exit Sub

@@ -104,7 +104,7 @@ Partial Public Class YK1I03F
             Exit Sub
         End If
         ' The setting must convert to a nonzero whole number; zero ends the program.
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub

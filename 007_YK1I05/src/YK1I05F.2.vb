@@ -69,7 +69,7 @@ Partial Public Class YK1I05F
             Call System.Windows.Forms.Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
 
         If Wareki_Sta_yy = 0 Then
             Call System.Windows.Forms.Application.Exit()

@@ -104,7 +104,7 @@ Public Class YK1M01F
         If DB_SET = "" Then Application.Exit() : Exit Sub
         Wareki_NM = Iniset.ComminiRard("Wareki") '' 漢字名称
         If Wareki_NM = "" Then Application.Exit() : Exit Sub
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy") ''和暦元号開始年度
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy")) ''和暦元号開始年度
         ' A start year of 0 is treated as missing.
         If Wareki_Sta_yy = 0 Then Application.Exit() : Exit Sub
         ' This is the display era year: the current year minus the configured start year. A

@@ -169,7 +169,7 @@ Public Class YK1M04F
         '年号開始年数計算 (共通INIファイルの和暦開始年から逆算)
         '##################################
 
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         ' A start year of 0 is treated as missing.
         If Wareki_Sta_yy = 0 Then
             Application.Exit()

@@ -98,7 +98,7 @@ Partial Public Class YK1M07F
             Exit Sub
         End If
 
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub

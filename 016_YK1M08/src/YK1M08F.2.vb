@@ -72,7 +72,7 @@ Partial Public Class YK1M08F
             Exit Sub
         End If
 
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         ' A zero start year counts as unset, since the era year below would then equal the western
         ' year.
         If Wareki_Sta_yy = 0 Then

@@ -155,7 +155,7 @@ Public Class YK1P02F
                 Exit Sub
           End If
           ''新元号開始年
-          Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+          Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
           ' A start year of zero is treated the same as a missing key.
           If Wareki_Sta_yy = 0 Then
                 Application.Exit()

@@ -114,7 +114,7 @@ Public Class YK1P03F
             Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         ' Comparing an Integer with Nothing tests for 0, so a start year of 0 also ends the
         ' program.
         If Wareki_Sta_yy = Nothing Then

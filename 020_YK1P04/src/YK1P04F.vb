@@ -164,7 +164,7 @@ Public Class YK1P04F
             Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         ' Zero is treated as missing, since every era year on this screen is taken from this start
         ' year.
         If Wareki_Sta_yy = 0 Then

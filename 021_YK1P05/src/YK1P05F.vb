@@ -150,7 +150,7 @@ Public Class YK1P05F
             Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")                 'ＩＮＩファイル　取得
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))                 'ＩＮＩファイル　取得
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub

@@ -168,7 +168,7 @@ Public Class YK1P06F
             System.Windows.Forms.Application.Exit()
             Exit Sub
         End If
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             System.Windows.Forms.Application.Exit()
             Exit Sub

@@ -137,7 +137,7 @@ Public Class YK1P09F
             Exit Sub
         End If
 
-        Wareki_Sta_yy = CInt(Iniset.ComminiRard("Wareki_Sta_yy"))                 '和暦開始年 
+        Wareki_Sta_yy = CInt(Val(Iniset.ComminiRard("Wareki_Sta_yy")))                 '和暦開始年 
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub

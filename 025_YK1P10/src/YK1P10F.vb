@@ -128,7 +128,7 @@ Public Class YK1P10F
 
         Wareki_NM = Iniset.ComminiRard("Wareki")
         If Wareki_NM = "" Then Application.Exit() : Exit Sub
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then Application.Exit() : Exit Sub
         WK_Dsp_AREA = Sys_date.Year - Wareki_Sta_yy
         WK_Dsp_AREA = Wareki_NM & Format(CInt(WK_Dsp_AREA), "00")

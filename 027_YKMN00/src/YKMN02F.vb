@@ -102,7 +102,7 @@ Public Class YKMN02F
         End If
 
         '   共通設定ファイル読込（和暦開始年)
-        Wareki_Sta_yy = CInt(Iniset.ComminiRard("Wareki_Sta_yy"))
+        Wareki_Sta_yy = CInt(Val(Iniset.ComminiRard("Wareki_Sta_yy")))
         ' Comparing an Integer with Nothing tests for 0, so only a start year of 0 closes the form
         ' here. The setting must be numeric for CInt to succeed.
         If Wareki_Sta_yy = Nothing Then

@@ -95,7 +95,7 @@ Public Class YKMN03F
 
         ' The INI text is converted to Integer implicitly under Option Strict Off. A value of zero
         ' is treated as missing.
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Me.Close()
             Exit Sub
