@@ -285,8 +285,8 @@ Public Class YK1I01F
 
     Private Sub Text_MM_Leave(sender As Object, e As System.EventArgs) Handles Text_MM.Leave
         If Text_MM.Text <> "" Then
-            ' The range check compares text, so it expects zero-padded two-digit input such as 03.
-            If Text_MM.Text < "01" Or Text_MM.Text > "12" Then
+            ' The month is compared as a number, so 3 and 03 both pass.
+            If Val(Text_MM.Text) < 1 Or Val(Text_MM.Text) > 12 Then
                 Text_MM.Text = ""
                 Text_MM.Focus()
             End If
@@ -694,7 +694,7 @@ Public Class YK1I01F
         Dim Sysyym As Integer = 0
 
         If Text_MM_N.Text <> "" Then
-            If Text_MM_N.Text < "01" Or Text_MM_N.Text > "12" Then
+            If Val(Text_MM_N.Text) < 1 Or Val(Text_MM_N.Text) > 12 Then
                 Text_MM_N.Text = ""
                 Text_MM_N.Focus()
                 Exit Sub

@@ -213,12 +213,12 @@ Partial Public Class YK1I03F
             Exit Sub
         End If
 
-        ' "00" is let through as part of the revoke date. Other values are compared as text
-        ' against "01" and "12", which follows numeric order for two-digit entries.
+        ' "00" is let through as part of the revoke date. Other values are compared as numbers
+        ' from 1 to 12.
         If Text_MM.Text <> "" And Text_MM.Text <> "00" Then
             '処理月
 
-            If Text_MM.Text < "01" Or Text_MM.Text > "12" Then
+            If Val(Text_MM.Text) < 1 Or Val(Text_MM.Text) > 12 Then
                 Text_MM.Text = ""
                 Text_MM.Focus()
             End If

@@ -365,9 +365,8 @@ Public Class YK1M03F
 
         End If
         If Text_KIKAN_FRMM.Text <> "" Then
-            ' The range check compares text, so it relies on two-digit entries. "04" passes, while
-            ' a single "4" sorts after "12" and is rejected.
-            If Text_KIKAN_FRMM.Text < "01" Or Text_KIKAN_FRMM.Text > "12" Then
+            ' The month is compared as a number, so "4" and "04" both pass.
+            If Val(Text_KIKAN_FRMM.Text) < 1 Or Val(Text_KIKAN_FRMM.Text) > 12 Then
                 Text_KIKAN_FRMM.Text = ""
                 Text_KIKAN_FRMM.Focus()
             End If
@@ -521,7 +520,7 @@ Public Class YK1M03F
 
         End If
         If Text_KIKAN_TOMM.Text <> "" Then
-            If Text_KIKAN_TOMM.Text < "01" Or Text_KIKAN_TOMM.Text > "12" Then
+            If Val(Text_KIKAN_TOMM.Text) < 1 Or Val(Text_KIKAN_TOMM.Text) > 12 Then
                 Text_KIKAN_TOMM.Text = ""
                 Text_KIKAN_TOMM.Focus()
             End If
@@ -708,7 +707,7 @@ Public Class YK1M03F
 
         End If
         If Text_LOCK_MM.Text <> "" Then
-            If Text_LOCK_MM.Text < "01" Or Text_LOCK_MM.Text > "12" Then
+            If Val(Text_LOCK_MM.Text) < 1 Or Val(Text_LOCK_MM.Text) > 12 Then
                 Text_LOCK_MM.Text = ""
                 Text_LOCK_MM.Focus()
             End If

@@ -265,8 +265,8 @@ Partial Public Class YK1M05F
         End If
 
         If Text_DelMM.Text <> "" Then
-            ' This compares strings, so the bounds hold for two-digit values "01" to "12".
-            If Text_DelMM.Text < "01" Or Text_DelMM.Text > "12" Then
+            ' The month is compared as a number, from 1 to 12.
+            If Val(Text_DelMM.Text) < 1 Or Val(Text_DelMM.Text) > 12 Then
                 Text_DelMM.Text = ""
                 Leave_Focus(Text_DelMM)
                 Exit Sub

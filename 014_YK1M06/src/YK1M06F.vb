@@ -476,9 +476,8 @@ Public Class YK1M06F
             Text_DelMM.Text = "00"
         End If
         If Text_DelMM.Text <> "" Then
-            ' The range check compares text, so it relies on two-digit values such as "01" and
-            ' "12".
-            If Text_DelMM.Text < "01" Or Text_DelMM.Text > "12" Then
+            ' The month is compared as a number, from 1 to 12.
+            If Val(Text_DelMM.Text) < 1 Or Val(Text_DelMM.Text) > 12 Then
                 Text_DelMM.Text = ""
                 Text_DelMM.Focus() : Keep_Box = Text_DelMM
             End If

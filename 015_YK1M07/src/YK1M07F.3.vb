@@ -373,9 +373,8 @@ Partial Public Class YK1M07F
     Private Sub Text_MM_f_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_MM_f.Leave
         '=======更新日付(FROM)月入力後
         If (Text_MM_f.Text = "") = False Then
-            ' Compared as strings, not numbers, so the "01" to "12" bounds hold for two-digit
-            ' zero-padded entries. An out-of-range month is cleared and focus stays here.
-            If Text_MM_f.Text < "01" Or Text_MM_f.Text > "12" Then
+            ' Compared as a number from 1 to 12. An out-of-range month is cleared and focus stays here.
+            If Val(Text_MM_f.Text) < 1 Or Val(Text_MM_f.Text) > 12 Then
                 Text_MM_f.Text = ""
                 Text_MM_f.Focus()
             End If
@@ -540,8 +539,8 @@ Partial Public Class YK1M07F
     Private Sub Text_MM_t_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_MM_t.Leave
         '=======更新日付(TO)月入力後
         If (Text_MM_t.Text = "") = False Then
-            ' Same two-digit text range check as the start month.
-            If Text_MM_t.Text < "01" Or Text_MM_t.Text > "12" Then
+            ' Same range check as the start month.
+            If Val(Text_MM_t.Text) < 1 Or Val(Text_MM_t.Text) > 12 Then
                 Text_MM_t.Text = ""
                 Text_MM_t.Focus()
             End If

@@ -203,7 +203,7 @@ Public Class YK1P10F
                 Text_YY.Focus()
                 Exit Sub
             End If
-            If Text_MM.Text < "01" Or Text_MM.Text > "12" Then
+            If Val(Text_MM.Text) < 1 Or Val(Text_MM.Text) > 12 Then
                 Text_MM.Text = ""
                 Text_MM.Focus()
                 Exit Sub

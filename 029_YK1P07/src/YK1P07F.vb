@@ -180,7 +180,7 @@ Public Class YK1P07F
             Text_YY.Focus()
             Exit Sub
         End If
-        If Text_MM.Text < "01" Or Text_MM.Text > "12" Then
+        If Val(Text_MM.Text) < 1 Or Val(Text_MM.Text) > 12 Then
             Text_MM.Text = ""
             Text_MM.Focus()
         End If
