@@ -311,7 +311,9 @@ Public Class YK1P02F
                 CryRpt.SetParameterValue("項目名０８", Koumoku_Nm(7))        'レポートに項目名をセット
                 CryRpt.SetParameterValue("項目名０９", Koumoku_Nm(8))        'レポートに項目名をセット
                 CryRpt.SetParameterValue("項目名１０", Koumoku_Nm(9))        'レポートに項目名をセット
+                Dim Old_Rpt As ReportDocument = TryCast(Me.CrystalReportViewer1.ReportSource, ReportDocument)
                 Me.CrystalReportViewer1.ReportSource = CryRpt    'Reportの指定
+                If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
                 Me.CrystalReportViewer1.Focus()
 
           Else
@@ -335,6 +337,8 @@ Public Class YK1P02F
                 CryRpt.SetParameterValue("項目名１０", Koumoku_Nm(9))        'レポートに項目名をセット
                 ' One copy, not collated. Start and end page 0 print all pages.
                 CryRpt.PrintToPrinter(1, False, 0, 0)
+                CryRpt.Close()
+                CryRpt.Dispose()
           End If
 
      End Sub

@@ -467,7 +467,9 @@ Public Class YK1P04F
             ' passed as the two address lines.
             cryRpt.SetParameterValue("住所１", read_B_Hed(7))
             cryRpt.SetParameterValue("住所２", read_B_Hed(8))
+            Dim Old_Rpt As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
             CrystalReportViewer1.ReportSource = cryRpt
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
         Else
             cryRpt.Load(Rep_CryRep_Dir & Rep_Name)
@@ -486,6 +488,8 @@ Public Class YK1P04F
             cryRpt.SetParameterValue("住所１", read_B_Hed(7))
             cryRpt.SetParameterValue("住所２", read_B_Hed(8))
             cryRpt.PrintToPrinter(1, False, 0, 0)
+            cryRpt.Close()
+            cryRpt.Dispose()
         End If
     End Sub
     '**********************************************************************************

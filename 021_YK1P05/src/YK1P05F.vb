@@ -407,7 +407,9 @@ Public Class YK1P05F
             Rep_ConnInfo.Password = ""
             Rep_Doc.Database.Tables(0).ApplyLogOnInfo(Rep_LogOnInfo)
             CrystalReportViewer1.Refresh()
+            Dim Old_Rpt As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
             CrystalReportViewer1.ReportSource = Rep_Doc
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
         Else
             Rep_Doc.Load(Rep_CryRep_Dir + Rep_Name)
@@ -420,6 +422,8 @@ Public Class YK1P05F
             Rep_Doc.Database.Tables(0).ApplyLogOnInfo(Rep_LogOnInfo)
             ' Prints one copy, not collated. Start and end page 0 print all pages.
             Rep_Doc.PrintToPrinter(1, False, 0, 0)
+            Rep_Doc.Close()
+            Rep_Doc.Dispose()
         End If
     End Sub
     Private Sub DataGridViewEX1_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridViewEX1.CellClick

@@ -304,7 +304,9 @@ Public Class YK1P06F
             crReportDoc.SetParameterValue("月", Format(UP_YMD_TIME.Month, "00"))      '月
             crReportDoc.SetParameterValue("作成日", Rep_HDATE)     '作成日
 
+            Dim Old_Rpt As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
             CrystalReportViewer1.ReportSource = crReportDoc 'Reportを設定する
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
         Else
 
@@ -328,6 +330,8 @@ Public Class YK1P06F
 
             ' This prints one copy, not collated; start and end page 0 print every page.
             crReportDoc.PrintToPrinter(1, False, 0, 0)
+            crReportDoc.Close()
+            crReportDoc.Dispose()
             Text_kaku.Focus()
 
         End If

@@ -338,7 +338,9 @@ Public Class YK1P08F
 
             CrystalReportViewer1.Refresh()
 
+            Dim Old_Rpt As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
             CrystalReportViewer1.ReportSource = cryRpt
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
 
         Else

@@ -345,7 +345,9 @@ Public Class YK1P09F
             conninfo.Password = ""
             rep.Database.Tables(0).ApplyLogOnInfo(crtableloginfo)
             CrystalReportViewer1.Refresh()
+            Dim Old_Rpt As ReportDocument = TryCast(CrystalReportViewer1.ReportSource, ReportDocument)
             CrystalReportViewer1.ReportSource = rep
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
         Else
             rep.Load(Rep_CryRep_Dir & Rep_Name)
@@ -358,6 +360,8 @@ Public Class YK1P09F
             rep.Database.Tables(0).ApplyLogOnInfo(crtableloginfo)
             ' Prints one copy, uncollated, with start and end page 0.
             rep.PrintToPrinter(1, False, 0, 0)
+            rep.Close()
+            rep.Dispose()
         End If
 
     End Sub

@@ -437,7 +437,9 @@ Public Class YK1P11F
 
 
             CrystalReportViewer1.Refresh()
+            Dim Old_Rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
             CrystalReportViewer1.ReportSource = oRpt
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
 
         Else                         'プリントダイレクト
@@ -459,6 +461,8 @@ Public Class YK1P11F
 
             ' Prints one copy, not collated; start and end page 0 print all pages.
             oRpt.PrintToPrinter(1, False, 0, 0)
+            oRpt.Close()
+            oRpt.Dispose()
 
         End If
 

@@ -294,11 +294,15 @@ Public Class YK1P07F
             'レポート表示
             CrystalReportViewer1.Visible = True
             CrystalReportViewer1.Refresh()
+            Dim Old_Rpt As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(CrystalReportViewer1.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
             CrystalReportViewer1.ReportSource = rpt
+            If Old_Rpt IsNot Nothing Then Old_Rpt.Close() : Old_Rpt.Dispose()
             CrystalReportViewer1.Focus()
         Else
             'レポート印刷
             rpt.PrintToPrinter(1, False, 0, 0)
+            rpt.Close()
+            rpt.Dispose()
         End If
 
     End Sub
