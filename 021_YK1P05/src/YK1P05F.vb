@@ -367,7 +367,7 @@ Public Class YK1P05F
         End If
 
         '対象データ無し
-        If Grd_Dsp_No <> 99 Then            '99:印刷データ有る場合
+        If Grd_Dsp_No <> "99" Then            '99:印刷データ有る場合
             ' Grd_Dsp_No codes: 31 and 32 mean a guide pick into the from or to code, 0 means an
             ' empty list, 99 means a list with rows, and "" means no mode. Only 99 allows output.
             Text_kaku.Focus()

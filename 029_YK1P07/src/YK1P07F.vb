@@ -274,7 +274,7 @@ Public Class YK1P07F
             CrystalReportViewer1.Visible = False
             Exit Sub
         End If
-        If Grd_Dsp_No <> 99 Then
+        If Grd_Dsp_No <> "99" Then
             Text_kaku.Focus()
             Exit Sub
         End If
@@ -457,6 +457,7 @@ Public Class YK1P07F
 
         '対象が存在しない場合
         If arr_Stantei(Set_Reci) = "EOF" Or arr_Stantei(Set_Reci) = "ERR" Then
+            DataGridViewEX1.RowCount = dsp_int
             Exit Sub
         End If
 
