@@ -112,6 +112,21 @@ UPDATE 入金予定情報 SET 入金予定金額 = 30000, 税抜き金額 = 3000
     End Sub
 
     <Fact>
+    Public Sub F9OnTheLendingTypeListsThePropertysContractsToPick()
+        Env.NewDb() : Contracts()
+        ' A second contract on 物件 1, so that its code leaves both in the list and goes on to 貸付区分.
+        Env.Exec("INSERT INTO 賃貸契約ヘッダー情報 VALUES (3, 0, 2, 1, 1, 1, 103, 1, 1, '20260101', '20271231', 1, 0, '00000000', '00000000', 1, '00000000', 0, '佐藤花子', '', '', 0.1, 2, 5);")
+        Pick("1")
+        Dim F = Ui.Form("YK1I03F")
+        Assert.Equal("Text_KashiKbn", Ui.Get(Function() F.ActiveControl.Name))
+        ' The Leave that F9's move to the list raises looked the property up again with 貸付区分 0.
+        Ui.Keys("{F9}")
+        Assert.Null(Ui.Answer(Seconds:=2))
+        Assert.Equal("DataGridViewEX1 2", Ui.Get(Function() F.ActiveControl.Name & " " & CType(F.Controls.Find("DataGridViewEX1", True)(0), DataGridView).RowCount))
+        Ui.Quit()
+    End Sub
+
+    <Fact>
     Public Sub APaidMonthOrAnImpossibleDateIsRefused()
         Env.NewDb() : Contracts()
         Env.Exec("INSERT INTO 家賃収入情報 (家賃収入№, 賃貸契約№, 更新回数, 処理月, 入金日, 管理項目コード, 入金金額) VALUES (4001, 1, 0, 202611, '20261105', 1, 90000)")

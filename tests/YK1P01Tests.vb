@@ -34,4 +34,21 @@ Public Class YK1P01Tests
         Assert.Empty(Env.Errors)
     End Sub
 
+    <Fact>
+    Public Sub MoreThanAThousandPropertiesAreListed()
+        ' The hidden table behind the grid held 1,001 rows, and the 1,002nd property stopped the listing.
+        Env.NewDb()
+        Env.Exec("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 1002)
+INSERT INTO 物件ヘッダー情報 SELECT i,1,1,'物件' || i,'','','1000001','東京都','','00000000',1,'001','0010.000','000000010.000','00050000',2,'20240101','000000' FROM n;")
+        Ui.Start("YK1P01")
+        Dim F = Ui.WaitForm("YK1P01F")
+        Ui.Keys("{ENTER}")
+        Assert.Equal(1002, Ui.Get(Function() CType(F.Controls.Find("DataGridViewEX1", True)(0), DataGridView).RowCount))
+        Ui.Keys("3{ENTER}")
+        Assert.Equal({"001001|物件1001", "001002|物件1002"}, Lines("SELECT 物件コード, 物件名 FROM 物件情報一覧表 WHERE 物件コード > '001000'"))
+        Ui.Keys("{ESC}")
+        Assert.True(Ui.Ended(), Ui.State())
+        Assert.Empty(Env.Errors)
+    End Sub
+
 End Class
