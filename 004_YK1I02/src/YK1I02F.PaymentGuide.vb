@@ -278,7 +278,7 @@ Partial Public Class YK1I02F
             Exit Sub
         End If
 
-        '20065 期初めより下を表示
+        '期初めより下を表示
         Me.DataGridViewEX2.RowCount = Row_Idx
 
         ' The array from the open call is only checked, never shown. Every displayed row comes
@@ -309,7 +309,7 @@ Partial Public Class YK1I02F
 
                 ' Row_Idx counts rows from 1, so the current row's grid index is Row_Idx - 1.
                 Row_Idx = Row_Idx + 1
-                '20065 期初めより下を表示　
+                '期初めより下を表示　
                 Me.DataGridViewEX2.RowCount = Row_Idx
 
                 Wk_Sel_cmd = "SELECT * FROM 入金口座情報" & _

@@ -16,7 +16,7 @@ Partial Public Class YK1I03F
 
     Private Sub Text_KeiYakuShyaNo_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text_KeiYakuShyaNo.Leave
 
-        '２１．処理 Ⅰ－３－１．契約者番号のジャンプ制御
+        '契約者番号のジャンプ制御
 
         'ファンクション別の飛び先 F9押下時
         If Key_F9_Sw = "ON" Then

@@ -101,7 +101,6 @@ Partial Public Class YK1I05F
             End Select
 
             Select Case read_T_Hed(22)
-                '#7511対応 ---------- START 20200610_1
                 Case 0
                     Label_ZeiKbn.Text = "消費税無し"
                 Case 1
@@ -109,7 +108,6 @@ Partial Public Class YK1I05F
                 Case 2
                     Label_ZeiKbn.Text = "外      税"
             End Select
-            '#7511対応 ---------- END
 
             '賃貸契約ディテール情報データ取得 
             Keiyaku_tbl_read()
