@@ -29,7 +29,7 @@ Partial Public Class GaidoSetProc
         Dim M_HENK_S As String      '日付項目
         Dim D_HENK_S As String      '日付項目
 
-        Dim bddd As Integer
+        Dim RS_Zen_Last As Integer
 
 
         ROWING_NUM = 0
@@ -38,7 +38,7 @@ Partial Public Class GaidoSetProc
 
         ' The marker position is taken from the open result and reused for every read, so each
         ' record must be at least this long.
-        bddd = RS_Zen.Length - 1
+        RS_Zen_Last = RS_Zen.Length - 1
 
         ' Empties the grid first, so a query with no records leaves no earlier rows behind.
         objNM.RowCount = ROWING_NUM
@@ -46,14 +46,14 @@ Partial Public Class GaidoSetProc
         '項目クリア
         Call SysCon_tbl_read(DB_KBN, DB_SET)
 
-        Do Until ((RS_Zen(bddd) = "EOF") Or (RS_Zen(bddd) = "ERR"))
+        Do Until ((RS_Zen(RS_Zen_Last) = "EOF") Or (RS_Zen(RS_Zen_Last) = "ERR"))
             '------------------------------
             '　　　レコード　呼び出し
             '------------------------------
             RS_Zen = MltRead.DbIndxMltReadFuc(DB_KBN)
 
             ' Checked again after each read so the end or error marker never becomes a row.
-            If ((RS_Zen(bddd) = "EOF") Or (RS_Zen(bddd) = "ERR")) Then
+            If ((RS_Zen(RS_Zen_Last) = "EOF") Or (RS_Zen(RS_Zen_Last) = "ERR")) Then
                 Exit Do
             End If
 
@@ -163,27 +163,27 @@ Partial Public Class GaidoSetProc
         Dim M_HENK_S As String      '日付項目
         Dim D_HENK_S As String      '日付項目
 
-        Dim bddd As Integer
+        Dim RS_Zen_Last As Integer
 
 
         ROWING_NUM = 0
 
         RS_Zen = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, SetSql, "ガイド共通情報")
 
-        bddd = RS_Zen.Length - 1
+        RS_Zen_Last = RS_Zen.Length - 1
 
         objNM.RowCount = ROWING_NUM
 
         '項目クリア
         Call SysCon_tbl_read(DB_KBN, DB_SET)
 
-        Do Until ((RS_Zen(bddd) = "EOF") Or (RS_Zen(bddd) = "ERR"))
+        Do Until ((RS_Zen(RS_Zen_Last) = "EOF") Or (RS_Zen(RS_Zen_Last) = "ERR"))
             '------------------------------
             '　　　レコード　呼び出し
             '------------------------------
             RS_Zen = MltRead.DbIndxMltReadFuc(DB_KBN)
 
-            If ((RS_Zen(bddd) = "EOF") Or (RS_Zen(bddd) = "ERR")) Then
+            If ((RS_Zen(RS_Zen_Last) = "EOF") Or (RS_Zen(RS_Zen_Last) = "ERR")) Then
                 Exit Do
             End If
 

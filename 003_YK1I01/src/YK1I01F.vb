@@ -1951,7 +1951,7 @@ Public Class YK1I01F
         Dim dbRSKA() As String
         Dim SqlS As String = ""
         Dim WK_SqlS As String = ""
-        Dim Goukei As Double = 0      '家賃収入№
+        Dim Yatin_No As Double = 0      '家賃収入№
         Dim nyu_gdk As Double = 0     '初回明細判定
         Dim WK_YYYYMM_End As String
         Dim clmn_k As Integer = 0
@@ -1995,7 +1995,7 @@ Public Class YK1I01F
             ' Field 21 of SysCon_r is the first 家賃収入№ to use. It is read from the copy loaded at
             ' startup or after the previous save, which is why Text_kaku_Leave reloads SysCon_r
             ' after a successful save.
-            Goukei = CDbl(SysCon_r(21))
+            Yatin_No = CDbl(SysCon_r(21))
             ' The last detail row and the last item column. The totals row and the total column
             ' are excluded from the cell walk.
             row_count = DataGridViewEXA1.RowCount - 2
@@ -2100,8 +2100,8 @@ Public Class YK1I01F
                 SqlS = SqlS & "ＵＰＤ日付,"
                 SqlS = SqlS & "ＵＰＤ時間) "
                 SqlS = SqlS & "VALUES("
-                ' Goukei is the 家賃収入№ for this row and rises by one after each successful insert.
-                SqlS = SqlS & CStr(Goukei) & ","                '家賃収入№
+                ' Yatin_No is the 家賃収入№ for this row and rises by one after each successful insert.
+                SqlS = SqlS & CStr(Yatin_No) & ","                '家賃収入№
                 SqlS = SqlS & dbRSAD(1) & ","                   '賃貸契約№
                 SqlS = SqlS & dbRSAD(2) & ","                   '更新回数
                 SqlS = SqlS & dbRSAD(3) & ","                   '処理月
@@ -2138,7 +2138,7 @@ Public Class YK1I01F
                     Call OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(家賃収入情報)")
                     Return False
                 Else
-                    Goukei = Goukei + 1
+                    Yatin_No = Yatin_No + 1
                     ' Adds this payment to field 18 of the schedule row before the update. The
                     ' cell value includes the fee here, for example a 30,000 cell on a row that
                     ' already holds 20,000 gives 50,000.
@@ -2168,7 +2168,7 @@ Public Class YK1I01F
             ' Stores the next unused number. After three inserts starting at 100, this writes 103.
             SqlS = ""
             SqlS = SqlS & "UPDATE システムコントロール情報 SET "
-            SqlS = SqlS & " 家賃収入№ = " & CStr(Goukei) & " "
+            SqlS = SqlS & " 家賃収入№ = " & CStr(Yatin_No) & " "
             SqlS = SqlS & " WHERE "
             SqlS = SqlS & " ＫＥＹ = 1"
 

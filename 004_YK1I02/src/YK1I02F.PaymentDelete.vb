@@ -18,7 +18,7 @@ Partial Public Class YK1I02F
         Dim StrSQL As String = ""
         Dim ReadDATA() As String
         Dim SetYYyy As String = ""
-        Dim KML As String = ""
+        Dim Work_Sql As String = ""
         Dim TBL_Count As Integer = 0
 
         Dim WORK_SET_DD As String = "" '2015/08/26 処理日を追加 
@@ -40,21 +40,21 @@ Partial Public Class YK1I02F
 
         TBL_Count = 0
         KEKKA = ""
-        KML = ""
+        Work_Sql = ""
 
         ' The paid date is matched as a YYYYMMDD string built from the entered year plus
         ' Kei_Seiyy; e.g. 27 + 1988, month 8, day 5 gives '20150805'.
-        KML = "SELECT * FROM 家賃収入情報 "
-        KML = KML & " WHERE "
-        KML = KML & " 契約者№ = " & Val(Text_KeiYakuShyaNo.Text) & " AND "
-        KML = KML & " 入金日 = '" & WORK_SET_DD & "' AND " '2015/08/26
-        KML = KML & " 処理月 = " & SetYYyy & " AND"
-        KML = KML & " データ区分 <> 9 AND "
-        KML = KML & " データ区分 <> 8 AND "
-        KML = KML & " 決算更新区分 = 0 "
-        KML = KML & " ORDER BY 入金予定№"
+        Work_Sql = "SELECT * FROM 家賃収入情報 "
+        Work_Sql = Work_Sql & " WHERE "
+        Work_Sql = Work_Sql & " 契約者№ = " & Val(Text_KeiYakuShyaNo.Text) & " AND "
+        Work_Sql = Work_Sql & " 入金日 = '" & WORK_SET_DD & "' AND " '2015/08/26
+        Work_Sql = Work_Sql & " 処理月 = " & SetYYyy & " AND"
+        Work_Sql = Work_Sql & " データ区分 <> 9 AND "
+        Work_Sql = Work_Sql & " データ区分 <> 8 AND "
+        Work_Sql = Work_Sql & " 決算更新区分 = 0 "
+        Work_Sql = Work_Sql & " ORDER BY 入金予定№"
 
-        ReadDATA = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, KML, "家賃収入情報")
+        ReadDATA = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, Work_Sql, "家賃収入情報")
         ' The last element of the returned array holds the status marker checked against "EOF" and
         ' "ERR".
         TBL_Count = ReadDATA.Length - 1
@@ -158,16 +158,16 @@ Partial Public Class YK1I02F
 
         Dim AP_NyuSyuKin As String
 
-        Dim KML As String = ""
+        Dim Work_Sql As String = ""
 
-        KML = ""
+        Work_Sql = ""
 
-        KML = "SELECT * FROM 入金予定情報 "
-        KML = KML & " WHERE "
-        KML = KML & " 入金予定№ = " & Nyj_No
+        Work_Sql = "SELECT * FROM 入金予定情報 "
+        Work_Sql = Work_Sql & " WHERE "
+        Work_Sql = Work_Sql & " 入金予定№ = " & Nyj_No
 
         ' Nyj_No and New_Kin must already hold the group's number and total.
-        ReadDATA = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, KML, "入金予定情報", "")
+        ReadDATA = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, Work_Sql, "入金予定情報", "")
         I_CNT = ReadDATA.Length - 1
 
         '入金金額を計算
@@ -179,28 +179,28 @@ Partial Public Class YK1I02F
             ' The stored paid amount minus the removed total, e.g. 50500 - 50500 = 0.
             AP_NyuSyuKin = CDbl(ReadDATA(18)) - CDbl(New_Kin)
 
-            KML = ""
-            KML = KML & "UPDATE 入金予定情報 SET "
-            KML = KML & "入金金額 = " & AP_NyuSyuKin
+            Work_Sql = ""
+            Work_Sql = Work_Sql & "UPDATE 入金予定情報 SET "
+            Work_Sql = Work_Sql & "入金金額 = " & AP_NyuSyuKin
 
             ' Nothing left paid, so the paid date is reset.
             If CDbl(AP_NyuSyuKin) = 0 Then
-                KML = KML & ", 入金日 = '00000000'"
+                Work_Sql = Work_Sql & ", 入金日 = '00000000'"
             End If
 
             ' The flag is 9 only while the remaining paid amount still reaches field 22.
             If CDbl(AP_NyuSyuKin) >= CDbl(ReadDATA(22)) Then
-                KML = KML & ", 入金完了区分 = 9"
+                Work_Sql = Work_Sql & ", 入金完了区分 = 9"
             Else
-                KML = KML & ", 入金完了区分 = 0"
+                Work_Sql = Work_Sql & ", 入金完了区分 = 0"
             End If
 
-            KML = KML & ", ＵＰＤ日付 = '" & UP_YMD & "' "
-            KML = KML & ", ＵＰＤ時間 = '" & UP_TIME & "' "
-            KML = KML & " WHERE "
-            KML = KML & " 入金予定№ = " & Nyj_No
+            Work_Sql = Work_Sql & ", ＵＰＤ日付 = '" & UP_YMD & "' "
+            Work_Sql = Work_Sql & ", ＵＰＤ時間 = '" & UP_TIME & "' "
+            Work_Sql = Work_Sql & " WHERE "
+            Work_Sql = Work_Sql & " 入金予定№ = " & Nyj_No
 
-            If MltIO.DbIndxMltKouFuc(DB_KBN, KML) = False Then
+            If MltIO.DbIndxMltKouFuc(DB_KBN, Work_Sql) = False Then
                 Call OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(入金予定情報)")
                 Return False
             End If

@@ -20,7 +20,7 @@ Partial Public Class YK1I03F
         Dim strSQLStreing As String = ""
         Dim I As Integer
         Dim J As Integer
-        Dim YY As String
+        Dim Work_Sql As String
         Dim SqlKey As String
         Dim wk_KIN_GAKU As String
         Dim KIN_MM As String
@@ -55,7 +55,7 @@ Partial Public Class YK1I03F
         Dim AM As String
         Dim m_cnt As Integer
 
-        YY = ""                                          '初期化
+        Work_Sql = ""                                          '初期化
         SqlKey = ""
         KIN_MM = ""
         SYORI_MM = ""
@@ -102,15 +102,15 @@ Partial Public Class YK1I03F
         ' ===物件デｨテール１情報の対象データ読込  ================
         '--------------------------------------------------------------
 
-        YY = ""
-        YY = "SELECT * FROM 物件デｨテール１情報 WHERE "
-        YY = YY & "物件コード = " & CLng(Text_BukenCD.Text) & " AND "
-        YY = YY & "貸付区分 = " & CLng(Text_KashiKbn.Text) & " AND "
-        YY = YY & " 契約№ = " & CLng(Text_KeiYakuNo.Text)
-        YY = YY & " ORDER BY 物件コード"
+        Work_Sql = ""
+        Work_Sql = "SELECT * FROM 物件デｨテール１情報 WHERE "
+        Work_Sql = Work_Sql & "物件コード = " & CLng(Text_BukenCD.Text) & " AND "
+        Work_Sql = Work_Sql & "貸付区分 = " & CLng(Text_KashiKbn.Text) & " AND "
+        Work_Sql = Work_Sql & " 契約№ = " & CLng(Text_KeiYakuNo.Text)
+        Work_Sql = Work_Sql & " ORDER BY 物件コード"
 
         '物件デｨテール１情報の読込()
-        u_read_r = CType(MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, YY, "物件デｨテール１情報", ""), Object())
+        u_read_r = CType(MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, Work_Sql, "物件デｨテール１情報", ""), Object())
         J = u_read_r.Length - 1                                             '配列数
         If u_read_r(J) = "EOF" Or u_read_r(J) = "ERR" Then
             MltIO.DbIndxMltKouCloseFuc(DB_KBN)
@@ -323,12 +323,12 @@ Partial Public Class YK1I03F
         Loop
 
         '入金予定情報から解約処理月より先のデータがあれば削除する
-        YY = ""                                          '初期化
-        YY = "DELETE FROM 入金予定情報 WHERE "
-        YY = YY & "賃貸契約№ = " & read_T_Hed(0) & " AND "
-        YY = YY & "更新回数 = " & read_T_Hed(1) & " AND "
-        YY = YY & "処理月 > " & wk_kei_seimm & " "
-        If MltIO.DbIndxMltKouFuc(DB_KBN, YY) = False Then
+        Work_Sql = ""                                          '初期化
+        Work_Sql = "DELETE FROM 入金予定情報 WHERE "
+        Work_Sql = Work_Sql & "賃貸契約№ = " & read_T_Hed(0) & " AND "
+        Work_Sql = Work_Sql & "更新回数 = " & read_T_Hed(1) & " AND "
+        Work_Sql = Work_Sql & "処理月 > " & wk_kei_seimm & " "
+        If MltIO.DbIndxMltKouFuc(DB_KBN, Work_Sql) = False Then
             OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,更新されませんでした。(入金予定情報)")
             GoTo F
         End If
@@ -365,14 +365,14 @@ Partial Public Class YK1I03F
         '入金予定情報から処理月のデータを読込む
         '-------------------------------------------------------------------
         'SELECT文の生成()
-        YY = ""                                          '初期化
-        YY = "SELECT *  FROM 入金予定情報 WHERE "
-        YY = YY & "賃貸契約№ = " & read_T_Hed(0) & " AND "
-        YY = YY & "更新回数 = " & read_T_Hed(1) & " AND "
-        YY = YY & "処理月 = " & wk_kei_seimm
-        YY = YY & " ORDER BY 入金処理表示順番"
+        Work_Sql = ""                                          '初期化
+        Work_Sql = "SELECT *  FROM 入金予定情報 WHERE "
+        Work_Sql = Work_Sql & "賃貸契約№ = " & read_T_Hed(0) & " AND "
+        Work_Sql = Work_Sql & "更新回数 = " & read_T_Hed(1) & " AND "
+        Work_Sql = Work_Sql & "処理月 = " & wk_kei_seimm
+        Work_Sql = Work_Sql & " ORDER BY 入金処理表示順番"
         '入金予定情報の読込()
-        read_r = CType(MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, YY, "入金予定情報クエリ"), Object())
+        read_r = CType(MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, Work_Sql, "入金予定情報クエリ"), Object())
         I = read_r.Length - 1
         '作業用変数クリア()
         FKIN_NEDA = 0
@@ -448,9 +448,9 @@ Partial Public Class YK1I03F
                     YOTEI_NO = CInt(FKIN_NEDA)
                 End If
                 '管理項目情報の読込
-                YY = "SELECT * FROM 管理項目情報 WHERE 管理項目コード = " & read_r(4)
+                Work_Sql = "SELECT * FROM 管理項目情報 WHERE 管理項目コード = " & read_r(4)
                 Dim wk_ITEM() As String
-                wk_ITEM = CType(MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, YY, "管理項目情報", ""), Object())
+                wk_ITEM = CType(MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, Work_Sql, "管理項目情報", ""), Object())
 
                 m_cnt = wk_ITEM.Length - 1
                 If wk_ITEM(m_cnt) = "EOF" Or wk_ITEM(m_cnt) = "ERR" Then

@@ -74,10 +74,10 @@ Partial Public Class YK1M07F
         ' without a return type, so callers get an Object.
         Dim w_DATE_F As Date
         Dim w_DATE_T As Date
-        Dim w_YY_t As String
         Dim w_MM_t As String
-        Dim w_YY_f As String
         Dim w_MM_f As String
+        Dim w_YY_t As String
+        Dim w_YY_f As String
         Dim w_Nyuki_F As Double                 '入金予定№の退避
         Dim w_Nyuki_F_K As String               '表示月＝＞預り金処理月表示に両OK
         Dim w_Syoriyyyymm As String             '処理年月の退避
@@ -99,10 +99,10 @@ Partial Public Class YK1M07F
         Dim DT2_INS_STR As String
 
         w_Syoriyy_t = 0
-        w_MM_f = ""
-        w_MM_t = ""
         w_YY_f = ""
+        w_MM_f = ""
         w_YY_t = ""
+        w_MM_t = ""
         w_Nyuki_F = 0
         w_kei_kousin_nyuki_mm = 0
         w_Syoriyyyymm = ""
@@ -274,29 +274,29 @@ Partial Public Class YK1M07F
         '入金予定情報の更新（契約期間FROMから最長の日付まで更新） 2０12/10/30
         Select Case Text_NyuKbn.Text        '２０１２／１／１７  月またぎ対応
             Case "1"
-                w_MM_f = Mid(F_Kik_YYYYMMDD, 1, 4)
-                w_MM_t = Mid(F_Kik_YYYYMMDD, 5, 2)
-                w_YY_f = Mid(T_Kik_YYYYMMDD, 1, 4)
-                w_YY_t = Mid(T_Kik_YYYYMMDD, 5, 2)
+                w_YY_f = Mid(F_Kik_YYYYMMDD, 1, 4)
+                w_MM_f = Mid(F_Kik_YYYYMMDD, 5, 2)
+                w_YY_t = Mid(T_Kik_YYYYMMDD, 1, 4)
+                w_MM_t = Mid(T_Kik_YYYYMMDD, 5, 2)
 
                 ' Case "1" starts one month earlier, on the first of the month, so a period of
-                ' 20230415 to 20250331 runs from 2023-03-01 to 2025-02-01. w_MM_f and w_YY_f get
-                ' the four-digit years, and w_MM_t and w_YY_t get the months.
-                w_DATE_F = New Date(CInt(w_MM_f), CInt(w_MM_t), 1)
+                ' 20230415 to 20250331 runs from 2023-03-01 to 2025-02-01. w_YY_f and w_YY_t get
+                ' the four-digit years, and w_MM_f and w_MM_t get the months.
+                w_DATE_F = New Date(CInt(w_YY_f), CInt(w_MM_f), 1)
                 w_DATE_F = w_DATE_F.AddMonths(-1)
 
-                w_DATE_T = New Date(CInt(w_YY_f), CInt(w_YY_t), 1)
+                w_DATE_T = New Date(CInt(w_YY_t), CInt(w_MM_t), 1)
                 w_DATE_T = w_DATE_T.AddMonths(-1)
 
             Case "2"
-                w_MM_f = Mid(F_Kik_YYYYMMDD, 1, 4)
-                w_MM_t = Mid(F_Kik_YYYYMMDD, 5, 2)
-                w_YY_f = Mid(T_Kik_YYYYMMDD, 1, 4)
-                w_YY_t = Mid(T_Kik_YYYYMMDD, 5, 2)
+                w_YY_f = Mid(F_Kik_YYYYMMDD, 1, 4)
+                w_MM_f = Mid(F_Kik_YYYYMMDD, 5, 2)
+                w_YY_t = Mid(T_Kik_YYYYMMDD, 1, 4)
+                w_MM_t = Mid(T_Kik_YYYYMMDD, 5, 2)
                 ' Case "2" uses the From and To months as they are, from the first of each month.
-                w_DATE_F = New Date(CInt(w_MM_f), CInt(w_MM_t), 1)
+                w_DATE_F = New Date(CInt(w_YY_f), CInt(w_MM_f), 1)
 
-                w_DATE_T = New Date(CInt(w_YY_f), CInt(w_YY_t), 1)
+                w_DATE_T = New Date(CInt(w_YY_t), CInt(w_MM_t), 1)
 
         End Select
 

@@ -223,12 +223,12 @@ Public Class YKMN04F
     End Sub
 
     Private Sub 操作説明書ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 操作説明書ToolStripMenuItem.Click
-        Dim HELL As New Process
+        Dim myProcess As New Process
 
         ' Help_Pass must end with a path separator. The PDF opens in its associated application.
-        HELL.StartInfo.FileName = Help_Pass & "操作マニュアル.pdf"
-        HELL.Start()
-        HELL.Dispose()
+        myProcess.StartInfo.FileName = Help_Pass & "操作マニュアル.pdf"
+        myProcess.Start()
+        myProcess.Dispose()
     End Sub
 
     Private Sub Form1_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
@@ -245,11 +245,11 @@ Public Class YKMN04F
     End Sub
 
     Private Sub 導入手順書ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 導入手順書ToolStripMenuItem.Click
-        Dim HELL As New Process
+        Dim myProcess As New Process
 
-        HELL.StartInfo.FileName = Help_Pass & "導入手順書.pdf"
-        HELL.Start()
-        HELL.Dispose()
+        myProcess.StartInfo.FileName = Help_Pass & "導入手順書.pdf"
+        myProcess.Start()
+        myProcess.Dispose()
     End Sub
 
 
