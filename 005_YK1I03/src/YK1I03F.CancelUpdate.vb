@@ -378,7 +378,7 @@ Partial Public Class YK1I03F
         FKIN_NEDA = 0
         'ワーク読込み
         Do While read_r(I) <> "EOF" And read_r(I) <> "ERR"
-            read_r = CType(MltRead.DbIndxMltReadFuc(DB_KBN), Object())      'クエリよりデータを読込む
+            read_r = MltRead.DbIndxMltReadFuc(DB_KBN)      'クエリよりデータを読込む
             If read_r(I) = "EOF" Or read_r(I) = "ERR" Then
                 Exit Do
             Else

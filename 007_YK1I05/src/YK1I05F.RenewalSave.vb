@@ -313,7 +313,7 @@ Partial Public Class YK1I05F
                     Else
 
                         If read_T_Hed(22) = 1 Then
-                            ret = CDbl(kin) / ((CDbl(SysCon_r(22)) + 1.0) * 100) * CDbl(CDbl(SysCon_r(22)) * 100) + CDbl(SysCon_r(23)) / 10
+                            ret = CDbl(kin) / ((CDbl(SysCon_r(22)) + 1.0) * 100) * (CDbl(SysCon_r(22)) * 100) + CDbl(SysCon_r(23)) / 10
                             wSyaBun_Kin = Fix(ret)
                             Kanri_kin_Cho = CInt(CDbl(kin) - wSyaBun_Kin)
                         Else

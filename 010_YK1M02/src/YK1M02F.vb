@@ -682,11 +682,11 @@ Public Class YK1M02F
 
         ' Empties the grid before reloading; rows are then added one at a time.
         DataGridViewEX1.RowCount = I
-        Do While Not (Item(CInt(Up_KES)) = "EOF" Or Item(CInt(Up_KES)) = "ERR")
+        Do While Not (Item(Up_KES) = "EOF" Or Item(Up_KES) = "ERR")
 
             Item = MltRead.DbIndxMltReadFuc(DB_KBN)
 
-            If Item(CInt(Up_KES)) = "EOF" Or Item(CInt(Up_KES)) = "ERR" Then
+            If Item(Up_KES) = "EOF" Or Item(Up_KES) = "ERR" Then
                 Exit Do
             End If
 

@@ -109,7 +109,7 @@ Partial Public Class YK1M08F
 
                 ' The label is rewritten after every row, so it ends with the sum of all matched
                 ' rows. When no rows are found it keeps its earlier text.
-                Me.Label_Syunyu_Goukei.Text() = Format(CInt(Sy_SYuu_Goukei), "#,##0")         '収入金合計
+                Me.Label_Syunyu_Goukei.Text() = Format(Sy_SYuu_Goukei, "#,##0")         '収入金合計
 
             End While
 

@@ -647,7 +647,7 @@ Public Class YK1P04F
         Next
         '---2017.11.21
         Wk_SeiYy = Wareki_Sta_yy + Format(CULng(Text_DspYY.Text), "00")
-        Wk_date = Format(CInt(Wk_SeiYy), "0000") & Replace(Text_DspMM.Text, "'", "''") & "01"
+        Wk_date = Format(Wk_SeiYy, "0000") & Replace(Text_DspMM.Text, "'", "''") & "01"
 
         '----   賃貸契約ヘッダー情報の読み込み 2017.11.21  ----
         SetTXT = "SELECT * FROM 賃貸契約ヘッダー情報 "
@@ -701,7 +701,7 @@ Public Class YK1P04F
             Wk_yy2 = Mid(Rtn_KI(10), 1, 4) - Wareki_Sta_yy
             Wk_mm2 = Mid(Rtn_KI(10), 5, 2)
             Wk_dd2 = Mid(Rtn_KI(10), 7, 2)
-            DataGridViewEX1.Item(4, tbl_cnt - 1).Value = Wareki_NM & Format(CInt(Wk_yy), "00") & "年" & Wk_mm & "月" & Wk_dd & "日 ～ " & Wareki_NM & Format(CInt(Wk_yy2), "00") & "年" & Wk_mm2 & "月" & Wk_dd2 & "日"
+            DataGridViewEX1.Item(4, tbl_cnt - 1).Value = Wareki_NM & Format(Wk_yy, "00") & "年" & Wk_mm & "月" & Wk_dd & "日 ～ " & Wareki_NM & Format(Wk_yy2, "00") & "年" & Wk_mm2 & "月" & Wk_dd2 & "日"
 
             '----   契約者情報の読み込み    ----
             SetTXT = ""

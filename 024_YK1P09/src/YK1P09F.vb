@@ -843,7 +843,7 @@ Public Class YK1P09F
                         ' The year is shown relative to Wareki_Sta_yy. A year 34 past
                         ' Wareki_Sta_yy gives "34", and a year 5 past gives "05".
                         wk_scnt = CInt(Mid(mr(13), 1, 4)) - Wareki_Sta_yy
-                        wk_FromYear = Format(CInt(wk_scnt), "00")
+                        wk_FromYear = Format(wk_scnt, "00")
                         wk_Memo = wk_FromYear & "/" & Mid(mr(13), 5, 2) & "/" & Mid(mr(13), 7, 2) & "解約"
                         DataGridViewEX1(8, sr - 1).Value = wk_Memo                     '備考
                     Else

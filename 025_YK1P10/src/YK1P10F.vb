@@ -721,7 +721,7 @@ Public Class YK1P10F
                 WK_Keiyakusyo = arr_Stantei(1)
                 '物件ヘッダー情報を検索する
                 sql = "SELECT * FROM 物件ヘッダー情報 WHERE "
-                sql = sql & " 物件コード = " & CStr(arr_Stantei(7)) & " AND "
+                sql = sql & " 物件コード = " & arr_Stantei(7) & " AND "
                 sql = sql & " 物件区分 = " & CStr(arr_Stantei(8)) & " AND "
                 sql = sql & " 貸付区分 = " & CStr(arr_Stantei(9))
                 arr_Stantei_Rec = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, sql, "物件ヘッダー情報", "")
@@ -767,8 +767,8 @@ Public Class YK1P10F
             WK_Yyyy = Format(CInt(Mid(arr_Stantei(4), 1, 4) - Kei_Seiyy), "00")
             WK_Mm = Format(CInt(Mid(arr_Stantei(4), 5, 2)), "00")
             DBTJYM = WK_Yyyy & "/" & WK_Mm
-            If Reci_Sw <> CStr(DBTJYM) Then
-                Reci_Sw = CStr(DBTJYM)
+            If Reci_Sw <> DBTJYM Then
+                Reci_Sw = DBTJYM
                 WK_Goukei = 0 : WK_Dsp_Keiyaku = ""
             End If
             If arr_Stantei(5) <> "11" Then

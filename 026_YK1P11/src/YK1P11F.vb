@@ -703,7 +703,7 @@ Public Class YK1P11F
 
         w_BMAXCNT = read_YatNyu.Length - 1
 
-        If CStr(read_YatNyu(w_BMAXCNT)) = "EOF" Or CStr(read_YatNyu(w_BMAXCNT)) = "ERR" Then
+        If read_YatNyu(w_BMAXCNT) = "EOF" Or read_YatNyu(w_BMAXCNT) = "ERR" Then
             OrgMsgBox.MsgBoxSetFunc("SYS999", "該当条件のデータは存在しません。")
             GoTo FIL_END_PROC
         End If
@@ -716,18 +716,18 @@ Public Class YK1P11F
 
         ' Each read replaces read_YatNyu, and the end test looks at the same index w_BMAXCNT as
         ' the open result.
-        While Not (CStr(read_YatNyu(w_BMAXCNT)) = "EOF" Or CStr(read_YatNyu(w_BMAXCNT)) = "ERR")
+        While Not (read_YatNyu(w_BMAXCNT) = "EOF" Or read_YatNyu(w_BMAXCNT) = "ERR")
 
             read_YatNyu = MltRead.DbIndxMltReadFuc(DB_KBN)
 
-            If CStr(read_YatNyu(w_BMAXCNT)) = "ERR" Then
+            If read_YatNyu(w_BMAXCNT) = "ERR" Then
                 OrgMsgBox.MsgBoxSetFunc("SYS999", "異常発生,読込できませんでした。(家賃収入情報)")
                 GoTo FIL_END_PROC
             End If
 
             ' The read that returns EOF comes after the last row, so the final group is
             ' written here. Without this step the last contract would be missing from the report.
-            If CStr(read_YatNyu(w_BMAXCNT)) = "EOF" Or CStr(read_YatNyu(w_BMAXCNT)) = "ERR" Then
+            If read_YatNyu(w_BMAXCNT) = "EOF" Or read_YatNyu(w_BMAXCNT) = "ERR" Then
 
                 If File_Rep_sql_Proc() = False Then
                     Return False   ' the failed insert has already rolled back and closed MltIO
@@ -938,7 +938,7 @@ FIL_END_PROC:
 
         ' When a lookup finds no row, its fields are patched with blanks or 0 so that the insert
         ' can still be built. The same is done for the detail, contract and tenant lookups below.
-        If CStr(read_BUK(w_BMAXCNT)) = "EOF" Or CStr(read_BUK(w_BMAXCNT)) = "ERR" Then
+        If read_BUK(w_BMAXCNT) = "EOF" Or read_BUK(w_BMAXCNT) = "ERR" Then
             read_BUK(10) = 0
             wFud_SYUrui = ""
         Else
@@ -975,7 +975,7 @@ FIL_END_PROC:
 
         w_BMAXCNT = read_BTD1.Length - 1
 
-        If CStr(read_BTD1(w_BMAXCNT)) = "EOF" Or CStr(read_BTD1(w_BMAXCNT)) = "ERR" Then
+        If read_BTD1(w_BMAXCNT) = "EOF" Or read_BTD1(w_BMAXCNT) = "ERR" Then
             read_BTD1(4) = 0
         End If
 
@@ -988,7 +988,7 @@ FIL_END_PROC:
 
         w_BMAXCNT = read_TIH.Length - 1
 
-        If CStr(read_TIH(w_BMAXCNT)) = "EOF" Or CStr(read_TIH(w_BMAXCNT)) = "ERR" Then
+        If read_TIH(w_BMAXCNT) = "EOF" Or read_TIH(w_BMAXCNT) = "ERR" Then
             read_TIH(7) = 0
             wFud_YOUTO = ""
         Else
@@ -1050,7 +1050,7 @@ FIL_END_PROC:
 
         w_BMAXCNT = read_KEY.Length - 1
 
-        If CStr(read_KEY(w_BMAXCNT)) = "EOF" Or CStr(read_KEY(w_BMAXCNT)) = "ERR" Then
+        If read_KEY(w_BMAXCNT) = "EOF" Or read_KEY(w_BMAXCNT) = "ERR" Then
             read_KEY(0) = 0
             read_KEY(1) = ""
             read_KEY(8) = ""
