@@ -28,8 +28,7 @@ Partial Public Class YK1I04F
         Wareki_NM = Iniset.ComminiRard("Wareki")
         If Wareki_NM = "" Then Application.Exit() : Exit Sub
         '
-        If Iniset.ComminiRard("Wareki_Sta_yy") = "" Then Application.Exit() : Exit Sub
-        Wareki_Sta_yy = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         ' A missing or zero start year ends the program, because the era year below subtracts from
         ' it.
         If Wareki_Sta_yy = 0 Then Application.Exit() : Exit Sub

@@ -115,12 +115,7 @@ Public Class YK1M03F
             Application.Exit()
             Exit Sub
         End If
-        Dim WK_StaYY As String = Iniset.ComminiRard("Wareki_Sta_yy")
-        If WK_StaYY = "" Then
-            Application.Exit()
-            Exit Sub
-        End If
-        Wareki_Sta_yy = WK_StaYY
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub

@@ -73,13 +73,8 @@ Partial Public Class YK1M05F
             Exit Sub
         End If
 
-        Dim Sta_yy_Txt As String = Iniset.ComminiRard("Wareki_Sta_yy")
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         ' A missing or zero era start year would make the era year meaningless, so start-up stops.
-        If Sta_yy_Txt = "" Then
-            Application.Exit()
-            Exit Sub
-        End If
-        Wareki_Sta_yy = Sta_yy_Txt
         If Wareki_Sta_yy = 0 Then
             Application.Exit()
             Exit Sub

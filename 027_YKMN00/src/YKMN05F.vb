@@ -86,12 +86,7 @@ Public Class YKMN05F
 
         ' The setting is converted to Integer implicitly; zero closes the form like an empty
         ' setting.
-        Dim Wk_Sta_Str As String = Iniset.ComminiRard("Wareki_Sta_yy")
-        If Wk_Sta_Str = "" Then
-            Me.Close()
-            Exit Sub
-        End If
-        Wareki_Sta_yy = Wk_Sta_Str
+        Wareki_Sta_yy = Val(Iniset.ComminiRard("Wareki_Sta_yy"))
         If Wareki_Sta_yy = 0 Then
             Me.Close()
             Exit Sub
