@@ -73,18 +73,18 @@ Partial Public Class YK1M07F
             WHERE_CLAUSE = ""
             WHERE_CLAUSE = WHERE_CLAUSE & "UPDATE 賃貸契約ヘッダー情報 SET "             '更新テーブル 
 
-            WHERE_CLAUSE = WHERE_CLAUSE & " 使用区分 = " & Text_SiyouKbn.Text & ", "             '使用区分
-            WHERE_CLAUSE = WHERE_CLAUSE & " 消費税区分 = " & Text_ZeiKbn.Text & ", "             '消費税区分
-            WHERE_CLAUSE = WHERE_CLAUSE & " 入金区分 = " & Text_NyuKbn.Text & ", "             '入金区分
+            WHERE_CLAUSE = WHERE_CLAUSE & " 使用区分 = " & SqlNumber(Text_SiyouKbn.Text) & ", "             '使用区分
+            WHERE_CLAUSE = WHERE_CLAUSE & " 消費税区分 = " & SqlNumber(Text_ZeiKbn.Text) & ", "             '消費税区分
+            WHERE_CLAUSE = WHERE_CLAUSE & " 入金区分 = " & SqlNumber(Text_NyuKbn.Text) & ", "             '入金区分
             WHERE_CLAUSE = WHERE_CLAUSE & " 契約期間FROM = '" & F_Kik_YYYYMMDD & "', "             '契約期間FROM
             WHERE_CLAUSE = WHERE_CLAUSE & " 契約期間TO = '" & T_Kik_YYYYMMDD & "', "             '契約期間TO
-            WHERE_CLAUSE = WHERE_CLAUSE & " 入金口座番号 = " & Text_NyuKouza.Text & ", "             '入金口座番号
-            WHERE_CLAUSE = WHERE_CLAUSE & " 入金サイクル = " & Text_NyuSaikuru.Text & ", "      '入金サイクル
+            WHERE_CLAUSE = WHERE_CLAUSE & " 入金口座番号 = " & SqlNumber(Text_NyuKouza.Text) & ", "             '入金口座番号
+            WHERE_CLAUSE = WHERE_CLAUSE & " 入金サイクル = " & SqlNumber(Text_NyuSaikuru.Text) & ", "      '入金サイクル
             WHERE_CLAUSE = WHERE_CLAUSE & " ＵＰＤ日付 = '" & UP_YMD & "', "                   'ＵＰＤ日付
             WHERE_CLAUSE = WHERE_CLAUSE & " ＵＰＤ時間 = '" & UP_TIME & "' "                   'ＵＰＤ時間
             WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & Text_TinKeiNo.Text & " AND "       '賃貸契約№
-            WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & Text_KaiSu.Text & " "               '更新回数
+            WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "       '賃貸契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & SqlNumber(Text_KaiSu.Text) & " "               '更新回数
 
             'ＤＢ更新処理
             If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then
@@ -149,8 +149,8 @@ Partial Public Class YK1M07F
                 WHERE_CLAUSE = WHERE_CLAUSE & "UPDATE 賃貸契約ディテール情報 SET "
                 WHERE_CLAUSE = WHERE_CLAUSE & " 契約金額 = " & ATO_Keiyaku_Kin(Kin_Count) & " "
                 WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-                WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & Text_TinKeiNo.Text & " AND "       '賃貸契約№
-                WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & Text_KaiSu.Text & " AND "           '更新回数
+                WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "       '賃貸契約№
+                WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & SqlNumber(Text_KaiSu.Text) & " AND "           '更新回数
                 WHERE_CLAUSE = WHERE_CLAUSE & " 管理項目コード = " & KIN_NM_CD(Kin_Count)            '管理項目コード
 
                 'ＤＢ更新処理
@@ -197,8 +197,8 @@ Partial Public Class YK1M07F
             wkmin = CDbl(SysCon_r(20))                            '入金予定№
 
             Mae_Year_Month = "SELECT MAX(入金予定年月) FROM 入金予定情報 WHERE "           '最も現在日に近い月を取得
-            Mae_Year_Month = Mae_Year_Month & "賃貸契約№ = " & Text_TinKeiNo.Text & " AND "       '賃貸契約№
-            Mae_Year_Month = Mae_Year_Month & "更新回数 = " & Text_KaiSu.Text & " AND "           '更新回数
+            Mae_Year_Month = Mae_Year_Month & "賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "       '賃貸契約№
+            Mae_Year_Month = Mae_Year_Month & "更新回数 = " & SqlNumber(Text_KaiSu.Text) & " AND "           '更新回数
             Mae_Year_Month = Mae_Year_Month & "入金日 <> '00000000'"
 
             Read_data = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, Mae_Year_Month, "入金予定情報", "")
@@ -212,8 +212,8 @@ Partial Public Class YK1M07F
             '┌消費税対応
             WHERE_CLAUSE = ""                                     'SQLの条件用
             WHERE_CLAUSE = "DELETE FROM 入金予定情報 WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & "賃貸契約№ = " & Text_TinKeiNo.Text & " AND "          '賃貸契約№
-            WHERE_CLAUSE = WHERE_CLAUSE & "更新回数 = " & Text_KaiSu.Text & " AND "              '更新回数
+            WHERE_CLAUSE = WHERE_CLAUSE & "賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "          '賃貸契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & "更新回数 = " & SqlNumber(Text_KaiSu.Text) & " AND "              '更新回数
             WHERE_CLAUSE = WHERE_CLAUSE & "入金日 = '00000000' AND "                            '入金日
             WHERE_CLAUSE = WHERE_CLAUSE & "入金予定年月 >= " & Ohner_Kaikei_ST & " "
 
@@ -329,22 +329,22 @@ Partial Public Class YK1M07F
                         WHERE_CLAUSE = WHERE_CLAUSE & "消費税区分) "
                         WHERE_CLAUSE = WHERE_CLAUSE & "VALUES("
                         WHERE_CLAUSE = WHERE_CLAUSE & CStr(wkmin) & ","
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_TinKeiNo.Text & ","
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_KaiSu.Text & ","
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_TinKeiNo.Text) & ","
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_KaiSu.Text) & ","
                         WHERE_CLAUSE = WHERE_CLAUSE & w_iti_nitizi & ","                            '処理月
                         WHERE_CLAUSE = WHERE_CLAUSE & KIN_NM_CD(Kin_Count) & ","                    '管理項目コード
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_KeiYakuShyaNo.Text & ","                 '契約者№
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_BuKenCD.Text & ","                       '物件コード
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_BukenKbn.Text & ","                      '物件区分
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_KashiKbn.Text & ","                      '貸付区分
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_KeiYakuNo.Text & ","                     '契約№
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_KeiYakuShyaNo.Text) & ","                 '契約者№
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_BuKenCD.Text) & ","                       '物件コード
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_BukenKbn.Text) & ","                      '物件区分
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_KashiKbn.Text) & ","                      '貸付区分
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_KeiYakuNo.Text) & ","                     '契約№
                         WHERE_CLAUSE = WHERE_CLAUSE & "'" & Replace(KIN_NM(Kin_Count), "'", "''") & "',"      '管理項目名
                         WHERE_CLAUSE = WHERE_CLAUSE & ins_kin & ","                                 '入金予定金額
                         WHERE_CLAUSE = WHERE_CLAUSE & DT2_DSP_NYK(Kin_Count) & ","                  '入金処理表示順番
                         WHERE_CLAUSE = WHERE_CLAUSE & w_syori_tuki & ","                            '入金予定年月
                         WHERE_CLAUSE = WHERE_CLAUSE & "'00000000',"                                 '入金日
 
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_NyuKouza.Text & ","                      '入金口座
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_NyuKouza.Text) & ","                      '入金口座
                         If RdCount = 1 Then
                             If Text_KaiSu.Text = "00" Then
                                 WHERE_CLAUSE = WHERE_CLAUSE & "1,"                             '・契約№=00の場合、１
@@ -361,7 +361,7 @@ Partial Public Class YK1M07F
                         WHERE_CLAUSE = WHERE_CLAUSE & "'" & UP_TIME & "',"                          'ＵＰＤ時間
                         WHERE_CLAUSE = WHERE_CLAUSE & Format(w_tesuu_ryou, "#0") & ","             '税抜き金額【消費税対応】
                         WHERE_CLAUSE = WHERE_CLAUSE & Format(CInt(w_zeigaku), "#0") & ","          '消費税金額【消費税対応】
-                        WHERE_CLAUSE = WHERE_CLAUSE & Text_ZeiKbn.Text & ")"                        '消費税区分【消費税対応】
+                        WHERE_CLAUSE = WHERE_CLAUSE & SqlNumber(Text_ZeiKbn.Text) & ")"                        '消費税区分【消費税対応】
 
                         If w_syori_tuki > Ato_Year_Month _
                             AndAlso ZeiKeisanFlg = "ON" Then                     'ゼロMONTHSがあるため
@@ -386,8 +386,8 @@ Partial Public Class YK1M07F
 
             'SQL文組立
             Max_kikan_TO = "SELECT MAX(契約期間TO), MAX(解約日) FROM 賃貸契約ヘッダー情報 "
-            Max_kikan_TO = Max_kikan_TO & " WHERE 物件コード = " & Text_BuKenCD.Text & " AND "               '物件コード
-            Max_kikan_TO = Max_kikan_TO & " 契約№ = " & Text_KeiYakuNo.Text                              '契約№
+            Max_kikan_TO = Max_kikan_TO & " WHERE 物件コード = " & SqlNumber(Text_BuKenCD.Text) & " AND "               '物件コード
+            Max_kikan_TO = Max_kikan_TO & " 契約№ = " & SqlNumber(Text_KeiYakuNo.Text)                              '契約№
 
             Read_data = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, Max_kikan_TO, "賃貸契約ヘッダー情報", "")
             Kin_Count = Read_data.Length - 1
@@ -419,9 +419,9 @@ Partial Public Class YK1M07F
             WHERE_CLAUSE = WHERE_CLAUSE & "UPDATE 物件デｨテール１情報 SET "                '更新テーブル
             WHERE_CLAUSE = WHERE_CLAUSE & " 空室年月日 = '" & wkesu & "' "                  '空室年月日
             WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & " 物件コード = " & Text_BuKenCD.Text & " AND "        '物件コード
-            WHERE_CLAUSE = WHERE_CLAUSE & " 貸付区分 = " & Text_KashiKbn.Text & " AND "             '貸付区分
-            WHERE_CLAUSE = WHERE_CLAUSE & " 契約№ = " & Text_KeiYakuNo.Text                     '契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & " 物件コード = " & SqlNumber(Text_BuKenCD.Text) & " AND "        '物件コード
+            WHERE_CLAUSE = WHERE_CLAUSE & " 貸付区分 = " & SqlNumber(Text_KashiKbn.Text) & " AND "             '貸付区分
+            WHERE_CLAUSE = WHERE_CLAUSE & " 契約№ = " & SqlNumber(Text_KeiYakuNo.Text)                     '契約№
 
             'ＤＢ更新処理
             If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then
@@ -441,7 +441,7 @@ Partial Public Class YK1M07F
                 WHERE_CLAUSE = WHERE_CLAUSE & " 住所１ = '" & Replace(Buken_Jyusyo1, "'", "''") & "',"     '住所１
                 WHERE_CLAUSE = WHERE_CLAUSE & " 住所２ = '" & Replace(Buken_Jyusyo2, "'", "''") & "'"      '住所２
                 WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-                WHERE_CLAUSE = WHERE_CLAUSE & " 契約者№ = " & Text_KeiYakuShyaNo.Text    '契約者№
+                WHERE_CLAUSE = WHERE_CLAUSE & " 契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text)    '契約者№
 
                 'ＤＢ更新処理
                 If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then
@@ -548,8 +548,8 @@ File_UPD_UP_exit:
             WHERE_CLAUSE = ""
             WHERE_CLAUSE = WHERE_CLAUSE & "DELETE FROM 賃貸契約ヘッダー情報 "    '更新テーブル
             WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & Text_TinKeiNo.Text & " AND "          '賃貸契約№
-            WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & Text_KaiSu.Text & " "                   '更新回数
+            WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "          '賃貸契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & SqlNumber(Text_KaiSu.Text) & " "                   '更新回数
 
             'ＤＢ更新処理
             If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then
@@ -568,8 +568,8 @@ File_UPD_UP_exit:
             WHERE_CLAUSE = ""
             WHERE_CLAUSE = WHERE_CLAUSE & "DELETE FROM 賃貸契約ディテール情報 "
             WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & Text_TinKeiNo.Text & " AND "        '賃貸契約№
-            WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & Text_KaiSu.Text                     '更新回数
+            WHERE_CLAUSE = WHERE_CLAUSE & " 賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "        '賃貸契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & " 更新回数 = " & SqlNumber(Text_KaiSu.Text)                     '更新回数
 
             'ＤＢ更新処理
             If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then
@@ -583,8 +583,8 @@ File_UPD_UP_exit:
             '③「入金予定情報」　⇒　Ｄｅｌｅｔｅ処理
             WHERE_CLAUSE = ""                                     'SQLの条件用
             WHERE_CLAUSE = "DELETE FROM 入金予定情報 WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & "賃貸契約№ = " & Text_TinKeiNo.Text & " AND "        '賃貸契約№
-            WHERE_CLAUSE = WHERE_CLAUSE & "更新回数 = " & Text_KaiSu.Text             '更新回数
+            WHERE_CLAUSE = WHERE_CLAUSE & "賃貸契約№ = " & SqlNumber(Text_TinKeiNo.Text) & " AND "        '賃貸契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & "更新回数 = " & SqlNumber(Text_KaiSu.Text)             '更新回数
 
             'ＤＢ更新処理
             If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then
@@ -614,8 +614,8 @@ File_UPD_UP_exit:
             '契約期間
             'SQL文組立
             Max_kikan_TO = "SELECT MAX(契約期間TO), MAX(解約日) FROM 賃貸契約ヘッダー情報 "
-            Max_kikan_TO = Max_kikan_TO & " WHERE 物件コード = " & Text_BuKenCD.Text & " AND "               '物件コード
-            Max_kikan_TO = Max_kikan_TO & " 契約№ = " & Text_KeiYakuNo.Text                              '契約№
+            Max_kikan_TO = Max_kikan_TO & " WHERE 物件コード = " & SqlNumber(Text_BuKenCD.Text) & " AND "               '物件コード
+            Max_kikan_TO = Max_kikan_TO & " 契約№ = " & SqlNumber(Text_KeiYakuNo.Text)                              '契約№
 
             Read_data = MstRead.DbIndxMSTReadFuc(DB_KBN, DB_SET, Max_kikan_TO, "賃貸契約ヘッダー情報", "")
             Kin_Count = Read_data.Length - 1
@@ -640,9 +640,9 @@ File_UPD_UP_exit:
             WHERE_CLAUSE = WHERE_CLAUSE & "UPDATE 物件デｨテール１情報 SET "                '更新テーブル
             WHERE_CLAUSE = WHERE_CLAUSE & " 空室年月日 = '" & wkesu & "' "                  '空室年月日
             WHERE_CLAUSE = WHERE_CLAUSE & " WHERE "
-            WHERE_CLAUSE = WHERE_CLAUSE & " 物件コード = " & Text_BuKenCD.Text & " AND "        '物件コード
-            WHERE_CLAUSE = WHERE_CLAUSE & " 貸付区分 = " & Text_KashiKbn.Text & " AND "             '貸付区分
-            WHERE_CLAUSE = WHERE_CLAUSE & " 契約№ = " & Text_KeiYakuNo.Text                     '契約№
+            WHERE_CLAUSE = WHERE_CLAUSE & " 物件コード = " & SqlNumber(Text_BuKenCD.Text) & " AND "        '物件コード
+            WHERE_CLAUSE = WHERE_CLAUSE & " 貸付区分 = " & SqlNumber(Text_KashiKbn.Text) & " AND "             '貸付区分
+            WHERE_CLAUSE = WHERE_CLAUSE & " 契約№ = " & SqlNumber(Text_KeiYakuNo.Text)                     '契約№
 
             'ＤＢ更新処理
             If MltIO.DbIndxMltKouFuc(DB_KBN, WHERE_CLAUSE) = False Then

@@ -26,7 +26,7 @@ Partial Public Class YK1M08F
 					 "FIRST(賃貸契約ヘッダー情報.契約者№), MAX(賃貸契約ヘッダー情報.契約期間FROM)," & _
 					  "MAX(賃貸契約ヘッダー情報.契約期間TO), MAX(賃貸契約ヘッダー情報.更新回数),FIRST(賃貸契約ヘッダー情報.契約№) " & _
 					 " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)" & _
-					 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & Text_KeiYakuShyaNo.Text & _
+					 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text) & _
 					 " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
 			Call GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, sel_cmd)
 			Grd_Dsp_No = ""
@@ -66,7 +66,7 @@ Partial Public Class YK1M08F
 					 "FIRST(賃貸契約ヘッダー情報.契約者№), MAX(賃貸契約ヘッダー情報.契約期間FROM)," & _
 					  "MAX(賃貸契約ヘッダー情報.契約期間TO), MAX(賃貸契約ヘッダー情報.更新回数),FIRST(賃貸契約ヘッダー情報.契約№) " & _
 					 " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)" & _
-					 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & Text_KeiYakuShyaNo.Text & _
+					 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text) & _
 					 " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
 			Call GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, sel_cmd)
 			Grd_Dsp_No = ""
@@ -93,7 +93,7 @@ Partial Public Class YK1M08F
 						 "FIRST(賃貸契約ヘッダー情報.契約者№), MAX(賃貸契約ヘッダー情報.契約期間FROM)," & _
 						  "MAX(賃貸契約ヘッダー情報.契約期間TO), MAX(賃貸契約ヘッダー情報.更新回数),FIRST(賃貸契約ヘッダー情報.契約№) " & _
 						 " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)" & _
-						 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & Text_KeiYakuShyaNo.Text & _
+						 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text) & _
 						 " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
 				Call GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, sel_cmd1)
 				Text_Zenki_Azukari.Focus()
@@ -127,7 +127,7 @@ Partial Public Class YK1M08F
 						 "FIRST(賃貸契約ヘッダー情報.契約者№), MAX(賃貸契約ヘッダー情報.契約期間FROM)," & _
 						  "MAX(賃貸契約ヘッダー情報.契約期間TO), MAX(賃貸契約ヘッダー情報.更新回数),FIRST(賃貸契約ヘッダー情報.契約№) " & _
 						 " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)" & _
-						 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & Text_KeiYakuShyaNo.Text & _
+						 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text) & _
 						 " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
 				Call GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, sel_cmd)
 				Grd_Dsp_No = ""
@@ -168,7 +168,7 @@ Partial Public Class YK1M08F
 						 "FIRST(賃貸契約ヘッダー情報.契約者№), MAX(賃貸契約ヘッダー情報.契約期間FROM)," & _
 						  "MAX(賃貸契約ヘッダー情報.契約期間TO), MAX(賃貸契約ヘッダー情報.更新回数),FIRST(賃貸契約ヘッダー情報.契約№) " & _
 						 " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)" & _
-						 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & Text_KeiYakuShyaNo.Text & _
+						 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text) & _
 						 " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
 				Call GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, sel_cmd)
 				Grd_Dsp_No = ""
@@ -195,7 +195,7 @@ Partial Public Class YK1M08F
 							 "FIRST(賃貸契約ヘッダー情報.契約者№), MAX(賃貸契約ヘッダー情報.契約期間FROM)," & _
 							  "MAX(賃貸契約ヘッダー情報.契約期間TO), MAX(賃貸契約ヘッダー情報.更新回数),FIRST(賃貸契約ヘッダー情報.契約№) " & _
 							 " FROM 賃貸契約ヘッダー情報 INNER JOIN 物件ヘッダー情報 ON (賃貸契約ヘッダー情報.物件コード = 物件ヘッダー情報.物件コード) AND (賃貸契約ヘッダー情報.貸付区分 = 物件ヘッダー情報.貸付区分)" & _
-							 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & Text_KeiYakuShyaNo.Text & _
+							 " WHERE 賃貸契約ヘッダー情報.契約者№ = " & SqlNumber(Text_KeiYakuShyaNo.Text) & _
 							 " GROUP BY 賃貸契約ヘッダー情報.物件コード,賃貸契約ヘッダー情報.貸付区分,賃貸契約ヘッダー情報.契約№"
 					Call GaidoSet.Tbl_Sel_Set_6(DataGridViewEX1, DB_KBN, DB_SET, sel_cmd1)
 					Text_Zenki_Azukari.Focus()
