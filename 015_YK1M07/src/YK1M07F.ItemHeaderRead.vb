@@ -109,11 +109,11 @@ Partial Public Class YK1M07F
             KIN_NM(i) = ""
             KIN_NM_CD(i) = ""
 
-            DT2_ADD_KBN(buken_cou) = "0"
-            DT2_TUJ_KBN(buken_cou) = "0"
-            DT2_KOU_KBN(buken_cou) = "0"
-            DT2_DSP_ITI(buken_cou) = "0"
-            DT2_DSP_NYK(buken_cou) = "0"
+            DT2_ADD_KBN(i) = "0"
+            DT2_TUJ_KBN(i) = "0"
+            DT2_KOU_KBN(i) = "0"
+            DT2_DSP_ITI(i) = "0"
+            DT2_DSP_NYK(i) = "0"
             i = i + 1           'インクリメントカウンタ
         Loop
 
@@ -315,9 +315,9 @@ Partial Public Class YK1M07F
 
             ' Only the three flag arrays are reset here; DT2_DSP_ITI and DT2_DSP_NYK keep their
             ' values until a row overwrites them.
-            DT2_ADD_KBN(buken_cou) = "0"
-            DT2_TUJ_KBN(buken_cou) = "0"
-            DT2_KOU_KBN(buken_cou) = "0"
+            DT2_ADD_KBN(i) = "0"
+            DT2_TUJ_KBN(i) = "0"
+            DT2_KOU_KBN(i) = "0"
             i = i + 1           'インクリメントカウンタ
         Loop
 
