@@ -1471,6 +1471,7 @@ Public Class YK1I01F
 
         clmn = dbRSAD.Length - 1
         If dbRSAD(clmn) = "EOF" Or dbRSAD(clmn) = "ERR" Then
+            DataGridViewEX2.RowCount = WK_iRowM
             Exit Sub
         End If
         ' Drops rows left from an earlier guide.

@@ -540,6 +540,7 @@ Public Class YK1P02F
           WK_Read1 = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, WK_SQL, "物件デｨテール２情報")
           RecordCount = WK_Read1.Length - 1
           If WK_Read1(RecordCount) = "EOF" Or WK_Read1(RecordCount) = "ERR" Then
+                Me.DataGridViewEX1.RowCount = Idx
                 Up_Md = 0
                 Exit Sub
           End If

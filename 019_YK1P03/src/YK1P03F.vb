@@ -323,14 +323,15 @@ Public Class YK1P03F
         RtRecord = MltRead.DbIndxMltRadeOpenFnc(DB_KBN, DB_SET, Strsql, "契約者情報")
         ' The last element of the returned array is the status position, read for EOF or ERR.
         iR = RtRecord.Length - 1
-        ' On EOF or ERR the grid is left as it was and Up_Md stays 0.
+        ' On EOF or ERR the grid is emptied and Up_Md stays 0.
         If RtRecord(iR) = "EOF" Or RtRecord(iR) = "ERR" Then
             MessageBox.Show(" データが存在しません。")
             Up_Md = 0
+            DataGridViewEX1.RowCount = Rc
             Exit Sub
         End If
         Up_Md = 1
-        ' The grid is emptied only once rows are known to exist.
+        ' The grid is emptied before the rows are added.
         DataGridViewEX1.RowCount = Rc
 
         Do Until RtRecord(iR) = "EOF" Or RtRecord(iR) = "ERR"

@@ -673,6 +673,7 @@ Public Class YK1P04F
         If Rtn_KI(Max_Cnt) = "EOF" Or Rtn_KI(Max_Cnt) = "ERR" Then
             MessageBox.Show(" データが存在しません。")
             Up_Md = 0
+            Me.DataGridViewEX1.RowCount = tbl_cnt
             Exit Sub
         Else
             Up_Md = 1

@@ -654,6 +654,7 @@ Public Class YK1P05F
         i1 = resdr.Length - 1
         If resdr(i1) = "EOF" Or resdr(i1) = "ERR" Then
             OrgMsgBox.MsgBoxSetFunc("SYS997", "該当条件のデータは存在しません。")
+            DataGridViewEX1.RowCount = W_ROW
             Exit Sub
         End If
         ' Clears the grid. Rows are then added one at a time by raising RowCount.

@@ -690,6 +690,7 @@ Public Class YK1P09F
         wk_cnt = mr.Length - 1
         '最終レコードであるならば
         If (mr(wk_cnt) = "EOF") Or (mr(wk_cnt) = "ERR") Then
+            DataGridViewEX1.RowCount = sr
             Exit Sub
         End If
         'グリッドのクリア
