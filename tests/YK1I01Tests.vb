@@ -119,6 +119,20 @@ Public Class YK1I01Tests
     End Sub
 
     <Fact>
+    Public Sub F5AfterThePropertyGuidePicksNoPropertyFromThePayments()
+        Contracts()
+        Dim F = Open()
+        Dim Guide = CType(F.Controls.Find("DataGridViewEX2", True)(0), DataGridView)
+        Exec(Income(500, 1, 1, 1, 101, 202612, 1, "賃貸料", 1, 89560, 440, 104))
+        K("{ENTER}", "08{ENTER}", "12{ENTER}", "10{ENTER}", "{F9}", "{ENTER}", "{F5}")
+        Assert.Equal(1, Ui.Get(Function() Guide.RowCount))
+        Ui.Do(Sub() Guide.Focus())
+        K("{F9}")
+        Assert.Equal("", Ui.Get(Function() F.Controls.Find("Text_BukenCD", True)(0).Text))
+        Ui.Quit()
+    End Sub
+
+    <Fact>
     Public Sub UnequalTotalsAreRefusedAndNothingIsWritten()
         Contracts()
         Dim F = Open()

@@ -1424,6 +1424,8 @@ Public Class YK1I01F
         Dim Index As Integer
         Dim Wk_Dt As Date
 
+        ' The rent guide offers no row to pick, so a click must not act as in the guide shown before.
+        Grd_Dsp_No = ""
         WK_yy = Format(CInt(Text_YY.Text) + Kei_Seiyy, "0000")
         ' Only the first six characters of each formatted date are used, giving yyyyMM. For
         ' payment month 7 of a year, the window runs from month 1 to month 12 of that year.
