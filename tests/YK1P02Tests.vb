@@ -43,4 +43,27 @@ Public Class YK1P02Tests
         Assert.Empty(Env.Errors)
     End Sub
 
+    <Fact>
+    Public Sub AnotherCodeLeftWithTheDownArrowIsReadBeforeOutput()
+        Env.NewDb()
+        ListReports.Insert()
+        Ui.Start("YK1P02")
+        Dim F = Ui.WaitForm("YK1P02F")
+        Dim Rows = Function() Ui.Get(Function() CType(F.Controls.Find("DataGridViewEX1", True)(0), DataGridView).RowCount)
+        Ui.Keys("000001{ENTER}")
+        Ui.Keys("1{ENTER}")
+        Assert.Equal(2, Rows())
+        Ui.Keys("{UP}")
+        Ui.Keys("{UP}")
+        Ui.Keys("000002{DOWN}")
+        Ui.Keys("0{DOWN}")
+        Assert.Equal(0, Rows())
+        Ui.Keys("3{ENTER}")
+        Assert.Empty(Lines("SELECT * FROM 物件明細一覧表"))
+        Assert.True(Ui.WaitFor(Function() Focused(F) = "Text_BukenCd"), Ui.State())
+        Ui.Keys("{ESC}")
+        Assert.True(Ui.Ended(), Ui.State())
+        Assert.Empty(Env.Errors)
+    End Sub
+
 End Class

@@ -48,4 +48,22 @@ Public Class YK1P04Tests
         Assert.Empty(Env.Errors)
     End Sub
 
+    <Fact>
+    Public Sub AKindLeftWithTheDownArrowIsReadForTheOutput()
+        Env.NewDb()
+        ListReports.Insert()
+        Ui.Start("YK1P04")
+        Dim F = Ui.WaitForm("YK1P04F")
+        Ui.Keys("000001{ENTER}")
+        Ui.Keys("1{DOWN}")
+        Ui.Keys("06{ENTER}")
+        Ui.Keys("05{ENTER}")
+        Ui.Keys("3{ENTER}")
+        Assert.Equal(Report("YK1P04P.rpt", "年=06", "月=05", "物件名=テストハイツ", "種類=アパート", "貸付区分=部屋　",
+                            "住所１=東京都千代田区1-1", "住所２=テストビル"), Shown(F))
+        Ui.Keys("{ESC}")
+        Assert.True(Ui.Ended(), Ui.State())
+        Assert.Empty(Env.Errors)
+    End Sub
+
 End Class

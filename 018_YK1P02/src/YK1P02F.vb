@@ -225,7 +225,8 @@ Public Class YK1P02F
 
      Private Sub Text_KasitukeKbn_Leave(sender As Object, e As EventArgs) Handles Text_KasitukeKbn.Leave
           ''貸付区分の設定
-          If Key_Up_Sw = "ON" Or Key_Dwn_Sw = "ON" Then Exit Sub
+          ' Leaving downward reads the property as Enter does, so the grid printed below is this code's.
+          If Key_Up_Sw = "ON" Then Exit Sub
           If Text_KasitukeKbn.Text = "" Then Text_KasitukeKbn.Text = "0"
           ''物件明細一覧情報の読み込み
           Call BUken_Tbl_Read()
@@ -631,7 +632,7 @@ Public Class YK1P02F
                 If MltIO.DbIndxMltKouOpenFuc(DB_KBN, "RPT_DB") = False Then
                       Call OrgMsgBox.MsgBoxSetFunc("SYS999", "データベースＯＰＥＮエラーです。(レポート出力)")
                 Else
-                      ToolStripProgressBar1.Maximum = Max_Reccnt
+                      ToolStripProgressBar1.Maximum = Math.Max(Max_Reccnt, 0)
                       ToolStripProgressBar1.Visible = True
                       ' The creation date is era yy/MM/dd, taken when the form was created. On 15
                       ' Mar 2005 with a start year of 2000 it is "05/03/15".

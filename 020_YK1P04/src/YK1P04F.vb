@@ -258,9 +258,9 @@ Public Class YK1P04F
         CrystalReportViewer1.Visible = False
     End Sub
     Private Sub Text_KasitukeKbn_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Text_KasitukeKbn.Leave
-        ' Leaving by arrow key skips the default value, the label and the property lookup.
+        ' Leaving by the up arrow skips the default value, the label and the property lookup; leaving
+        ' downward reads the property as Enter does, so the output has its name and address.
         If Key_Up_Sw = "ON" Then Exit Sub '2017.11.13
-        If Key_Dwn_Sw = "ON" Then Exit Sub '2017.11.13
         If Text_KasitukeKbn.Text = "" Then
             Text_KasitukeKbn.Text = "0"
         End If
