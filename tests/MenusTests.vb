@@ -29,7 +29,7 @@ Public Class MenusTests
                                                Next
                                            End If
                                            Return Window IsNot Nothing
-                                       End Function), Program)
+                                       End Function, 60), Program)
                 ' The program that the menu (in this process) started ([.] keeps pgrep's own command line out). Esc goes
                 ' to its window, focused, as a user types it, and again while it runs (a key before it has its focus is lost).
                 Dim Pid = Ui.Run("pgrep -n -P " & Process.GetCurrentProcess().Id & " -f " & Program & "[.]exe")(0)
@@ -42,6 +42,10 @@ Public Class MenusTests
                 ' A program that does not end is ended by its id, so that the menu does not wait for it.
                 If Not Ended Then Ui.Run("kill -9 " & Pid)
                 Assert.True(Ended, Program & " did not end on Esc")
+                ' The next entry is typed when the menu is back with its box emptied, as a user sees it, and has settled.
+                Dim Back = Ui.WaitForm(Part(1) & "F")
+                Ui.WaitFor(Function() Ui.Get(Function() Back.ActiveControl?.Text = ""))
+                Threading.Thread.Sleep(1000)
             Next
             Ui.Keys("{ESC}")
             Ui.WaitForm("YKMN00F")

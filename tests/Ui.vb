@@ -36,8 +36,12 @@ Public Module Ui
         EnsureThread()
         ' A program that an earlier failed test left running is ended first.
         If RunDone IsNot Nothing AndAlso Not RunDone.WaitOne(0) Then
-            [Do](Sub() Application.Exit())
-            RunDone.WaitOne(10000)
+            ' A menu waiting for a program that it started waits no more, and its forms close, the last opened first.
+            Run("pkill -9 -P " & Process.GetCurrentProcess().Id & " -f [.]exe")
+            For Tries = 1 To 10
+                [Do](Sub() Application.OpenForms.Cast(Of Form)().LastOrDefault()?.Close())
+                If RunDone.WaitOne(1000) Then Exit For
+            Next
         End If
         Dim Asm = Assembly.LoadFrom(Path.Combine(Env.BinDir, Program & ".exe"))
         Dim Main = Asm.GetType(Program & ".My.MyApplication").GetMethod("Main", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic)
