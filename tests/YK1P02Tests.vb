@@ -61,9 +61,7 @@ Public Class YK1P02Tests
         Ui.Keys("3{ENTER}")
         Assert.Empty(Lines("SELECT * FROM 物件明細一覧表"))
         Assert.True(Ui.WaitFor(Function() Focused(F) = "Text_BukenCd"), Ui.State())
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
+        Ui.Quit()
     End Sub
 
 End Class

@@ -60,9 +60,7 @@ Public Class YK1P04Tests
         Ui.Keys("05{ENTER}")
         Ui.Keys("3{ENTER}")
         Assert.Contains("物件名=テストハイツ|種類=アパート|貸付区分=部屋　|住所１=東京都千代田区1-1", Shown(F))
-        Ui.Keys("{ESC}")
-        Assert.True(Ui.Ended(), Ui.State())
-        Assert.Empty(Env.Errors)
+        Ui.Quit()
     End Sub
 
 End Class
